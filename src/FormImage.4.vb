@@ -1,0 +1,24 @@
+Option Strict Off
+Option Explicit On
+
+Partial Public Class FormImage
+    Inherits System.Windows.Forms.Form
+#Region " Windows Form Designer generated code "
+
+    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonLabelsMagnifier.Click
+        ' Width 280 doubles as the enlarged-state flag; any other width is treated as normal.
+        If ListBox1.Width = 280 Then
+            ListBox1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!)
+            ListBox1.Width = 183
+            ' 97 is 280 minus 183, so the right edge stays put.
+            ListBox1.Left = ListBox1.Left + 97
+        Else
+            ListBox1.Font = New System.Drawing.Font("Microsoft Sans Serif", 16.0!)
+            ListBox1.Width = 280
+            ListBox1.Left = ListBox1.Left - 97
+        End If
+    End Sub
+
+#End Region
+
+End Class
