@@ -368,7 +368,7 @@ Partial Public Class Form1
     Private Sub TextBoxRotation_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBoxRotation.KeyPress
         Try
             ' Backspace must pass through, or the user could not delete.
-            If e.KeyChar = Convert.ToChar(Keys.Back) Then
+            If e.KeyChar = System.Convert.ToChar(Keys.Back) Then
                 Exit Sub
             End If
             Dim t As String = e.KeyChar

@@ -132,6 +132,7 @@ Partial Public Class Form1
     Friend WithEvents ToolStripMenuItemFAQ As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItemUpgrade As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItemInformatik As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemDaldanor As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripSeparator15 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents Panel3 As System.Windows.Forms.Panel
