@@ -2,16 +2,103 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Starts the data-entry window as the program does (Form1_Load runs on Show) and closes it
-''' after the test without the unsaved-data question.
+''' Starts the data-entry window as the program does (Form1_Load runs on Show), and answers the
+''' message boxes and dialogs that a job shows, as a user would.
 ''' </summary>
 Public Module TestSetup
 
     Public Function OpenMainWindow() As Form1
         Dim main As New Form1
         main.Show()
+        main.Activate()
         Application.DoEvents()
         Return main
+    End Function
+
+    ''' <summary>
+    ''' The grid cell of a column and visible row (the cells carry the row in Name, the column in
+    ''' Tag).
+    ''' </summary>
+    Public Function Cell(main As Form1, column As Integer, row As Integer) As TextBox
+        Return main.Panel1.Controls.OfType(Of TextBox)().First(Function(t) t.Name = row.ToString And CInt(t.Tag) = column)
+    End Function
+
+    ''' <summary>
+    ''' Puts courses into the table as typing and leaving the rows does: arr, toprecord and the
+    ''' visible grid.
+    ''' </summary>
+    Public Sub FillRows(main As Form1, ParamArray rows As String())
+        For i As Integer = 0 To rows.Length - 1
+            Dim cells() As String = (rows(i) & ",,,,,,,,,,").Split(","c)
+            For j As Integer = 0 To 10
+                arr(i, j) = cells(j)
+            Next
+        Next
+        toprecord = rows.Length - 1
+        main.doscroll()
+    End Sub
+
+    ''' <summary>
+    ''' Raises KeyPress on a control as a typed key does.
+    ''' </summary>
+    Public Sub Press(ctl As Control, key As Char)
+        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {New KeyPressEventArgs(key)})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' Runs the action while a timer answers each dialog that opens: answer(form) gets the
+    ''' dialog and clicks or closes it. Returns the captions of the dialogs, in order.
+    ''' </summary>
+    Public Function Answering(answer As Action(Of Form), action As Action) As List(Of String)
+        Dim captions As New List(Of String)
+        Dim known As New List(Of Form)
+        For Each frm As Form In Application.OpenForms
+            known.Add(frm)
+        Next
+        Dim tmr As New Timer With {.Interval = 150}
+        AddHandler tmr.Tick, Sub()
+                                 For Each frm As Form In Application.OpenForms
+                                     If frm.Visible AndAlso frm.Modal AndAlso Not known.Contains(frm) Then
+                                         known.Add(frm)
+                                         captions.Add(frm.Text)
+                                         answer(frm)
+                                         Exit For
+                                     End If
+                                 Next
+                             End Sub
+        tmr.Start()
+        Try
+            action()
+        Finally
+            tmr.Stop()
+            tmr.Dispose()
+        End Try
+        Return captions
+    End Function
+
+    ''' <summary>
+    ''' Answers a message box or dialog with the button that carries this text.
+    ''' </summary>
+    Public Function Click(buttonText As String) As Action(Of Form)
+        Return Sub(frm As Form)
+                   For Each b As Button In AllControls(frm).OfType(Of Button)()
+                       If b.Text.Replace("&", "") = buttonText Then
+                           b.PerformClick()
+                           Return
+                       End If
+                   Next
+                   frm.Close()
+               End Sub
+    End Function
+
+    Public Function AllControls(parent As Control) As IEnumerable(Of Control)
+        Dim found As New List(Of Control)
+        For Each ctl As Control In parent.Controls
+            found.Add(ctl)
+            found.AddRange(AllControls(ctl))
+        Next
+        Return found
     End Function
 
 End Module
