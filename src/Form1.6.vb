@@ -450,8 +450,8 @@ Partial Public Class Form1
     ''' <summary>
     ''' Converts a chord to an arc length and a bearing, returned as {arc, bearing}. Example: radius
     ''' 100 and chord 100 give a height of 86.60, a half central angle of 30 degrees and a half arc
-    ''' of 52.36. With "R" the arc becomes 104.72 and the bearing is angle - 30, brought back into
-    ''' one turn.
+    ''' of 52.36. The arc becomes 104.72; with "R" the bearing is angle - 30, with "L" angle + 30,
+    ''' brought back into one turn.
     ''' </summary>
     Public Function chord2distance(ByVal chord As Single, ByVal radius As Single, ByVal angle As Single, ByVal direction As String) As Array
         ' Height from the centre to the chord, sqrt(r^2 - (c/2)^2). A chord longer than twice the
@@ -465,8 +465,8 @@ Partial Public Class Form1
         Dim ratio As Single = circumfence / 360
         Dim arc_distance As Single = ratio * angle_theta
         Dim temparr(1) As Single
+        arc_distance = arc_distance * 2
         If direction = "R" Then ' RIGHT
-            arc_distance = arc_distance * 2
             angle_theta = angle - angle_theta
             If angle_theta < 0 Then angle_theta = angle_theta + 360
         ElseIf direction = "L" Then

@@ -72,6 +72,10 @@ Public Module ModuleMain
     Public disclaimer As Boolean = True
     Public disclaimertext As String = "Errors and omissions excepted."
     Public promptScale As Boolean = False
+    ''' <summary>
+    ''' Feet per unit of metrics, set by feetconversion: the area and scale figures use it.
+    ''' </summary>
+    Public feetratio As Single = 1
 
     ' Files and folders.
     Public setup1 As String = ""
@@ -100,5 +104,24 @@ Public Module ModuleMain
     Public Paint_brush As SolidBrush
     Public drawingpen As Pen
     Public MainFont As Font
+
+    ''' <summary>
+    ''' Sets feetratio from the unit chosen in metrics: 0 feet, 1 meters, 2 chains (66 feet, a
+    ''' hundred links), 3 varas (33 1/3 inches, as convert takes them), 4 rods/perches (16.5 feet).
+    ''' </summary>
+    Public Sub feetconversion()
+        Select Case metrics
+            Case 1
+                feetratio = 3.28084
+            Case 2
+                feetratio = 66
+            Case 3
+                feetratio = 2.77778
+            Case 4
+                feetratio = 16.5
+            Case Else
+                feetratio = 1
+        End Select
+    End Sub
 
 End Module

@@ -1,0 +1,193 @@
+''' <summary>
+''' The map jobs that run through Form1.drawmap: refresh, calc, coordinates, balanced map, finalize,
+''' and the rules of curves, tags and units they rest on.
+''' </summary>
+Public Class DrawmapTests
+
+    ''' <summary>
+    ''' Opens the data window and puts the courses into arr as the grid leaves them, one row per
+    ''' string with the 11 fields split by "|", and sets toprecord as validaterow does.
+    ''' </summary>
+    Private Function OpenWithCourses(ParamArray rows() As String) As Form1
+        Dim main As Form1 = OpenMainWindow()
+        Array.Clear(arr, 0, arr.Length)
+        For i As Integer = 0 To rows.Length - 1
+            Dim cells() As String = (rows(i) & "||||||||||").Split("|"c)
+            For j As Integer = 0 To 10
+                arr(i, j) = cells(j)
+            Next
+        Next
+        toprecord = rows.Length - 1
+        Return main
+    End Function
+
+    Private ReadOnly Square() As String = {"E|||||100", "S|||||100", "W|||||100", "N|||||100"}
+
+    ''' <summary>
+    ''' Closes, from a timer, the first open form whose type name holds name; act may fill it first.
+    ''' </summary>
+    Private Sub CloseLater(name As String, Optional act As Action(Of Form) = Nothing)
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each fm As Form In Application.OpenForms
+                                   If fm.GetType().Name.Contains(name) Then
+                                       t.Stop()
+                                       If act Is Nothing Then fm.Close() Else act(fm)
+                                       Exit For
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+    End Sub
+
+    Private Function Page(p As PointF) As Color
+        Return bmp.GetPixel(CInt(p.X * scaleratio + translateoffsetx), CInt(p.Y * scaleratio + translateoffsety))
+    End Function
+
+    <Fact>
+    Public Sub RefreshMapDrawsTheParcelInThePictureBox()
+        Dim main As Form1 = OpenWithCourses(Square)
+        main.ButtonRedraw.Enabled = True
+        main.ButtonRedraw.PerformClick()
+        Assert.NotNull(main.PictureBox1.Image)
+        Assert.Equal(bmpsize, bmp.Size)
+        Assert.True(Page(points(0, 0)).R < 100)
+        Assert.Equal(Color.White.ToArgb, bmp.GetPixel(5, 5).ToArgb)
+        Assert.True(main.ButtonRealize.Enabled And main.SaveMapData.Enabled)
+        main.Hide()
+    End Sub
+
+    <Fact>
+    Public Sub CalcShowsAcresPerimeterAndGap()
+        Dim main As Form1 = OpenWithCourses(Square)
+        CloseLater("MessageBox")
+        main.CalculateAcresPerimeterGapToolStripMenuItem.PerformClick()
+        Dim info As String = main.TextBoxInfo.Text
+        Assert.Contains("0.2296 acres (10000.00 sq Feet)", info)
+        Assert.Contains("Perimeter: 400.00 Feet", info)
+        Assert.Contains("Gap = 0.000", info)
+        main.Hide()
+    End Sub
+
+    <Fact>
+    Public Sub CoordinatesOfARowAreItsStartAndEnd()
+        Dim main As Form1 = OpenWithCourses(Square)
+        main.drawmap_prepare(False, True, False)
+        Assert.Equal(100, points(1, 1).X, 3)
+        Assert.Equal(0, points(1, 1).Y, 3)
+        Assert.Equal(100, points(1, 2).Y, 3)
+        Dim res() As String = main.CalcCoordinates(points(1, 1), points(1, 2))
+        Assert.Equal("100.000", res(0))
+        Assert.Equal("South", res(1).Trim)
+        main.Hide()
+    End Sub
+
+    <Fact>
+    Public Sub BalancedMapClosesATraverseWithAGap()
+        Dim main As Form1 = OpenWithCourses("E|||||100", "S|||||100", "W|||||100", "N|||||98")
+        main.drawmap_prepare(False, True, False)
+        Assert.Contains("Gap = 2.000", main.TextBoxInfo.Text)
+        main.CreateBalancedMapToolStripMenuItem.PerformClick()
+        Assert.Contains("Gap = 0.000", main.TextBoxInfo.Text)
+        Assert.Equal(0, points(3, 2).Y, 2)
+        Assert.True(frmImage.Visible)
+        frmImage.Hide()
+        main.Hide()
+    End Sub
+
+    <Fact>
+    Public Sub FinalizeOpensTheMapWindowWithTheLineList()
+        Dim main As Form1 = OpenWithCourses("N|45|||E|141.42|||||Red", "S|45|||E|141.42", "W|||||200")
+        main.ButtonRedraw.Enabled = True
+        main.ButtonRedraw.PerformClick()
+        main.ButtonRealize.PerformClick()
+        Assert.True(frmImage.Visible)
+        Assert.Equal(3, frmImage.ListBox1.Items.Count)
+        Assert.Equal("1. N 45" & Chr(176) & " E 141.42'", frmImage.ListBox1.Items(0))
+        Assert.Equal(3, nr_paths)
+        Assert.Equal(Color.Red.ToArgb, Page(points(0, 0)).ToArgb)
+        frmImage.Hide()
+        main.Hide()
+    End Sub
+
+    <Fact>
+    Public Sub CurvesByArcAndByChordBulgeToTheirSideAndAddTheirSegment()
+        ' A right half circle given by its arc, with no bearing, goes on along the line before it.
+        Dim main As Form1 = OpenWithCourses("E|||||100", "|||||157.0796||50|R", "W|||||100", "N|||||100")
+        main.drawmap_prepare(False, True, False)
+        Assert.Equal(2, curves(1, 1))
+        Assert.Equal(157.08, curves(1, 0), 2)
+        Assert.Equal(100, points(1, 2).Y, 2)
+        Assert.Contains("0.3197 acres", main.TextBoxInfo.Text)
+        Assert.Contains("Perimeter: 457.08", main.TextBoxInfo.Text)
+        main.Hide()
+        ' The same half circle to the left, given by its chord and the chord's bearing.
+        main = OpenWithCourses("E|||||100", "N||||||100|50|L", "W|||||100", "S|||||100")
+        main.drawmap_prepare(False, True, False)
+        Assert.Equal(1, curves(1, 1))
+        Assert.Equal(157.08, curves(1, 0), 2)
+        Assert.Equal(-100, points(1, 2).Y, 2)
+        Assert.Contains("0.3197 acres", main.TextBoxInfo.Text)
+        Assert.Contains("Gap = 0.000", main.TextBoxInfo.Text)
+        main.Hide()
+    End Sub
+
+    <Fact>
+    Public Sub TagsSetTheBeginningClosePointAndStartNewLots()
+        ' A tie line to the point of beginning, three sides and C back to it.
+        Dim main As Form1 = OpenWithCourses("S|||||50||||B", "E|||||100", "S|||||100", "W|||||100", "|||||||||C")
+        main.drawmap_prepare(False, True, False)
+        Assert.Contains("0.2296 acres", main.TextBoxInfo.Text)
+        Assert.Contains("Perimeter: 400.00", main.TextBoxInfo.Text)
+        Assert.Contains("Gap = 0.000", main.TextBoxInfo.Text)
+        Assert.Equal("5", arr_sections(4, 0))
+        Assert.Equal("North 100.000'", arr_sections(4, 1))
+        main.Hide()
+        ' P1 keeps a corner, G1 draws a line back to it, N1 starts a new lot there with no line.
+        main = OpenWithCourses("E|||||100||||P1", "S|||||100", "W|||||100", "|||||||||G1", "|||||||||N1", "E|||||50")
+        main.drawmap_prepare(False, True, False)
+        Assert.Equal(points(0, 2), points(3, 2))
+        Assert.Equal("4", arr_sections(3, 0))
+        Assert.Equal("", arr_sections(4, 0) & "")
+        Assert.Equal(100, points(5, 1).X, 3)
+        Assert.Equal("5", arr_sections(5, 0))
+        Assert.Equal(5, nr_paths)
+        Assert.Contains("Perimeter: 50.00", main.TextBoxInfo.Text)
+        main.Hide()
+    End Sub
+
+    <Fact>
+    Public Sub AnotherUnitGivesItsAreaAndAcres()
+        Dim main As Form1 = OpenWithCourses(Square)
+        Try
+            main.ComboBoxMetrics.SelectedIndex = 1
+            main.drawmap_prepare(False, True, False)
+            Assert.Contains("2.4711 acres (10000.00 sq Meters)", main.TextBoxInfo.Text)
+            Assert.Equal("E 100 Meters", arr_sections(0, 1))
+        Finally
+            main.ComboBoxMetrics.SelectedIndex = 0
+            main.Hide()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PromptScaleAsksForTheScaleOfTheFinalMap()
+        Dim main As Form1 = OpenWithCourses(Square)
+        Try
+            main.CheckBoxPromptScale.Checked = True
+            CloseLater("FormInput", Sub(fm)
+                                        frmInput.TextBox1.Text = "50"
+                                        frmInput.ButtonOK.PerformClick()
+                                    End Sub)
+            main.drawmap_prepare(True, True, False)
+            Assert.Equal(6, scaleratio, 3)
+            ' The preview keeps the scale chosen.
+            main.drawmap_prepare(False, False, False)
+            Assert.Equal(6, scaleratio, 3)
+        Finally
+            main.CheckBoxPromptScale.Checked = False
+            main.Hide()
+        End Try
+    End Sub
+
+End Class
