@@ -8,8 +8,9 @@ Partial Public Class Form1
     ''' on to kept point n, C a line back to the point of beginning, Nn starts a new lot at point n
     ''' with no line. The area, perimeter and line count start again at B and N. Leaves points,
     ''' curves, arr_sections (by record, empty where no line is drawn) and nr_paths for the map
-    ''' window, and with calc the figures in acreage_text. final adds the description, scale,
-    ''' acreage, corners and disclaimer, and leaves room for the line list of drawcoursetable.
+    ''' window, and with calc the figures in acreage_text. final adds the description, the scale
+    ''' and acreage as their boxes ask, corners and disclaimer, and leaves room for the line list of
+    ''' drawcoursetable.
     ''' </summary>
     Public Sub drawmap(ByVal toprecord As Integer, ByVal final As Boolean, ByVal calc As Boolean, ByVal balance As Boolean)
         Dim i, k, startrow As Integer
@@ -163,8 +164,8 @@ Partial Public Class Form1
             If final Then
                 If Coursetable = 1 Then area.Width -= 520
                 s = TextBoxDescription.Text.Trim
-                If ShowScale Then s &= vbCrLf & "Scale"
-                If ShowAcres Then s &= vbCrLf & "Area"
+                If CheckBoxShowScale.Checked Then s &= vbCrLf & "Scale"
+                If CheckBoxShowAcres.Checked Then s &= vbCrLf & "Area"
                 headsize = g.MeasureString(s.Trim, fnt, CInt(area.Width))
                 area.Y += headsize.Height + 50
                 area.Height = bmpsize.Height - area.Y - 350
@@ -191,7 +192,7 @@ Partial Public Class Form1
                 If drawn(i) Then
                     getpenspec(temp(i, 10), i)
                     ' The small map in the data window needs the wider pen to show.
-                    Dim pn As New Pen(pens_color(i), IIf(final, 4, 10) * IIf(ThickLines, 2, 1))
+                    Dim pn As New Pen(pens_color(i), IIf(final, 4, 10) * IIf(CheckBoxThickLines.Checked, 2, 1))
                     pn.DashStyle = dashstyle(i)
                     If arcsweep(i) <> 0 Then
                         g.DrawArc(pn, arcrect(i).X * scaleratio + translateoffsetx, arcrect(i).Y * scaleratio + translateoffsety, arcrect(i).Width * scaleratio, arcrect(i).Height * scaleratio, arcstart(i), arcsweep(i))
@@ -207,8 +208,8 @@ Partial Public Class Form1
             Next
             If final Then
                 s = TextBoxDescription.Text.Trim
-                If ShowScale Then s &= vbCrLf & "Scale: 1 inch = " & lastscale & " feet"
-                If ShowAcres Then s &= vbCrLf & "Area: " & acreage_raw.ToString("0.0000") & " acres"
+                If CheckBoxShowScale.Checked Then s &= vbCrLf & "Scale: 1 inch = " & lastscale & " feet"
+                If CheckBoxShowAcres.Checked Then s &= vbCrLf & "Area: " & acreage_raw.ToString("0.0000") & " acres"
                 g.DrawString(s.Trim, fnt, Brushes.Black, New RectangleF(150, 150, area.Width, headsize.Height + 50))
                 If disclaimer Then g.DrawString(disclaimertext, fnt, Brushes.Black, 150, bmpsize.Height - 170)
             End If
