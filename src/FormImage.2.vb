@@ -510,7 +510,7 @@ Partial Public Class FormImage
 #End Region
 
 #Region "Print"
-    Private Sub printimage()
+    Private Sub printimage() Handles ToolStripMenuItem1.Click
 
         Try
 

@@ -70,7 +70,7 @@ Partial Public Class FormImage
 
     End Sub
 
-    Public Sub savefile()
+    Public Sub savefile() Handles SaveMapimageToolStripMenuItem.Click
         Dim result As DialogResult, initdir As String, openfilename As String, filetype As String
         Dim pg As PDFDocument = Nothing, pconversionoptions As ImageConversionOptions = Nothing, temps As String
         Dim filetypestartup As String
@@ -199,7 +199,7 @@ Partial Public Class FormImage
 
     End Sub
 
-    Private Sub MenuItemHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItemHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMenuHelp.Click
         helpoption()
     End Sub
 
@@ -431,7 +431,7 @@ Partial Public Class FormImage
         End Try
 
     End Sub
-    Public Sub savereferencelist()
+    Public Sub savereferencelist() Handles SaveCourseLabelListToolStripMenuItem.Click
         ' SaveFileDialog1 is shared with savefile, which sets OverwritePrompt and CheckFileExists
         ' to False. Those settings stay in effect here.
         SaveFileDialog1.Filter = "Text File (*.txt)|*.txt|All Files (*.*)|*.*"
@@ -510,7 +510,7 @@ Partial Public Class FormImage
         editlabels()
     End Sub
 
-    Public Sub editlabels()
+    Public Sub editlabels() Handles Timer1.Tick
         Dim selstart As Integer, ind1 As Integer, s1 As String
         Dim colornow As Color
         Try
@@ -544,8 +544,9 @@ Partial Public Class FormImage
 
                 frmsections.Top = ListBox1.Top + 10
                 frmsections.Left = ListBox1.Left - frmsections.Width
-                ' Paste is offered only when the clipboard holds text.
-                If Clipboard.GetDataObject().GetDataPresent(DataFormats.Text) Then
+                ' Paste is offered only when the clipboard holds text (ContainsText: Mono gives no data
+                ' object for an empty clipboard).
+                If Clipboard.ContainsText() Then
                     frmsections.ButtonPaste.Enabled = True
                 Else
                     frmsections.ButtonPaste.Enabled = False
@@ -616,6 +617,178 @@ Partial Public Class FormImage
         Catch ex As Exception
 
         End Try
+    End Sub
+
+    Private Sub ButtonMenuDraw_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMenuDraw.Click
+        ' As the File menu: not while the confirmation window is visible.
+        If frmConfirmation.Visible Then
+            Beep()
+            frmConfirmation.Focus()
+        Else
+            bdr1 = False
+            ButtonMenuDraw.Refresh()
+            ButtonMenuHelp.Refresh()
+            ButtonMenuSetup.Refresh()
+            ButtonMenuFile.Refresh()
+            ContextMenuStripDraw.Show(Me.Left + ButtonMenuDraw.Left + 8, _
+                Me.Top + PanelMenu.Height + 30)
+            PanelMenu.Focus()
+        End If
+    End Sub
+
+    Private Sub ButtonMenuDraw_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMenuDraw.MouseEnter
+        bdr1 = True
+        ButtonMenuDraw.Refresh()
+    End Sub
+
+    Private Sub ButtonMenuDraw_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMenuDraw.MouseLeave
+        bdr1 = False
+        ButtonMenuDraw.Refresh()
+    End Sub
+
+    Private Sub ButtonMenuDraw_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonMenuDraw.Paint
+        Try
+            If ButtonMenuDraw.Enabled Then
+                If bdr1 Then
+                    e.Graphics.DrawRectangle(New Pen(Color.FromArgb(255, 15, 175, 250), 1), New Rectangle(0, 0, ButtonMenuDraw.Width - 1, _
+                    ButtonMenuDraw.Height - 1))
+                Else
+                    e.Graphics.DrawRectangle(New Pen(Color.FromArgb(255, 12, 95, 161), 1), New Rectangle(0, 0, ButtonMenuDraw.Width - 1, _
+                    ButtonMenuDraw.Height - 1))
+                End If
+            End If
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub ButtonMenuHelp_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMenuHelp.MouseEnter
+        bdr1 = True
+        ButtonMenuHelp.Refresh()
+    End Sub
+
+    Private Sub ButtonMenuHelp_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMenuHelp.MouseLeave
+        bdr1 = False
+        ButtonMenuHelp.Refresh()
+    End Sub
+
+    Private Sub ButtonMenuHelp_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonMenuHelp.Paint
+        Try
+            If ButtonMenuHelp.Enabled Then
+                If bdr1 Then
+                    e.Graphics.DrawRectangle(New Pen(Color.FromArgb(255, 15, 175, 250), 1), New Rectangle(0, 0, ButtonMenuHelp.Width - 1, _
+                    ButtonMenuHelp.Height - 1))
+                Else
+                    e.Graphics.DrawRectangle(New Pen(Color.FromArgb(255, 12, 95, 161), 1), New Rectangle(0, 0, ButtonMenuHelp.Width - 1, _
+                    ButtonMenuHelp.Height - 1))
+                End If
+            End If
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub ButtonMenuSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMenuSetup.Click
+        bdr1 = False
+        ButtonMenuSetup.Refresh()
+        frmMain.go2Setup()
+    End Sub
+
+    Private Sub ButtonMenuSetup_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMenuSetup.MouseEnter
+        bdr1 = True
+        ButtonMenuSetup.Refresh()
+    End Sub
+
+    Private Sub ButtonMenuSetup_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMenuSetup.MouseLeave
+        bdr1 = False
+        ButtonMenuSetup.Refresh()
+    End Sub
+
+    Private Sub ButtonMenuSetup_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonMenuSetup.Paint
+        Try
+            If ButtonMenuSetup.Enabled Then
+                If bdr1 Then
+                    e.Graphics.DrawRectangle(New Pen(Color.FromArgb(255, 15, 175, 250), 1), New Rectangle(0, 0, ButtonMenuSetup.Width - 1, _
+                    ButtonMenuSetup.Height - 1))
+                Else
+                    e.Graphics.DrawRectangle(New Pen(Color.FromArgb(255, 12, 95, 161), 1), New Rectangle(0, 0, ButtonMenuSetup.Width - 1, _
+                    ButtonMenuSetup.Height - 1))
+                End If
+            End If
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub ContextMenuStripDraw_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStripDraw.Opening
+        ' A cut leaves a white "redact" item with mArray(i, 17) set at its place; Undo cut(s) is
+        ' offered only while one of them is in the store.
+        Dim cutmade As Boolean = False
+        For i As Integer = 1 To mCount
+            If mvalidate(i) And mOptions(i) = "redact" And mArray(i, 17) <> 0 Then cutmade = True
+        Next
+        UdoCutToolStripMenuItem.Enabled = cutmade
+    End Sub
+
+    Private Sub SaveDataToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveDataToolStripMenuItem.Click
+        frmMain.savefile()
+    End Sub
+
+    Public Sub returntodatawindow() Handles ButtonBack.Click, CloseToolStripMenuItem.Click
+        ' The map window and its tool windows are only hidden, so the map and its markup stay.
+        frmresize.Hide()
+        frmConfirmation.Hide()
+        frmAdj.Hide()
+        frmRotation.Hide()
+        frmtextinput.Hide()
+        frmcurb.Hide()
+        Me.Hide()
+        frmMain.Show()
+        frmMain.Activate()
+    End Sub
+
+    Private Sub ListBox1_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListBox1.MouseDown
+        ' A label held down for one second opens the editor (Timer1.Tick runs editlabels).
+        Timer1.Stop()
+        Timer1.Interval = 1000
+        Timer1.Start()
+    End Sub
+
+    Private Sub ListBox1_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListBox1.MouseUp
+        ' Let go before the second is up: a plain click, no editor.
+        Timer1.Stop()
+    End Sub
+
+    Private Sub ListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
+        ButtonCopy.Enabled = ListBox1.SelectedItems.Count > 0
+    End Sub
+
+    Private Sub ButtonCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCopy.Click
+        ' The label text of each selected entry (without its number), one a line, as editlabels
+        ' shows it in the editor.
+        Dim s As String, temps As String = ""
+        Try
+            For Each item As Object In ListBox1.SelectedItems
+                s = item.ToString
+                If temps <> "" Then temps = temps & vbCrLf
+                temps = temps & s.Substring(s.IndexOf(".") + 2)
+            Next
+            If temps <> "" Then Clipboard.SetText(temps)
+        Catch ex As Exception
+            Beep()
+        End Try
+    End Sub
+
+    Private Sub PanelResize_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PanelResize.Paint
+        ' A left-right arrow on the grip, as its SizeWE cursor promises.
+        Dim p As New Pen(Color.Black, 1), y As Integer = PanelResize.Height \ 2, x2 As Integer = PanelResize.Width - 4
+        e.Graphics.DrawRectangle(Pens.Gray, 0, 0, PanelResize.Width - 1, PanelResize.Height - 1)
+        e.Graphics.DrawLine(p, 3, y, x2, y)
+        e.Graphics.DrawLine(p, 3, y, 7, y - 4)
+        e.Graphics.DrawLine(p, 3, y, 7, y + 4)
+        e.Graphics.DrawLine(p, x2, y, x2 - 4, y - 4)
+        e.Graphics.DrawLine(p, x2, y, x2 - 4, y + 4)
+        p.Dispose()
     End Sub
 
     Private Sub FormImage_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize

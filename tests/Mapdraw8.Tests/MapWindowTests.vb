@@ -1,0 +1,360 @@
+Imports System.Drawing.Drawing2D
+Imports System.IO
+Imports System.Reflection
+
+''' <summary>
+''' The map edit window (FormImage) as Finalize map opens it: return, file menu, course labels,
+''' copy, menu buttons.
+''' </summary>
+Public Class MapWindowTests
+
+    ' ---- Helpers -------------------------------------------------------------------------
+
+    ''' <summary>
+    ''' Opens the map window as Form1.realize does, after filling what drawmap leaves for it: a
+    ''' 100 x 100 square (north, east, south, west) on the full page, its records, anchors and
+    ''' course texts.
+    ''' </summary>
+    Private Function OpenMapWindow() As Form1
+        Dim main As Form1 = OpenMainWindow()
+        Dim dirs() As Single = {270, 0, 90, 180}
+        Dim ends() As PointF = {New PointF(0, -100), New PointF(100, -100), New PointF(100, 0), New PointF(0, 0)}
+        Dim calls() As String = {"N 0° E 100'", "N 90° E 100'", "S 0° W 100'", "S 90° W 100'"}
+        mCount = 0
+        paths_color = New Color(999) {} : paths_blank = New Boolean(999) {}
+        paths_opposite = New Boolean(999) {} : paths_text = New String(999) {} : paths_font = New Boolean(999) {}
+        Array.Clear(arr_sections, 0, arr_sections.Length)
+        toprecord = 3 : nr_paths = 3 : scaleratio = 10 : translateoffsetx = 1000 : translateoffsety = 2000
+        bmp = New Bitmap(bmpsize.Width, bmpsize.Height)
+        Dim g As Graphics = Graphics.FromImage(bmp)
+        g.Clear(Color.White)
+        Dim start As New PointF(0, 0)
+        For i As Integer = 0 To 3
+            temp(i, 0) = calls(i).Substring(0, 1) : temp(i, 1) = dirs(i) : temp(i, 4) = calls(i).Substring(calls(i).Length - 6, 1)
+            temp(i, 5) = 100 : temp(i, 6) = 0 : temp(i, 7) = 0 : temp(i, 8) = "" : temp(i, 9) = "" : temp(i, 10) = ""
+            points(i, 1) = start : points(i, 2) = ends(i)
+            points(i, 0) = New PointF((start.X + ends(i).X) / 2, (start.Y + ends(i).Y) / 2)
+            curves(i, 0) = 0 : curves(i, 1) = 0
+            arr_sections(i, 0) = CStr(i + 1) : arr_sections(i, 1) = calls(i)
+            g.DrawLine(Pens.Black, start.X * 10 + 1000, start.Y * 10 + 2000, ends(i).X * 10 + 1000, ends(i).Y * 10 + 2000)
+            start = ends(i)
+        Next
+        g.Dispose()
+        ' As realize from here on.
+        frmImage = New FormImage
+        frmImage.ButtonBack.Enabled = True
+        frmImage.ButtonOptions.Enabled = True
+        frmImage.SaveCourseLabelListToolStripMenuItem.Enabled = True
+        frmImage.Show()
+        main.drawcoursetable()
+        frmImage.drawsections_auto("")
+        Application.DoEvents()
+        Return main
+    End Function
+
+    ''' <summary>
+    ''' Runs act on the first open form (a dialog) whose type name contains typename, from a
+    ''' timer, while the code under test waits in ShowDialog. Returns the names seen.
+    ''' </summary>
+    Private Function OnDialog(typename As String, act As Action(Of Form)) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim t As New Timer With {.Interval = 150}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms
+                                   If f.Visible AndAlso f.GetType.Name.Contains(typename) Then
+                                       t.Stop()
+                                       seen.Add(f.Text)
+                                       act(f)
+                                       Exit For
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Return seen
+    End Function
+
+    ''' <summary>
+    ''' Types filename into the open/save file dialog (Mono's own dialog form) and presses Save.
+    ''' </summary>
+    Private Sub FillFileDialog(dlg As FileDialog, filename As String)
+        Dim flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim dform As Form = GetType(FileDialog).GetField("form", flags).GetValue(dlg)
+        Dim t As New Timer With {.Interval = 250}
+        AddHandler t.Tick, Sub()
+                               If dform.Visible Then
+                                   t.Stop()
+                                   CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dlg), ComboBox).Text = filename
+                                   CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dlg), Button).PerformClick()
+                               End If
+                           End Sub
+        t.Start()
+    End Sub
+
+    Private Sub Pump(ms As Integer)
+        Dim stopAt As Date = Now.AddMilliseconds(ms)
+        While Now < stopAt
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
+    ''' <summary>
+    ''' A file name in a new empty folder, where the save dialogs also open: Mono's file dialog can
+    ''' hang on closing while it makes thumbnails of the images in its folder.
+    ''' </summary>
+    Private Function TempFile(ext As String) As String
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "mapwin-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(dir)
+        initdirimage = dir : initdirdata = dir : defaultfilenameimage = ""
+        Return Path.Combine(dir, "map" & ext)
+    End Function
+
+    ' ---- One test a job ------------------------------------------------------------------
+
+    <Fact>
+    Public Sub ReturnCloseAndFileCloseBringBackTheDataWindow()
+        Dim main As Form1 = OpenMapWindow()
+        Dim win As FormImage = frmImage
+        win.ButtonBack.PerformClick()
+        Assert.False(win.Visible)
+        Assert.True(main.Visible)
+
+        win.Show()
+        win.Close()
+        Assert.False(win.IsDisposed)
+        Assert.False(win.Visible)
+
+        win.Show()
+        win.CloseToolStripMenuItem.PerformClick()
+        Assert.False(win.Visible)
+        main.Hide()
+    End Sub
+
+    <Fact>
+    Public Sub SaveMapImageWritesPngTiffBmpAndPdfWithTheMarkup()
+        Dim main As Form1 = OpenMapWindow()
+        ' A red erase item, to be burned into the saved page.
+        mCount = 1 : mvalidate(1) = True : mOptions(1) = "redact" : mColors(1) = Color.Red
+        mPaths(1) = New GraphicsPath : mPaths(1).AddRectangle(New Rectangle(100, 100, 50, 50))
+        For Each ext As String In {".png", ".tif", ".bmp"}
+            Dim file As String = TempFile(ext)
+            FillFileDialog(frmImage.SaveFileDialog1, file)
+            frmImage.SaveMapimageToolStripMenuItem.PerformClick()
+            Using b As New Bitmap(file)
+                Assert.Equal(bmpsize, b.Size)
+                Assert.Equal(Color.Red.ToArgb, b.GetPixel(120, 120).ToArgb)
+            End Using
+        Next
+        Dim pdf As String = TempFile(".pdf")
+        FillFileDialog(frmImage.SaveFileDialog1, pdf)
+        frmImage.SaveMapimageToolStripMenuItem.PerformClick()
+        Dim text As String = System.Text.Encoding.ASCII.GetString(File.ReadAllBytes(pdf))
+        Assert.StartsWith("%PDF-", text)
+        Assert.Contains("%%EOF", text)
+        Assert.True(File.Exists(pdf & ".png"))
+        main.Hide()
+    End Sub
+
+    <Fact>
+    Public Sub SaveCourseLabelListWritesTheListWithoutMarks()
+        Dim main As Form1 = OpenMapWindow()
+        frmImage.ListBox1.Items(1) = "#*" & frmImage.ListBox1.Items(1)
+        Dim file As String = TempFile(".txt")
+        FillFileDialog(frmImage.SaveFileDialog1, file)
+        frmImage.SaveCourseLabelListToolStripMenuItem.PerformClick()
+        Assert.Equal({"1. N 0° E 100'", "2. N 90° E 100'", "3. S 0° W 100'", "4. S 90° W 100'"},
+                     IO.File.ReadAllLines(file))
+        main.Hide()
+    End Sub
+
+    <Fact>
+    Public Sub SaveMapDataWritesTheMapFile()
+        Dim main As Form1 = OpenMapWindow()
+        arr(0, 0) = "N" : arr(0, 1) = "10" : arr(0, 4) = "E" : arr(0, 5) = "100"
+        toprecord = 0
+        Dim file As String = TempFile(".map")
+        FillFileDialog(main.SaveFileDialog1, file)
+        frmImage.SaveDataToolStripMenuItem.PerformClick()
+        Assert.StartsWith("N" & vbTab & "10" & vbTab, IO.File.ReadAllLines(file)(0))
+        main.Hide()
+    End Sub
+
+    <Fact>
+    Public Sub EditLabelsAppliesTextColourAndHideAndRedrawsTheLabels()
+        Dim main As Form1 = OpenMapWindow()
+        Dim before As Image = frmImage.PictureBox1.Image
+        frmImage.ListBox1.SelectedIndex = 0
+        OnDialog("FormSections", Sub(f)
+                                     Dim d As FormSections = f
+                                     d.TextBox1.Text = "Ridge"
+                                     d.ColorDialog1.Color = Color.Red
+                                     d.OK.PerformClick()
+                                 End Sub)
+        frmImage.ButtonOptions.PerformClick()
+        Assert.Equal("Ridge", paths_text(0))
+        Assert.Equal(Color.Red, paths_color(0))
+        Assert.Equal("#1. N 0° E 100'", frmImage.ListBox1.Items(0))
+        Assert.NotSame(before, frmImage.PictureBox1.Image)
+        ' The first label (on the north line, x = 1000) is now drawn in red on the page.
+        Dim red As Integer = 0
+        For y As Integer = 1300 To 1700
+            For x As Integer = 940 To 1060
+                If bmp.GetPixel(x, y).R > 200 And bmp.GetPixel(x, y).G < 80 Then red += 1
+            Next
+        Next
+        Assert.True(red > 20)
+
+        frmImage.ListBox1.ClearSelected()
+        frmImage.ListBox1.SelectedIndex = 1
+        OnDialog("FormSections", Sub(f)
+                                     Dim d As FormSections = f
+                                     d.CheckBoxHideLabel.Checked = True
+                                     d.OK.PerformClick()
+                                 End Sub)
+        frmImage.ButtonOptions.PerformClick()
+        Assert.True(paths_blank(1))
+        Assert.Equal("", paths_text(1))
+        Assert.Equal("#2. N 90° E 100'", frmImage.ListBox1.Items(1))
+        Assert.Equal("Ridge", paths_text(0))
+        main.Hide()
+    End Sub
+
+    <Fact>
+    Public Sub HoldingALabelOneSecondOpensTheEditorAndAClickDoesNot()
+        Dim main As Form1 = OpenMapWindow()
+        frmImage.ListBox1.SelectedIndex = 2
+        Dim down As MethodInfo = GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Dim up As MethodInfo = GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Dim args As New MouseEventArgs(MouseButtons.Left, 1, 10, 40, 0)
+
+        Dim seen As List(Of String) = OnDialog("FormSections", Sub(f) CType(f, FormSections).Cancel.PerformClick())
+        down.Invoke(frmImage.ListBox1, {args})
+        Pump(500)
+        up.Invoke(frmImage.ListBox1, {args})
+        Pump(1000)
+        Assert.Empty(seen)
+
+        down.Invoke(frmImage.ListBox1, {args})
+        Pump(1500)
+        Assert.Single(seen)
+        Assert.False(frmImage.Timer1.Enabled)
+        main.Hide()
+    End Sub
+
+    <Fact>
+    Public Sub CopyPutsTheLabelTextOnTheClipboardAndTheEditorPastesIt()
+        Dim main As Form1 = OpenMapWindow()
+        Assert.False(frmImage.ButtonCopy.Enabled)
+        frmImage.ListBox1.SetSelected(0, True)
+        frmImage.ListBox1.SetSelected(2, True)
+        Assert.True(frmImage.ButtonCopy.Enabled)
+        frmImage.ButtonCopy.PerformClick()
+        Assert.Equal("N 0° E 100'" & vbCrLf & "S 0° W 100'", Clipboard.GetText())
+
+        frmImage.ListBox1.ClearSelected()
+        frmImage.ListBox1.SelectedIndex = 3
+        Dim pasted As String = Nothing
+        OnDialog("FormSections", Sub(f)
+                                     Dim d As FormSections = f
+                                     d.TextBox1.Text = ""
+                                     d.ButtonPaste.PerformClick()
+                                     pasted = d.TextBox1.Text
+                                     d.Cancel.PerformClick()
+                                 End Sub)
+        frmImage.ButtonOptions.PerformClick()
+        Assert.Equal("N 0° E 100'" & vbCrLf & "S 0° W 100'", pasted)
+        main.Hide()
+    End Sub
+
+    <Fact>
+    Public Sub MenuButtonsOpenDrawFileHelpAndSetup()
+        Dim main As Form1 = OpenMapWindow()
+        frmImage.ButtonMenuDraw.PerformClick()
+        Assert.True(frmImage.ContextMenuStripDraw.Visible)
+        frmImage.ContextMenuStripDraw.Close()
+        frmImage.ButtonMenuFile.PerformClick()
+        Assert.True(frmImage.ContextMenuStripFile.Visible)
+        frmImage.ContextMenuStripFile.Close()
+
+        ' Mono 6.8 cannot hand the guide to an opener: the program's own message tells so.
+        Dim help As List(Of String) = OnDialog("MessageBox", Sub(f) f.Close())
+        frmImage.ButtonMenuHelp.PerformClick()
+        Assert.Equal({"Help"}, help)
+
+        Dim setup As List(Of String) = OnDialog("FormSetup", Sub(f) f.Close())
+        frmImage.ButtonMenuSetup.PerformClick()
+        Assert.Single(setup)
+        main.Hide()
+    End Sub
+
+    ' ---- Rules the jobs rest on ----------------------------------------------------------
+
+    <Fact>
+    Public Sub UndoCutIsOfferedOnlyWhileACutIsInTheStore()
+        Dim main As Form1 = OpenMapWindow()
+        mCount = 1 : mvalidate(1) = True : mOptions(1) = "redact" : mArray(1, 17) = 0
+        frmImage.ButtonMenuDraw.PerformClick()
+        Assert.False(frmImage.UdoCutToolStripMenuItem.Enabled)
+        frmImage.ContextMenuStripDraw.Close()
+
+        mArray(1, 17) = 2
+        frmImage.ButtonMenuDraw.PerformClick()
+        Assert.True(frmImage.UdoCutToolStripMenuItem.Enabled)
+        frmImage.ContextMenuStripDraw.Close()
+
+        mvalidate(1) = False
+        frmImage.ButtonMenuDraw.PerformClick()
+        Assert.False(frmImage.UdoCutToolStripMenuItem.Enabled)
+        frmImage.ContextMenuStripDraw.Close()
+        mArray(1, 17) = 0 : mCount = 0
+        main.Hide()
+    End Sub
+
+    <Fact>
+    Public Sub EditorLeavesUnchangedTextAndBlackAsDefaultsAndEditsSeveralLabelsAtOnce()
+        Dim main As Form1 = OpenMapWindow()
+        ' OK with nothing changed: no custom text, no colour, no mark.
+        frmImage.ListBox1.SelectedIndex = 0
+        OnDialog("FormSections", Sub(f) CType(f, FormSections).OK.PerformClick())
+        frmImage.ButtonOptions.PerformClick()
+        Assert.Equal("", paths_text(0))
+        Assert.Equal(Color.Empty, paths_color(0))
+        Assert.Equal("1. N 0° E 100'", frmImage.ListBox1.Items(0))
+
+        ' Several labels: only the boxes apply, to each of them.
+        frmImage.ListBox1.SetSelected(1, True)
+        frmImage.ListBox1.SetSelected(3, True)
+        OnDialog("FormSections", Sub(f)
+                                     Dim d As FormSections = f
+                                     d.CheckBoxSmallFont.Checked = True
+                                     d.CheckBoxInOutReversed.Checked = True
+                                     d.OK.PerformClick()
+                                 End Sub)
+        frmImage.ButtonOptions.PerformClick()
+        For Each i As Integer In {0, 1, 3}
+            Assert.True(paths_font(i))
+            Assert.True(paths_opposite(i))
+            Assert.StartsWith("#", frmImage.ListBox1.Items(i))
+        Next
+        Assert.False(paths_font(2))
+        main.Hide()
+    End Sub
+
+    <Fact>
+    Public Sub SaveRefusesTheMapAndTextExtensionsAndAsksAgain()
+        Dim main As Form1 = OpenMapWindow()
+        Dim file As String = TempFile(".map")
+        Dim png As String = TempFile(".png")
+        FillFileDialog(frmImage.SaveFileDialog1, file)
+        Dim msg As List(Of String) = OnDialog("MessageBox", Sub(f)
+                                                                f.Close()
+                                                                FillFileDialog(frmImage.SaveFileDialog1, png)
+                                                            End Sub)
+        frmImage.SaveMapimageToolStripMenuItem.PerformClick()
+        Assert.Equal({"Error"}, msg)
+        Assert.False(IO.File.Exists(file))
+        Assert.True(IO.File.Exists(png))
+        main.Hide()
+    End Sub
+
+End Class
