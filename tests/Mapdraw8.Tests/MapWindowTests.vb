@@ -11,43 +11,15 @@ Public Class MapWindowTests
     ' ---- Helpers -------------------------------------------------------------------------
 
     ''' <summary>
-    ''' Opens the map window as Form1.realize does, after filling what drawmap leaves for it: a
-    ''' 100 x 100 square (north, east, south, west) on the full page, its records, anchors and
-    ''' course texts.
+    ''' Opens the map window as a user does: a 100 x 100 square (north, east, south, west) typed,
+    ''' refreshed and finalized.
     ''' </summary>
     Private Function OpenMapWindow() As Form1
         Dim main As Form1 = OpenMainWindow()
-        Dim dirs() As Single = {270, 0, 90, 180}
-        Dim ends() As PointF = {New PointF(0, -100), New PointF(100, -100), New PointF(100, 0), New PointF(0, 0)}
-        Dim calls() As String = {"N 0° E 100'", "N 90° E 100'", "S 0° W 100'", "S 90° W 100'"}
-        mCount = 0
-        paths_color = New Color(999) {} : paths_blank = New Boolean(999) {}
-        paths_opposite = New Boolean(999) {} : paths_text = New String(999) {} : paths_font = New Boolean(999) {}
-        Array.Clear(arr_sections, 0, arr_sections.Length)
-        toprecord = 3 : nr_paths = 3 : scaleratio = 10 : translateoffsetx = 1000 : translateoffsety = 2000
-        bmp = New Bitmap(bmpsize.Width, bmpsize.Height)
-        Dim g As Graphics = Graphics.FromImage(bmp)
-        g.Clear(Color.White)
-        Dim start As New PointF(0, 0)
-        For i As Integer = 0 To 3
-            temp(i, 0) = calls(i).Substring(0, 1) : temp(i, 1) = dirs(i) : temp(i, 4) = calls(i).Substring(calls(i).Length - 6, 1)
-            temp(i, 5) = 100 : temp(i, 6) = 0 : temp(i, 7) = 0 : temp(i, 8) = "" : temp(i, 9) = "" : temp(i, 10) = ""
-            points(i, 1) = start : points(i, 2) = ends(i)
-            points(i, 0) = New PointF((start.X + ends(i).X) / 2, (start.Y + ends(i).Y) / 2)
-            curves(i, 0) = 0 : curves(i, 1) = 0
-            arr_sections(i, 0) = CStr(i + 1) : arr_sections(i, 1) = calls(i)
-            g.DrawLine(Pens.Black, start.X * 10 + 1000, start.Y * 10 + 2000, ends(i).X * 10 + 1000, ends(i).Y * 10 + 2000)
-            start = ends(i)
-        Next
-        g.Dispose()
-        ' As realize from here on.
-        frmImage = New FormImage
-        frmImage.ButtonBack.Enabled = True
-        frmImage.ButtonOptions.Enabled = True
-        frmImage.SaveCourseLabelListToolStripMenuItem.Enabled = True
-        frmImage.Show()
-        main.drawcoursetable()
-        frmImage.drawsections_auto("")
+        If frmImage IsNot Nothing Then frmImage.Hide()
+        FillRows(main, "N,0,,,E,100", "N,90,,,E,100", "S,0,,,W,100", "S,90,,,W,100")
+        main.ButtonRedraw.PerformClick()
+        main.ButtonRealize.PerformClick()
         Application.DoEvents()
         Return main
     End Function
@@ -195,10 +167,11 @@ Public Class MapWindowTests
         Assert.Equal(Color.Red, paths_color(0))
         Assert.Equal("#1. N 0° E 100'", frmImage.ListBox1.Items(0))
         Assert.NotSame(before, frmImage.PictureBox1.Image)
-        ' The first label (on the north line, x = 1000) is now drawn in red on the page.
+        ' The first label (beside the middle of the north line) is now drawn in red on the page.
         Dim red As Integer = 0
-        For y As Integer = 1300 To 1700
-            For x As Integer = 940 To 1060
+        Dim anchor As New Point(points(0, 0).X * scaleratio + translateoffsetx, points(0, 0).Y * scaleratio + translateoffsety)
+        For y As Integer = anchor.Y - 200 To anchor.Y + 200
+            For x As Integer = anchor.X - 200 To anchor.X + 200
                 If bmp.GetPixel(x, y).R > 200 And bmp.GetPixel(x, y).G < 80 Then red += 1
             Next
         Next
