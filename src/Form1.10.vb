@@ -458,7 +458,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub CalcAcresPermimGapToolStripMenuItem3_Click(sender As System.Object, e As System.EventArgs) Handles CalcAcresPermimGapToolStripMenuItem3.Click
+    Private Sub CalcAcresPermimGapToolStripMenuItem3_Click(sender As System.Object, e As System.EventArgs) Handles CalcAcresPermimGapToolStripMenuItem3.Click, CalcToolStripMenuItem.Click
         drawmap_prepare(False, True, False)
         Application.DoEvents()
         TextBoxInfo.Text = acreage_text

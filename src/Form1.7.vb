@@ -136,7 +136,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Public Sub openfile()
+    Public Sub openfile() Handles OpenToolStripMenuItem.Click
         clearall()
         Application.DoEvents()
         Try
@@ -307,7 +307,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Public Sub savefile()
+    Public Sub savefile() Handles SaveToolStripMenuItem.Click
         TextBoxUtility.Focus()
         If validaterow((currentrow + VScrollBar1.Value), "") > 0 Then
             f(5, currentrow).Focus()
@@ -498,7 +498,7 @@ Partial Public Class Form1
         frmSetup.ShowDialog()
     End Sub
 
-    Public Sub go2Help()
+    Public Sub go2Help() Handles HelpToolStripMenu.Click
         Dim filename As String
         filename = Application.StartupPath & "\Mapdraw_user_guide.pdf"
         Try
@@ -513,7 +513,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Public Sub realize()
+    Public Sub realize() Handles FinishmapToolStripMenuItem.Click
         ' An open map window is only brought forward; a new one is built only after it is closed.
         If frmImage.Visible Then
             Dim message_text As String = "The realized map window is already open.  Please press OK button to bring the window to the fore, then, if you wish, press " & _
@@ -582,7 +582,7 @@ Partial Public Class Form1
         mapchanged = True
     End Sub
 
-    Private Sub MenuItemReciprocal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItemReciprocal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CalculateCounterangle.Click
         Try
             Dim s As String
             Dim message_text As String = "This calculation returns the 90-degree reciprocal (counter-angle).  "

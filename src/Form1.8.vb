@@ -372,7 +372,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub MenuItemConvertDecimal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItemConvertDecimal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConvertDecAngle.Click
         Dim response As String
         Dim valu As Single
 
@@ -398,7 +398,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub MenuItemConvertAzimuth_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItemConvertAzimuth_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConvertAzimuth2NS.Click
         Dim response As String
         Dim valu As Single
 
@@ -475,7 +475,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub MenuItemConvertNorthSouth_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItemConvertNorthSouth_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConvertNX2Aximuth.Click
         Try
             Dim t As String
             Dim v1 As Single, bdegs1 As Int32, bmin1 As Int32, bsecs1 As Int32, bsec1 As Int32
@@ -582,7 +582,7 @@ Partial Public Class Form1
         openfile2(Me.recentfiles(3))
     End Sub
 
-    Private Sub MenuItemValidateAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItemValidateAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ValidateAllEntries.Click
         Try
 
             Dim s As String = ""

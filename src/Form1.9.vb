@@ -125,16 +125,16 @@ Partial Public Class Form1
             MessageBox.Show("Cannot open Sample File.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
         End Try
     End Sub
-    Private Sub MenuItemHelpSample1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItemHelpSample1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Sample1ToolStripMenu.Click
         opensample(1)
     End Sub
-    Private Sub MenuItemHelpSample2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItemHelpSample2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Sample2ToolStripMenu.Click
         opensample(2)
     End Sub
-    Private Sub MenuItemHelpSample3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItemHelpSample3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Sample3ToolStripMenu.Click
         opensample(3)
     End Sub
-    Private Sub MenuItemHelpSample4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItemHelpSample4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Sample4ToolStripMenu.Click
         opensample(4)
     End Sub
 #End Region
@@ -163,7 +163,7 @@ Partial Public Class Form1
     Private Sub ButtonFinalize_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
         realize()
     End Sub
-    Private Sub ButtonRedraw_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRedraw.Click
+    Private Sub ButtonRedraw_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRedraw.Click, RefreshmapToolStripMenuItem.Click
         drawmap_prepare(False, False, False)
     End Sub
 #End Region
@@ -202,7 +202,7 @@ Partial Public Class Form1
 #Region " Other tools and help pop ups"
 
 
-    Private Sub OtherSoftwareToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OtherSoftwareToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemInformatik.Click
         Try
             Dim Process As New Process
             Process.StartInfo.FileName = "http://www.vendor-software.example"
@@ -217,7 +217,7 @@ Partial Public Class Form1
 #End Region
 #Region " Givemearc "
 
-    Public Sub GiveMeArc()
+    Public Sub GiveMeArc() Handles CalcArcLengthgivenChord.Click
         Dim absdistance, radius As Single
 
         Dim dlg As New FormDoubleInput
@@ -280,7 +280,7 @@ Partial Public Class Form1
         End Try
 
     End Sub
-    Public Sub GiveMeArc_CentralAngle()
+    Public Sub GiveMeArc_CentralAngle() Handles CalcArcLengthgivenCentralAngle.Click
         Dim radius, angle As Single
 
         Dim dlg As New FormDoubleInput
@@ -338,7 +338,7 @@ Partial Public Class Form1
     End Sub
 #End Region
 #Region " Givemechord "
-    Public Sub GiveMeChord()
+    Public Sub GiveMeChord() Handles CalcChord.Click
         Dim absdistance, radius, arclength As Single
         Dim initAngle As Single
 
@@ -402,7 +402,7 @@ Partial Public Class Form1
 #End Region
 #Region " GiveMeAngle "
 
-    Public Sub GiveMeAngle()
+    Public Sub GiveMeAngle() Handles CalcAnglefromArcDistance.Click
         Dim radius, arclength As Single
 
         Dim dlg As New FormDoubleInput
@@ -458,7 +458,7 @@ Partial Public Class Form1
 #End Region
 #Region " GiveMeAngleDiff "
 
-    Public Sub GiveMeAngleDiff()
+    Public Sub GiveMeAngleDiff() Handles CalcAnglefromChord.Click
         Dim absdistance, radius, arclength As Single
 
         Dim dlg As New FormDoubleInput
@@ -519,7 +519,7 @@ Partial Public Class Form1
 #End Region
 #Region " Open and save "
 
-    Private Sub ButtonRealize2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRealize.Click
+    Private Sub ButtonRealize2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRealize.Click, ButtonRealize2.Click
         realize()
     End Sub
     Private Sub OpenMapdrawDataFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenMapdrawDataFile.Click
@@ -630,7 +630,7 @@ Partial Public Class Form1
     Private Sub UndoToolStripMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UndoToolStripMenu.Click
         doundo()
     End Sub
-    Public Sub doundo()
+    Public Sub doundo() Handles UndoToolStripMenuItem.Click
         Try
             ' Undo goes to the description box when it has focus, otherwise to the f cell at (c,
             ' r). Any error, such as no cell existing yet, is ignored.
@@ -642,7 +642,7 @@ Partial Public Class Form1
         Catch : End Try
     End Sub
 
-    Private Sub CutToolStripMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CutToolStripMenu.Click
+    Private Sub CutToolStripMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CutToolStripMenu.Click, CutToolStripMenuItem.Click
         docut()
     End Sub
 #End Region
