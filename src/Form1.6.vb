@@ -421,10 +421,9 @@ Partial Public Class Form1
             If cell <> "" Then
                 If cell = "C" Or cell = "N" Or cell.StartsWith("G") Then
 
-                    ' Checks the visible grid row currentrow, not record rcd. Columns 0 to 8 must
-                    ' all be empty for a tag in column 9.
+                    ' Columns 0 to 8 of record rcd must all be empty for a tag in column 9.
                     For j As Integer = 0 To 8
-                        If f(j, currentrow).Text <> "" Then
+                        If arr(rcd, j) <> "" Then
                             errortext = "The tag must be on a free line."
                             LabelError.Text = errortext
                             errorcol = 1
