@@ -150,6 +150,14 @@ Public Class MainWindowMenuTests
         Assert.Equal("45", arr(0, 2))
         Assert.Equal("45", arr(0, 3))
         Assert.True(String.IsNullOrEmpty(arr(0, 1)))
+        ' With the description box focused, the shortcuts act on it instead.
+        main.TextBoxDescription.Focus()
+        main.TextBoxDescription.Text = "Lot 5"
+        main.TextBoxDescription.SelectAll()
+        main.CutToolStripMenuItem.PerformClick()
+        Assert.Equal("", main.TextBoxDescription.Text)
+        Assert.Equal("Lot 5", Clipboard.GetText())
+        Assert.Equal("45", Cell(main, 2, 0).Text)
         main.Hide()
     End Sub
 
