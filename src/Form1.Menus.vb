@@ -1,5 +1,3 @@
-Imports System.Xml
-
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
@@ -211,7 +209,7 @@ Partial Public Class Form1
         End Try
         If demoversion Then Exit Sub
         Try
-            Dim xmlWriter As New XmlTextWriter(setup3, System.Text.Encoding.UTF8)
+            Dim xmlWriter As New Xml.XmlTextWriter(setup3, System.Text.Encoding.UTF8)
             xmlWriter.WriteStartDocument()
             xmlWriter.WriteStartElement("Setup")
             xmlWriter.WriteStartElement("Lic")
