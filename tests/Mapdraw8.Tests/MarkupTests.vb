@@ -1,0 +1,281 @@
+Imports System.Reflection
+
+''' <summary>
+''' The Draw menu of the map window and the editing of drawn items (issue 6), through FormImage's
+''' menu items and PictureBox1's mouse events as Windows Forms raises them.
+''' </summary>
+Public Class MarkupTests
+    Implements IDisposable
+
+    Private ReadOnly main As Form1
+    Private ReadOnly pb As PictureBox
+
+    ''' <summary>
+    ''' The map window as Form1.realize opens it after drawmap: a white page of bmpsize at 300 dpi
+    ''' and a thumbnail of w x h (ratio 3).
+    ''' </summary>
+    Public Sub New()
+        main = OpenMainWindow()
+        bmp = New Bitmap(bmpsize.Width, bmpsize.Height)
+        bmp.SetResolution(300, 300)
+        Using g As Graphics = Graphics.FromImage(bmp)
+            g.Clear(Color.White)
+        End Using
+        mCount = 0
+        operationtype = ""
+        frmImage = New FormImage
+        frmImage.Show()
+        Application.DoEvents()
+        pb = frmImage.PictureBox1
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Dim open As New List(Of Form)
+        For Each f As Form In Application.OpenForms
+            open.Add(f)
+        Next
+        For Each f As Form In open
+            If f IsNot main Then f.Hide()
+        Next
+        main.Hide()
+    End Sub
+
+    Private Sub Raise(ByVal name As String, ByVal args As EventArgs)
+        GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pb, New Object() {args})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' A press at (x1, y1), a move to and release at (x2, y2), then the click, in thumbnail pixels.
+    ''' </summary>
+    Private Sub Drag(ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer)
+        Raise("OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, x1, y1, 0))
+        Raise("OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, x2, y2, 0))
+        Raise("OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, x2, y2, 0))
+        Raise("OnClick", New MouseEventArgs(MouseButtons.Left, 1, x2, y2, 0))
+    End Sub
+
+    Private Sub ClickAt(ByVal x As Integer, ByVal y As Integer)
+        Drag(x, y, x, y)
+    End Sub
+
+    ''' <summary>
+    ''' Runs action once a form whose type name holds name is shown (a modal dialog that the next
+    ''' step opens).
+    ''' </summary>
+    Private Sub WhenShown(ByVal name As String, ByVal action As Action(Of Form))
+        Dim tm As New Timer With {.Interval = 100}
+        AddHandler tm.Tick, Sub()
+                                For Each f As Form In Application.OpenForms
+                                    If f.GetType.Name.Contains(name) AndAlso f.Visible Then
+                                        tm.Stop()
+                                        action(f)
+                                        Exit For
+                                    End If
+                                Next
+                            End Sub
+        tm.Start()
+    End Sub
+
+    Private Function Bounds(ByVal i As Integer) As RectangleF
+        Return mPaths(i).GetBounds
+    End Function
+
+    Private Sub DrawShape(ByVal kind As String, ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer)
+        WhenShown("FormShapes", Sub(f) CType(f.Controls(kind), Button).PerformClick())
+        frmImage.SquareToolStripMenuItem.PerformClick()
+        Drag(x1, y1, x2, y2)
+    End Sub
+
+    <Fact>
+    Public Sub ShapeIsDraggedOutWithTheChosenKind()
+        DrawShape("ButtonEllipse", 30, 40, 90, 100)
+        Assert.Equal(1, mCount)
+        Assert.Equal("outline", mOptions(1))
+        Assert.Equal(1.0!, mArray(1, 3))
+        Assert.Equal(New RectangleF(90, 120, 180, 180), Bounds(1))
+        ' The click after the drag ends the tool.
+        Assert.Equal("", operationtype)
+    End Sub
+
+    <Fact>
+    Public Sub LineIsTwoClicksConfirmed()
+        frmImage.LineToolStripMenuItem.PerformClick()
+        ClickAt(10, 20)
+        ClickAt(60, 20)
+        Assert.True(frmConfirmation.Visible)
+        frmConfirmation.ButtonConfirmOK.PerformClick()
+        Assert.Equal("line", mOptions(1))
+        Assert.Equal(New PointF(30, 60), mPaths(1).PathPoints(0))
+        Assert.Equal(New PointF(180, 60), mPaths(1).GetLastPoint)
+    End Sub
+
+    <Fact>
+    Public Sub PathIsClicksClosedByClose()
+        frmImage.PathToolStripMenuItem.PerformClick()
+        ClickAt(10, 10)
+        ClickAt(50, 10)
+        ClickAt(50, 50)
+        frmConfirmation.ButtonConfirmClose.PerformClick()
+        Assert.Equal("path", mOptions(1))
+        Assert.Equal(3, mPaths(1).PointCount)
+        Assert.Equal(1.0!, mArray(1, 15))
+    End Sub
+
+    <Fact>
+    Public Sub TextIsPlacedAndFilledByTheTextWindow()
+        frmImage.TextToolStripMenuItem.PerformClick()
+        WhenShown("FormTextInput", Sub(f)
+                                       frmtextinput.TextBox1.Text = "Lot 7"
+                                       frmtextinput.ButtonOK.PerformClick()
+                                   End Sub)
+        ClickAt(50, 60)
+        Assert.Equal("text", mOptions(1))
+        Assert.Equal("Lot 7", mText(1))
+        Assert.Equal(150.0!, Bounds(1).X)
+        Assert.Equal(180.0!, Bounds(1).Y)
+        Assert.True(Bounds(1).Width > 10)
+    End Sub
+
+    <Fact>
+    Public Sub CurvedTextFollowsTheChordAndBends()
+        frmImage.CurvedTextToolStripMenuItem.PerformClick()
+        frmcurb.Textbox1.Text = "CURVED TEXT"
+        Drag(20, 100, 120, 100)
+        Assert.Equal("curved text", mOptions(1))
+        Assert.NotNull(mImage(1))
+        Assert.Equal(60.0!, Bounds(1).X)
+        ' Bend (plus) tightens the arc: a new picture of the text.
+        ClickAt(25, 102)
+        Assert.Equal(1, currentitem)
+        Dim before As Size = mImage(1).Size
+        frmresize.ButtonBendPlus.PerformClick()
+        Assert.NotEqual(before, mImage(1).Size)
+    End Sub
+
+    <Fact>
+    Public Sub ImageFileIsPlacedByAClick()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "markuptest.png")
+        Using b As New Bitmap(90, 60)
+            b.Save(file, Imaging.ImageFormat.Png)
+        End Using
+        ' Mono's file dialog: type the name into its file name box and press Open.
+        WhenShown("DialogForm", Sub(f)
+                                    For Each c As Control In f.Controls
+                                        If TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then c.Text = file
+                                    Next
+                                    For Each c As Control In f.Controls
+                                        If TypeOf c Is Button AndAlso c.Text = "Open" Then CType(c, Button).PerformClick()
+                                    Next
+                                End Sub)
+        frmImage.ImageToolStripMenuItem.PerformClick()
+        ClickAt(100, 100)
+        Assert.Equal("image", mOptions(1))
+        Assert.Equal(New RectangleF(300, 300, 90, 60), Bounds(1))
+    End Sub
+
+    <Fact>
+    Public Sub HighlightAndEraseAreDragged()
+        frmImage.ToolStripMenuItem2.PerformClick()
+        Drag(10, 10, 40, 20)
+        frmImage.EraseToolStripMenuItem.PerformClick()
+        Drag(50, 50, 70, 80)
+        Assert.Equal("highlight", mOptions(1))
+        Assert.Equal(Color.Yellow, mColors(1))
+        Assert.Equal("redact", mOptions(2))
+        Assert.Equal(Color.White, mColors(2))
+        Assert.Equal(New RectangleF(150, 150, 60, 90), Bounds(2))
+    End Sub
+
+    <Fact>
+    Public Sub CutPieceMovesAndUndoCutsRestores()
+        Using g As Graphics = Graphics.FromImage(bmp)
+            g.FillRectangle(Brushes.Black, 300, 300, 60, 60)
+        End Using
+        frmImage.MoveToolStripMenuItem.PerformClick()
+        Drag(90, 90, 130, 130)
+        Assert.Equal("redact", mOptions(1))
+        Assert.Equal("image", mOptions(2))
+        Assert.Equal(Color.Black.ToArgb, mImage(2).GetPixel(40, 40).ToArgb)
+        ' Drag the piece 50 to the right; the hole stays.
+        Raise("OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 110, 110, 0))
+        Raise("OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 160, 110, 0))
+        Raise("OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 160, 110, 0))
+        Assert.Equal(420.0!, Bounds(2).X)
+        Assert.Equal(270.0!, Bounds(1).X)
+        frmImage.UdoCutToolStripMenuItem.PerformClick()
+        Assert.False(mvalidate(1))
+        Assert.False(mvalidate(2))
+    End Sub
+
+    <Fact>
+    Public Sub ClickSelectsAndToolWindowChangesTheItem()
+        DrawShape("ButtonRectangle", 30, 30, 90, 90)
+        ClickAt(30, 60)
+        Assert.Equal(1, currentitem)
+        Assert.True(frmresize.Visible)
+        frmresize.ButtonFill.PerformClick()
+        frmresize.ButtonOpacity.PerformClick()
+        frmresize.ButtonRotate_Dash.PerformClick()
+        Assert.Equal(1.0!, mArray(1, 6))
+        Assert.Equal(128.0!, mArray(1, 4))
+        Assert.Equal(1.0!, mArray(1, 14))
+        frmresize.Button12.PerformClick()
+        Assert.True(Bounds(1).Height > 180)
+    End Sub
+
+    <Fact>
+    Public Sub SavemarkupBurnsTheMarkupIntoThePage()
+        DrawShape("ButtonRectangle", 30, 30, 90, 90)
+        ClickAt(30, 60)
+        frmresize.ButtonFill.PerformClick()
+        bmp3 = New Bitmap(bmp)
+        gt = Graphics.FromImage(bmp3)
+        frmImage.savemarkup()
+        Assert.Equal(Color.Black.ToArgb, bmp3.GetPixel(180, 180).ToArgb)
+        Assert.Equal(Color.White.ToArgb, bmp3.GetPixel(400, 400).ToArgb)
+    End Sub
+
+    <Fact>
+    Public Sub StoreGrowsPastItsSizeAndNewSlotsStartEmpty()
+        mArray(1, 17) = 1
+        mCount_increase()
+        Assert.Equal(0.0!, mArray(1, 17))
+        mArray(1, 3) = 2
+        For i As Integer = 2 To 250
+            mCount_increase()
+        Next
+        Assert.Equal(250, mCount)
+        Assert.True(mvalidate.GetUpperBound(0) >= 250)
+        Assert.True(mArray.GetUpperBound(0) >= 250)
+        Assert.Equal(2.0!, mArray(1, 3))
+    End Sub
+
+    <Fact>
+    Public Sub DeletedItemIsNeitherClickableNorSaved()
+        DrawShape("ButtonRectangle", 30, 30, 90, 90)
+        ClickAt(30, 60)
+        frmresize.ButtonFill.PerformClick()
+        frmresize.ButtonDelete.PerformClick()
+        Assert.False(frmresize.Visible)
+        ClickAt(30, 60)
+        Assert.False(frmresize.Visible)
+        bmp3 = New Bitmap(bmp)
+        gt = Graphics.FromImage(bmp3)
+        frmImage.savemarkup()
+        Assert.Equal(Color.White.ToArgb, bmp3.GetPixel(180, 180).ToArgb)
+    End Sub
+
+    <Fact>
+    Public Sub TopmostItemIsSelectedFirst()
+        frmImage.ToolStripMenuItem2.PerformClick()
+        Drag(10, 10, 60, 60)
+        frmImage.ToolStripMenuItem2.PerformClick()
+        Drag(40, 40, 90, 90)
+        ClickAt(50, 50)
+        Assert.Equal(2, currentitem)
+        ClickAt(20, 20)
+        Assert.Equal(1, currentitem)
+    End Sub
+
+End Class
