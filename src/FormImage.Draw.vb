@@ -16,8 +16,6 @@ Partial Public Class FormImage
     Private dragging As Boolean = False
     ' The selected item is being dragged.
     Private moving As Boolean = False
-    ' MouseUp made an item; the Click that follows ends the tool.
-    Private placed As Boolean = False
     ' The first click of a line or path.
     Private linestarted As Boolean = False
     Private linestart As Point
@@ -148,7 +146,7 @@ Partial Public Class FormImage
         Try
             If e.Button <> MouseButtons.Left Then Exit Sub
             setratio()
-            placed = False
+            lastmouse = e.Location
             Select Case operationtype
                 Case "outline", "highlight", "redact", "cut", "curved text"
                     dragging = True
@@ -172,7 +170,6 @@ Partial Public Class FormImage
                     Else
                         selectitem(hit)
                         moving = True
-                        lastmouse = e.Location
                     End If
             End Select
         Catch ex As Exception
@@ -259,10 +256,9 @@ Partial Public Class FormImage
     ''' <summary>
     ''' Ends a drag: a tool rectangle becomes its item (a shape of frmShapes' kind, a yellow
     ''' highlight, a white redaction, or a cut: a white hole that only Undo cut(s) removes, under a
-    ''' movable piece of the map), a chord line becomes the curved text of frmcurb.
+    ''' movable piece of the map), a chord line becomes the curved text of frmcurb; the tool ends.
     ''' </summary>
     Private Sub PictureBox1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseUp
-        lastmouse = e.Location
         moving = False
         If dragging = False Then Exit Sub
         dragging = False
@@ -326,7 +322,7 @@ Partial Public Class FormImage
                 mvalidate(mCount) = True
                 currentitem = mCount
             End If
-            placed = True
+            endtool()
             newinsert = 1
             PictureBox1.Refresh()
         Catch ex As Exception
@@ -335,8 +331,8 @@ Partial Public Class FormImage
     End Sub
 
     ''' <summary>
-    ''' Ends a placement: the click after a drawn item ends its tool; Line and Path take the click
-    ''' as their next point (frmConfirmation finishes them); Text and Image put their item here.
+    ''' A click (raised before MouseUp, at the press) is a placement: Line and Path take it as their
+    ''' next point (frmConfirmation finishes them); Text and Image put their item here.
     ''' </summary>
     Private Sub PictureBox1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
         Try
@@ -379,10 +375,7 @@ Partial Public Class FormImage
                     endtool()
                     newinsert = 1
                     PictureBox1.Refresh()
-                Case Else
-                    If placed Then endtool()
             End Select
-            placed = False
         Catch ex As Exception
             Beep()
         End Try

@@ -46,13 +46,14 @@ Public Class MarkupTests
     End Sub
 
     ''' <summary>
-    ''' A press at (x1, y1), a move to and release at (x2, y2), then the click, in thumbnail pixels.
+    ''' A press at (x1, y1), a move to (x2, y2), the click and the release there, in thumbnail
+    ''' pixels, in the order Windows Forms raises them.
     ''' </summary>
     Private Sub Drag(ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer)
         Raise("OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, x1, y1, 0))
         Raise("OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, x2, y2, 0))
-        Raise("OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, x2, y2, 0))
         Raise("OnClick", New MouseEventArgs(MouseButtons.Left, 1, x2, y2, 0))
+        Raise("OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, x2, y2, 0))
     End Sub
 
     Private Sub ClickAt(ByVal x As Integer, ByVal y As Integer)
@@ -94,7 +95,7 @@ Public Class MarkupTests
         Assert.Equal("outline", mOptions(1))
         Assert.Equal(1.0!, mArray(1, 3))
         Assert.Equal(New RectangleF(90, 120, 180, 180), Bounds(1))
-        ' The click after the drag ends the tool.
+        ' The tool ends with its item.
         Assert.Equal("", operationtype)
     End Sub
 
