@@ -201,7 +201,8 @@ Partial Public Class FormImage
         frmresize.Button3.Visible = Not (mOptions(i) = "text" Or mOptions(i) = "image" Or mOptions(i) = "curved text")
         frmresize.Button9.Visible = frmresize.Button3.Visible
         Dim b As RectangleF = mPaths(i).GetBounds
-        Dim pt As Point = PictureBox1.PointToScreen(New Point(CInt((b.X + b.Width) / ratiox) + 20, CInt(b.Y / ratioy)))
+        ' Past the resize grip on the right side.
+        Dim pt As Point = PictureBox1.PointToScreen(New Point(CInt((b.X + b.Width) / ratiox) + PanelResize.Width + 20, CInt(b.Y / ratioy)))
         If pt.X + frmresize.Width > screenwidth Then
             pt = PictureBox1.PointToScreen(New Point(CInt(b.X / ratiox) - frmresize.Width - 20, CInt(b.Y / ratioy)))
         End If

@@ -155,23 +155,27 @@ Public Module ModuleMarkup
             Dim total As Single = 0
             For i As Integer = 0 To txt.Length - 1
                 widths(i) = gm.MeasureString(txt.Substring(i, 1), fnt, 10000, sf).Width
-                If txt.Substring(i, 1) = " " Then widths(i) = gm.MeasureString("n", fnt, 10000, sf).Width
+                ' The typographic format measures a space as nothing; half an n stands for it.
+                If txt.Substring(i, 1) = " " Then widths(i) = gm.MeasureString("n", fnt, 10000, sf).Width / 2
                 total += widths(i)
             Next
             Dim th As Single = fnt.GetHeight(gm)
             gm.Dispose()
             measure.Dispose()
-            ' Angle of each character's middle along the circle, from the aspect angle; a counter-
-            ' clockwise text runs the other way, upside up at the bottom of the circle.
+            ' Angle of each character's middle along the circle. Clockwise text is centred on the
+            ' aspect angle and bulges that way; counter-clockwise text is centred opposite, runs the
+            ' other way and stands inside the circle, so it bends the other way and still reads
+            ' upright.
             Dim angles(txt.Length - 1) As Single
             Dim dir As Single = If(counter, -1, 1)
+            Dim centre As Single = aspectangle + If(counter, 180, 0)
             Dim run As Single = -total / 2
             For i As Integer = 0 To txt.Length - 1
-                angles(i) = aspectangle + dir * CSng((run + widths(i) / 2) / r * 180 / Math.PI)
+                angles(i) = centre + dir * CSng((run + widths(i) / 2) / r * 180 / Math.PI)
                 run += widths(i)
             Next
-            ' Each glyph stands on the circle: clockwise text with its top outward, counter-
-            ' clockwise text with its top toward the centre.
+            ' Each glyph stands on the circle, its top outward; counter-clockwise glyphs are turned
+            ' about so that they hang inside it.
             Dim placements As New List(Of Drawing2D.Matrix)
             Dim bounds As RectangleF = RectangleF.Empty
             For i As Integer = 0 To txt.Length - 1
