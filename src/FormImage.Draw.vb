@@ -218,7 +218,7 @@ Partial Public Class FormImage
     ''' </summary>
     Private Sub showgrip()
         Dim o As String = mOptions(currentitem)
-        If o = "image" Or ((o = "outline" Or o = "highlight" Or o = "redact") And mArray(currentitem, 3) <= 2) Then
+        If o = "image" Or o = "outline" Or o = "highlight" Or o = "redact" Then
             Dim b As RectangleF = mPaths(currentitem).GetBounds
             PanelResize.Left = PictureBox1.Left + CInt((b.X + b.Width + 2) / ratiox)
             PanelResize.Top = PictureBox1.Top + CInt((b.Y + b.Height / 2 - 10) / ratioy)

@@ -945,6 +945,10 @@ Public Class FormResize
                     Case 8
                         mArray(currentitem, 3) = 5
                 End Select
+                If mArray(currentitem, 3) > 4 Then
+                    mPaths(currentitem) = frmShapes.makeshape(mArray(currentitem, 3), mPaths(currentitem).GetBounds, 0)
+                    frmImage.PictureBox1.Refresh()
+                End If
             End If
         Catch ex As Exception
         End Try
@@ -1153,7 +1157,8 @@ Public Class FormResize
 
             mPaths(it) = Nothing
             mPaths(it) = New Drawing2D.GraphicsPath
-            ' Column 3 selects the outline: 0 is a rectangle, 1 an ellipse, 2 a rounded rectangle.
+            ' Column 3 selects the outline: 0 is a rectangle, 1 an ellipse, 2 a rounded rectangle, the
+            ' others the shapes of FormShapes.
             If mArray(it, 3) = 0 Then
                 mPaths(it).AddRectangle(rct)
             ElseIf mArray(it, 3) = 1 Then
@@ -1175,6 +1180,8 @@ Public Class FormResize
                 mPaths(it).CloseFigure()
                 Application.DoEvents()
 
+            Else
+                mPaths(it) = frmShapes.makeshape(mArray(it, 3), rct, 0)
             End If
 
             Application.DoEvents()

@@ -226,6 +226,19 @@ Public Class MarkupTests
     End Sub
 
     <Fact>
+    Public Sub BubbleFlipsAndResizesAsABubble()
+        DrawShape("ButtonBubble", 30, 30, 90, 90)
+        ClickAt(60, 60)
+        Dim tip As PointF = mPaths(1).PathPoints(3)
+        frmresize.ButtonFlip.PerformClick()
+        Assert.Equal(6.0!, mArray(1, 3))
+        Assert.True(mPaths(1).PathPoints(3).X > tip.X)
+        frmresize.Button3.PerformClick()
+        Assert.Equal(8, mPaths(1).PointCount)
+        Assert.True(Bounds(1).Width > 180)
+    End Sub
+
+    <Fact>
     Public Sub SavemarkupBurnsTheMarkupIntoThePage()
         DrawShape("ButtonRectangle", 30, 30, 90, 90)
         ClickAt(30, 60)
