@@ -152,11 +152,14 @@ Partial Public Class FormImage
                     dragging = True
                     dragstart = e.Location
                 Case ""
-                    ' The topmost item under the mouse is the last one painted there.
+                    ' The topmost item under the mouse is the last one painted there. Mono's
+                    ' libgdiplus does not widen paths, so the regions of lines and paths come out
+                    ' empty here; their outline, as wide as the paint widens it, stands in.
                     Dim hit As Integer = 0
+                    Dim band As New Pen(Color.Black, 10 * ratiox)
                     For i As Integer = mCount To 1 Step -1
                         If mvalidate(i) = True And mRegions(i) IsNot Nothing Then
-                            If mRegions(i).IsVisible(e.X * ratiox, e.Y * ratioy) Then
+                            If mRegions(i).IsVisible(e.X * ratiox, e.Y * ratioy) Or ((mOptions(i) = "line" Or mOptions(i) = "path") AndAlso mPaths(i).IsOutlineVisible(e.X * ratiox, e.Y * ratioy, band)) Then
                                 hit = i
                                 Exit For
                             End If

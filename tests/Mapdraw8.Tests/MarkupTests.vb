@@ -109,6 +109,9 @@ Public Class MarkupTests
         Assert.Equal("line", mOptions(1))
         Assert.Equal(New PointF(30, 60), mPaths(1).PathPoints(0))
         Assert.Equal(New PointF(180, 60), mPaths(1).GetLastPoint)
+        ClickAt(35, 21)
+        Assert.Equal(1, currentitem)
+        Assert.True(frmresize.Visible)
     End Sub
 
     <Fact>
