@@ -2,122 +2,45 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
 #Region "Menu buttons"
-    Private Sub ButtonMenuCalc_MouseEnter(sender As System.Object, e As System.EventArgs) Handles ButtonMenuCalc.MouseEnter
+    ' The File, Edit, Map and Help buttons work as the Calc and Setup buttons of Form1.10: the
+    ' hover border, and the menu shown under the button.
+    Private Sub MenuButton_MouseEnter(sender As System.Object, e As System.EventArgs) Handles ButtonMenuFile.MouseEnter, ButtonMenuEdit.MouseEnter, ButtonMenuMap.MouseEnter, ButtonMenuCalc.MouseEnter
         bdr1 = True
-        ButtonMenuCalc.Refresh()
+        CType(sender, Button).Refresh()
     End Sub
-
-    Private Sub ButtonMenuFile_Click(sender As Object, e As System.EventArgs) Handles ButtonMenuFile.Click
+    Private Sub MenuButton_MouseLeave(sender As System.Object, e As System.EventArgs) Handles ButtonMenuFile.MouseLeave, ButtonMenuEdit.MouseLeave, ButtonMenuMap.MouseLeave
         bdr1 = False
-        ButtonMenuEdit.Refresh()
-        ButtonMenuMap.Refresh()
-        ButtonMenuCalc.Refresh()
-        ButtonMenuHelp.Refresh()
-        ButtonMenuSetup.Refresh()
-        ButtonMenuFile.Refresh()
-        ContextMenuFile.Show(Me.Left + ButtonMenuFile.Left + 8, Me.Top + PanelMenu.Height + 30)
-        PanelMenu.Focus()
+        CType(sender, Button).Refresh()
     End Sub
-    Private Sub ButtonMenuFile_MouseEnter(sender As System.Object, e As System.EventArgs) Handles ButtonMenuFile.MouseEnter
-        bdr1 = True
-        ButtonMenuFile.Refresh()
-    End Sub
-    Private Sub ButtonMenuFile_MouseLeave(sender As System.Object, e As System.EventArgs) Handles ButtonMenuFile.MouseLeave
-        bdr1 = False
-        ButtonMenuFile.Refresh()
-    End Sub
-    Private Sub ButtonMenuFile_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles ButtonMenuFile.Paint
+    Private Sub MenuButton_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles ButtonMenuFile.Paint, ButtonMenuEdit.Paint, ButtonMenuMap.Paint
+        Dim b As Button = CType(sender, Button)
         Try
-            If (ButtonMenuFile.Enabled = True) Then
+            If (b.Enabled = True) Then
                 If (bdr1) Then
                     Dim p As System.Drawing.Pen = New System.Drawing.Pen(System.Drawing.Color.FromArgb(255, 15, 175, 250), 1I)
-                    e.Graphics.DrawRectangle(p, New Drawing.Rectangle(0, 0, ButtonMenuFile.Width - 1, ButtonMenuFile.Height - 1))
+                    e.Graphics.DrawRectangle(p, New Drawing.Rectangle(0, 0, b.Width - 1, b.Height - 1))
                 Else
                     Dim p As System.Drawing.Pen = New System.Drawing.Pen(System.Drawing.Color.FromArgb(255, 12, 95, 161), 1I)
-                    e.Graphics.DrawRectangle(p, New Drawing.Rectangle(0, 0, ButtonMenuFile.Width - 1, ButtonMenuFile.Height - 1))
+                    e.Graphics.DrawRectangle(p, New Drawing.Rectangle(0, 0, b.Width - 1, b.Height - 1))
                 End If
             End If
         Catch ex As Exception
         End Try
     End Sub
 
-    Private Sub ButtonMenuEdit_Click(sender As Object, e As System.EventArgs) Handles ButtonMenuEdit.Click
-        bdr1 = False
-        ButtonMenuFile.Refresh()
-        ButtonMenuMap.Refresh()
-        ButtonMenuCalc.Refresh()
-        ButtonMenuHelp.Refresh()
-        ButtonMenuSetup.Refresh()
-        ButtonMenuEdit.Refresh()
-        ContextMenuEdit.Show(Me.Left + ButtonMenuEdit.Left + 8, Me.Top + PanelMenu.Height + 30)
-        PanelMenu.Focus()
-    End Sub
-    Private Sub ButtonMenuEdit_MouseEnter(sender As System.Object, e As System.EventArgs) Handles ButtonMenuEdit.MouseEnter
-        bdr1 = True
-        ButtonMenuEdit.Refresh()
-    End Sub
-    Private Sub ButtonMenuEdit_MouseLeave(sender As System.Object, e As System.EventArgs) Handles ButtonMenuEdit.MouseLeave
-        bdr1 = False
-        ButtonMenuEdit.Refresh()
-    End Sub
-    Private Sub ButtonMenuEdit_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles ButtonMenuEdit.Paint
-        Try
-            If (ButtonMenuEdit.Enabled = True) Then
-                If (bdr1) Then
-                    Dim p As System.Drawing.Pen = New System.Drawing.Pen(System.Drawing.Color.FromArgb(255, 15, 175, 250), 1I)
-                    e.Graphics.DrawRectangle(p, New Drawing.Rectangle(0, 0, ButtonMenuEdit.Width - 1, ButtonMenuEdit.Height - 1))
-                Else
-                    Dim p As System.Drawing.Pen = New System.Drawing.Pen(System.Drawing.Color.FromArgb(255, 12, 95, 161), 1I)
-                    e.Graphics.DrawRectangle(p, New Drawing.Rectangle(0, 0, ButtonMenuEdit.Width - 1, ButtonMenuEdit.Height - 1))
-                End If
-            End If
-        Catch ex As Exception
-        End Try
-    End Sub
-
-    Private Sub ButtonMenuMap_Click(sender As Object, e As System.EventArgs) Handles ButtonMenuMap.Click
-        bdr1 = False
-        ButtonMenuFile.Refresh()
-        ButtonMenuEdit.Refresh()
-        ButtonMenuCalc.Refresh()
-        ButtonMenuHelp.Refresh()
-        ButtonMenuSetup.Refresh()
-        ButtonMenuMap.Refresh()
-        ContextMenuStripMap.Show(Me.Left + ButtonMenuMap.Left + 8, Me.Top + PanelMenu.Height + 30)
-        PanelMenu.Focus()
-    End Sub
-    Private Sub ButtonMenuMap_MouseEnter(sender As System.Object, e As System.EventArgs) Handles ButtonMenuMap.MouseEnter
-        bdr1 = True
-        ButtonMenuMap.Refresh()
-    End Sub
-    Private Sub ButtonMenuMap_MouseLeave(sender As System.Object, e As System.EventArgs) Handles ButtonMenuMap.MouseLeave
-        bdr1 = False
-        ButtonMenuMap.Refresh()
-    End Sub
-    Private Sub ButtonMenuMap_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles ButtonMenuMap.Paint
-        Try
-            If (ButtonMenuMap.Enabled = True) Then
-                If (bdr1) Then
-                    Dim p As System.Drawing.Pen = New System.Drawing.Pen(System.Drawing.Color.FromArgb(255, 15, 175, 250), 1I)
-                    e.Graphics.DrawRectangle(p, New Drawing.Rectangle(0, 0, ButtonMenuMap.Width - 1, ButtonMenuMap.Height - 1))
-                Else
-                    Dim p As System.Drawing.Pen = New System.Drawing.Pen(System.Drawing.Color.FromArgb(255, 12, 95, 161), 1I)
-                    e.Graphics.DrawRectangle(p, New Drawing.Rectangle(0, 0, ButtonMenuMap.Width - 1, ButtonMenuMap.Height - 1))
-                End If
-            End If
-        Catch ex As Exception
-        End Try
-    End Sub
-
-    Private Sub ButtonMenuHelp_Click(sender As Object, e As System.EventArgs) Handles ButtonMenuHelp.Click
+    Private Sub MenuButton_Click(sender As Object, e As System.EventArgs) Handles ButtonMenuFile.Click, ButtonMenuEdit.Click, ButtonMenuMap.Click, ButtonMenuHelp.Click
         bdr1 = False
         ButtonMenuFile.Refresh()
         ButtonMenuEdit.Refresh()
         ButtonMenuMap.Refresh()
         ButtonMenuCalc.Refresh()
-        ButtonMenuSetup.Refresh()
         ButtonMenuHelp.Refresh()
-        ContextMenuHelp.Show(Me.Left + ButtonMenuHelp.Left + 8, Me.Top + PanelMenu.Height + 30)
+        ButtonMenuSetup.Refresh()
+        Dim menu As ContextMenuStrip = ContextMenuFile
+        If sender Is ButtonMenuEdit Then menu = ContextMenuEdit
+        If sender Is ButtonMenuMap Then menu = ContextMenuStripMap
+        If sender Is ButtonMenuHelp Then menu = ContextMenuHelp
+        menu.Show(Me.Left + CType(sender, Button).Left + 8, Me.Top + PanelMenu.Height + 30)
         PanelMenu.Focus()
     End Sub
 #End Region

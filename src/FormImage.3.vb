@@ -636,51 +636,25 @@ Partial Public Class FormImage
         End If
     End Sub
 
-    Private Sub ButtonMenuDraw_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMenuDraw.MouseEnter
+    ' The Draw, Help and Setup buttons show the hover border as ButtonMenuFile does.
+    Private Sub MenuButton_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMenuDraw.MouseEnter, ButtonMenuHelp.MouseEnter, ButtonMenuSetup.MouseEnter
         bdr1 = True
-        ButtonMenuDraw.Refresh()
+        CType(sender, Button).Refresh()
     End Sub
 
-    Private Sub ButtonMenuDraw_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMenuDraw.MouseLeave
+    Private Sub MenuButton_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMenuDraw.MouseLeave, ButtonMenuHelp.MouseLeave, ButtonMenuSetup.MouseLeave
         bdr1 = False
-        ButtonMenuDraw.Refresh()
+        CType(sender, Button).Refresh()
     End Sub
 
-    Private Sub ButtonMenuDraw_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonMenuDraw.Paint
+    Private Sub MenuButton_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonMenuDraw.Paint, ButtonMenuHelp.Paint, ButtonMenuSetup.Paint
+        Dim b As Button = CType(sender, Button)
         Try
-            If ButtonMenuDraw.Enabled Then
+            If b.Enabled Then
                 If bdr1 Then
-                    e.Graphics.DrawRectangle(New Pen(Color.FromArgb(255, 15, 175, 250), 1), New Rectangle(0, 0, ButtonMenuDraw.Width - 1, _
-                    ButtonMenuDraw.Height - 1))
+                    e.Graphics.DrawRectangle(New Pen(Color.FromArgb(255, 15, 175, 250), 1), New Rectangle(0, 0, b.Width - 1, b.Height - 1))
                 Else
-                    e.Graphics.DrawRectangle(New Pen(Color.FromArgb(255, 12, 95, 161), 1), New Rectangle(0, 0, ButtonMenuDraw.Width - 1, _
-                    ButtonMenuDraw.Height - 1))
-                End If
-            End If
-        Catch ex As Exception
-
-        End Try
-    End Sub
-
-    Private Sub ButtonMenuHelp_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMenuHelp.MouseEnter
-        bdr1 = True
-        ButtonMenuHelp.Refresh()
-    End Sub
-
-    Private Sub ButtonMenuHelp_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMenuHelp.MouseLeave
-        bdr1 = False
-        ButtonMenuHelp.Refresh()
-    End Sub
-
-    Private Sub ButtonMenuHelp_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonMenuHelp.Paint
-        Try
-            If ButtonMenuHelp.Enabled Then
-                If bdr1 Then
-                    e.Graphics.DrawRectangle(New Pen(Color.FromArgb(255, 15, 175, 250), 1), New Rectangle(0, 0, ButtonMenuHelp.Width - 1, _
-                    ButtonMenuHelp.Height - 1))
-                Else
-                    e.Graphics.DrawRectangle(New Pen(Color.FromArgb(255, 12, 95, 161), 1), New Rectangle(0, 0, ButtonMenuHelp.Width - 1, _
-                    ButtonMenuHelp.Height - 1))
+                    e.Graphics.DrawRectangle(New Pen(Color.FromArgb(255, 12, 95, 161), 1), New Rectangle(0, 0, b.Width - 1, b.Height - 1))
                 End If
             End If
         Catch ex As Exception
@@ -692,32 +666,6 @@ Partial Public Class FormImage
         bdr1 = False
         ButtonMenuSetup.Refresh()
         frmMain.go2Setup()
-    End Sub
-
-    Private Sub ButtonMenuSetup_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMenuSetup.MouseEnter
-        bdr1 = True
-        ButtonMenuSetup.Refresh()
-    End Sub
-
-    Private Sub ButtonMenuSetup_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMenuSetup.MouseLeave
-        bdr1 = False
-        ButtonMenuSetup.Refresh()
-    End Sub
-
-    Private Sub ButtonMenuSetup_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonMenuSetup.Paint
-        Try
-            If ButtonMenuSetup.Enabled Then
-                If bdr1 Then
-                    e.Graphics.DrawRectangle(New Pen(Color.FromArgb(255, 15, 175, 250), 1), New Rectangle(0, 0, ButtonMenuSetup.Width - 1, _
-                    ButtonMenuSetup.Height - 1))
-                Else
-                    e.Graphics.DrawRectangle(New Pen(Color.FromArgb(255, 12, 95, 161), 1), New Rectangle(0, 0, ButtonMenuSetup.Width - 1, _
-                    ButtonMenuSetup.Height - 1))
-                End If
-            End If
-        Catch ex As Exception
-
-        End Try
     End Sub
 
     Private Sub ContextMenuStripDraw_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStripDraw.Opening
