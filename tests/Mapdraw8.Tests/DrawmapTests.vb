@@ -5,40 +5,17 @@
 Public Class DrawmapTests
 
     ''' <summary>
-    ''' Opens the data window and puts the courses into arr as the grid leaves them, one row per
-    ''' string with the 11 fields split by "|", and sets toprecord as validaterow does.
+    ''' Opens the data window with these courses only, one row per string with the fields split by
+    ''' ",".
     ''' </summary>
     Private Function OpenWithCourses(ParamArray rows() As String) As Form1
         Dim main As Form1 = OpenMainWindow()
         Array.Clear(arr, 0, arr.Length)
-        For i As Integer = 0 To rows.Length - 1
-            Dim cells() As String = (rows(i) & "||||||||||").Split("|"c)
-            For j As Integer = 0 To 10
-                arr(i, j) = cells(j)
-            Next
-        Next
-        toprecord = rows.Length - 1
+        FillRows(main, rows)
         Return main
     End Function
 
-    Private ReadOnly Square() As String = {"E|||||100", "S|||||100", "W|||||100", "N|||||100"}
-
-    ''' <summary>
-    ''' Closes, from a timer, the first open form whose type name holds name; act may fill it first.
-    ''' </summary>
-    Private Sub CloseLater(name As String, Optional act As Action(Of Form) = Nothing)
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each fm As Form In Application.OpenForms
-                                   If fm.GetType().Name.Contains(name) Then
-                                       t.Stop()
-                                       If act Is Nothing Then fm.Close() Else act(fm)
-                                       Exit For
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-    End Sub
+    Private ReadOnly Square() As String = {"E,,,,,100", "S,,,,,100", "W,,,,,100", "N,,,,,100"}
 
     Private Function Page(p As PointF) As Color
         Return bmp.GetPixel(CInt(p.X * scaleratio + translateoffsetx), CInt(p.Y * scaleratio + translateoffsety))
@@ -60,8 +37,7 @@ Public Class DrawmapTests
     <Fact>
     Public Sub CalcShowsAcresPerimeterAndGap()
         Dim main As Form1 = OpenWithCourses(Square)
-        CloseLater("MessageBox")
-        main.CalculateAcresPerimeterGapToolStripMenuItem.PerformClick()
+        Answering(Click("OK"), AddressOf main.CalculateAcresPerimeterGapToolStripMenuItem.PerformClick, "MessageBox")
         Dim info As String = main.TextBoxInfo.Text
         Assert.Contains("0.2296 acres (10000.00 sq Feet)", info)
         Assert.Contains("Perimeter: 400.00 Feet", info)
@@ -84,7 +60,7 @@ Public Class DrawmapTests
 
     <Fact>
     Public Sub BalancedMapClosesATraverseWithAGap()
-        Dim main As Form1 = OpenWithCourses("E|||||100", "S|||||100", "W|||||100", "N|||||98")
+        Dim main As Form1 = OpenWithCourses("E,,,,,100", "S,,,,,100", "W,,,,,100", "N,,,,,98")
         main.drawmap_prepare(False, True, False)
         Assert.Contains("Gap = 2.000", main.TextBoxInfo.Text)
         main.CreateBalancedMapToolStripMenuItem.PerformClick()
@@ -97,7 +73,7 @@ Public Class DrawmapTests
 
     <Fact>
     Public Sub FinalizeOpensTheMapWindowWithTheLineList()
-        Dim main As Form1 = OpenWithCourses("N|45|||E|141.42|||||Red", "S|45|||E|141.42", "W|||||200")
+        Dim main As Form1 = OpenWithCourses("N,45,,,E,141.42,,,,,Red", "S,45,,,E,141.42", "W,,,,,200")
         main.ButtonRedraw.Enabled = True
         main.ButtonRedraw.PerformClick()
         main.ButtonRealize.PerformClick()
@@ -113,7 +89,7 @@ Public Class DrawmapTests
     <Fact>
     Public Sub CurvesByArcAndByChordBulgeToTheirSideAndAddTheirSegment()
         ' A right half circle given by its arc, with no bearing, goes on along the line before it.
-        Dim main As Form1 = OpenWithCourses("E|||||100", "|||||157.0796||50|R", "W|||||100", "N|||||100")
+        Dim main As Form1 = OpenWithCourses("E,,,,,100", ",,,,,157.0796,,50,R", "W,,,,,100", "N,,,,,100")
         main.drawmap_prepare(False, True, False)
         Assert.Equal(2, curves(1, 1))
         Assert.Equal(157.08, curves(1, 0), 2)
@@ -122,7 +98,7 @@ Public Class DrawmapTests
         Assert.Contains("Perimeter: 457.08", main.TextBoxInfo.Text)
         main.Hide()
         ' The same half circle to the left, given by its chord and the chord's bearing.
-        main = OpenWithCourses("E|||||100", "N||||||100|50|L", "W|||||100", "S|||||100")
+        main = OpenWithCourses("E,,,,,100", "N,,,,,,100,50,L", "W,,,,,100", "S,,,,,100")
         main.drawmap_prepare(False, True, False)
         Assert.Equal(1, curves(1, 1))
         Assert.Equal(157.08, curves(1, 0), 2)
@@ -135,7 +111,7 @@ Public Class DrawmapTests
     <Fact>
     Public Sub TagsSetTheBeginningClosePointAndStartNewLots()
         ' A tie line to the point of beginning, three sides and C back to it.
-        Dim main As Form1 = OpenWithCourses("S|||||50||||B", "E|||||100", "S|||||100", "W|||||100", "|||||||||C")
+        Dim main As Form1 = OpenWithCourses("S,,,,,50,,,,B", "E,,,,,100", "S,,,,,100", "W,,,,,100", ",,,,,,,,,C")
         main.drawmap_prepare(False, True, False)
         Assert.Contains("0.2296 acres", main.TextBoxInfo.Text)
         Assert.Contains("Perimeter: 400.00", main.TextBoxInfo.Text)
@@ -144,7 +120,7 @@ Public Class DrawmapTests
         Assert.Equal("North 100.000'", arr_sections(4, 1))
         main.Hide()
         ' P1 keeps a corner, G1 draws a line back to it, N1 starts a new lot there with no line.
-        main = OpenWithCourses("E|||||100||||P1", "S|||||100", "W|||||100", "|||||||||G1", "|||||||||N1", "E|||||50")
+        main = OpenWithCourses("E,,,,,100,,,,P1", "S,,,,,100", "W,,,,,100", ",,,,,,,,,G1", ",,,,,,,,,N1", "E,,,,,50")
         main.drawmap_prepare(False, True, False)
         Assert.Equal(points(0, 2), points(3, 2))
         Assert.Equal("4", arr_sections(3, 0))
@@ -175,11 +151,7 @@ Public Class DrawmapTests
         Dim main As Form1 = OpenWithCourses(Square)
         Try
             main.CheckBoxPromptScale.Checked = True
-            CloseLater("FormInput", Sub(fm)
-                                        frmInput.TextBox1.Text = "50"
-                                        frmInput.ButtonOK.PerformClick()
-                                    End Sub)
-            main.drawmap_prepare(True, True, False)
+            Answering(Typing("50"), Sub() main.drawmap_prepare(True, True, False), "FormInput")
             Assert.Equal(6, scaleratio, 3)
             ' The preview keeps the scale chosen.
             main.drawmap_prepare(False, False, False)

@@ -2,77 +2,9 @@ Imports System.Reflection
 
 ''' <summary>
 ''' The main window's menus, menu buttons and shortcut items, each through the item the user
-''' clicks. Dialogs are answered from a timer: see RunWithDialogs.
+''' clicks. Dialogs are answered from a timer: see TestSetup.Answering.
 ''' </summary>
 Public Class MainWindowMenuTests
-
-    ''' <summary>
-    ''' Runs action while a timer answers each dialog that opens: the next answer goes into its text
-    ''' boxes ("|" between boxes, top to bottom) and OK is pressed, or Cancel for "&lt;cancel&gt;";
-    ''' a dialog with no text box (a message) is closed. Returns the text of every dialog seen.
-    ''' </summary>
-    Private Shared Function RunWithDialogs(action As Action, ParamArray answers() As String) As String
-        Dim seen As New System.Text.StringBuilder
-        Dim known As New List(Of Form)(Application.OpenForms.Cast(Of Form)())
-        Dim queue As New Queue(Of String)(answers)
-        Dim t As New Timer With {.Interval = 150}
-        AddHandler t.Tick,
-            Sub()
-                For Each frm As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                    If known.Contains(frm) OrElse Not frm.Visible Then Continue For
-                    known.Add(frm)
-                    seen.Append(DialogText(frm)).Append(vbLf)
-                    Dim boxes = AllControls(frm).OfType(Of TextBox)().OrderBy(Function(b) b.Top).ToList()
-                    If boxes.Count > 0 AndAlso queue.Count > 0 Then
-                        Dim answer As String = queue.Dequeue()
-                        Dim values() As String = answer.Split("|"c)
-                        For i As Integer = 0 To Math.Min(values.Length, boxes.Count) - 1
-                            boxes(i).Text = values(i)
-                        Next
-                        Dim caption As String = If(answer = "<cancel>", "Cancel", "OK")
-                        AllControls(frm).OfType(Of Button)().First(Function(b) b.Text = caption).PerformClick()
-                    Else
-                        frm.Close()
-                    End If
-                Next
-            End Sub
-        t.Start()
-        Try
-            action()
-            Application.DoEvents()
-        Finally
-            t.Stop()
-            t.Dispose()
-        End Try
-        Return seen.ToString()
-    End Function
-
-    ''' <summary>
-    ''' The caption, the controls' texts and the form's own string fields (a Mono message box keeps
-    ''' its message in a field).
-    ''' </summary>
-    Private Shared Function DialogText(frm As Form) As String
-        Dim s As String = frm.Text & " " & String.Join(" ", AllControls(frm).Select(Function(c) c.Text))
-        Dim ty As Type = frm.GetType()
-        While ty IsNot GetType(Form)
-            For Each fi As FieldInfo In ty.GetFields(BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly)
-                If fi.FieldType Is GetType(String) Then s &= " " & CStr(fi.GetValue(frm))
-            Next
-            ty = ty.BaseType
-        End While
-        Return s
-    End Function
-
-    Private Shared Function AllControls(parent As Control) As IEnumerable(Of Control)
-        Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(AllControls(c)))
-    End Function
-
-    ''' <summary>
-    ''' The grid cell of column col in visible row row: its Tag is the column, its Name the row.
-    ''' </summary>
-    Private Shared Function Cell(main As Form1, col As Integer, row As Integer) As TextBox
-        Return main.Panel1.Controls.OfType(Of TextBox)().First(Function(b) TypeOf b.Tag Is Integer AndAlso CInt(b.Tag) = col AndAlso b.Name = row.ToString())
-    End Function
 
     <Fact>
     Public Sub EachMenuButtonOpensItsMenu()
@@ -104,7 +36,7 @@ Public Class MainWindowMenuTests
     Public Sub CalcToolsGiveThePromisedResults(item As String, answer As String, expected As String)
         Dim main As Form1 = OpenMainWindow()
         Dim menuItem = CType(GetType(Form1).GetProperty(item, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(main), ToolStripMenuItem)
-        Dim seen As String = RunWithDialogs(AddressOf menuItem.PerformClick, answer)
+        Dim seen As String = AnsweringText(Typing(answer), AddressOf menuItem.PerformClick)
         Assert.Contains(expected, seen)
         main.Hide()
     End Sub
@@ -113,14 +45,14 @@ Public Class MainWindowMenuTests
     Public Sub DoubleInputCancelShowsNoResultAndBadInputIsRefused()
         Dim main As Form1 = OpenMainWindow()
         ' Cancel leaves Tag empty: the tool ends without a message.
-        Dim seen As String = RunWithDialogs(AddressOf main.CalcArcLengthgivenChord.PerformClick, "<cancel>")
+        Dim seen As String = AnsweringText(Typing("<cancel>"), AddressOf main.CalcArcLengthgivenChord.PerformClick)
         Assert.DoesNotContain("Arc length  =", seen)
         Assert.DoesNotContain("Input error", seen)
         ' OK with a value that is no number: the tool reports it.
-        seen = RunWithDialogs(AddressOf main.CalcChord.PerformClick, "abc|10")
+        seen = AnsweringText(Typing("abc|10"), AddressOf main.CalcChord.PerformClick)
         Assert.Contains("Input error", seen)
         ' A chord longer than twice the radius is refused.
-        seen = RunWithDialogs(AddressOf main.CalcArcLengthgivenChord.PerformClick, "30|10")
+        seen = AnsweringText(Typing("30|10"), AddressOf main.CalcArcLengthgivenChord.PerformClick)
         Assert.Contains("Chord cannot be longer than 2 x radius.", seen)
         main.Hide()
     End Sub
@@ -187,7 +119,7 @@ Public Class MainWindowMenuTests
         toprecord = -1
         main.ButtonClearAll.PerformClick()
         Dim item = {main.Sample1ToolStripMenu, main.Sample2ToolStripMenu, main.Sample3ToolStripMenu, main.Sample4ToolStripMenu}(sample - 1)
-        Dim seen As String = RunWithDialogs(AddressOf item.PerformClick)
+        Dim seen As String = AnsweringText(Typing(), AddressOf item.PerformClick)
         Assert.DoesNotContain("Cannot open Sample File", seen)
         Assert.True(toprecord >= 3)
         Assert.StartsWith("Sample " & sample, main.TextBoxDescription.Text)
@@ -198,7 +130,7 @@ Public Class MainWindowMenuTests
             If arr(i, col) <> "" Then values.Add(arr(i, col))
         Next
         Assert.Equal({a, b, c}.Where(Function(v) v <> "").ToArray(), values.ToArray())
-        seen = RunWithDialogs(AddressOf main.ValidateAllEntries.PerformClick)
+        seen = AnsweringText(Typing(), AddressOf main.ValidateAllEntries.PerformClick)
         Assert.Contains("No errors found", seen)
         main.Hide()
     End Sub
@@ -207,14 +139,14 @@ Public Class MainWindowMenuTests
     Public Sub RegistrationWithAMadeUpCodeStaysInDemoMode()
         Dim main As Form1 = OpenMainWindow()
         ' Too short, then long enough but failing the check: checklicense's own messages.
-        Dim seen As String = RunWithDialogs(AddressOf main.RegistrationToolStrip.PerformClick, "ABC123")
+        Dim seen As String = AnsweringText(Typing("ABC123"), AddressOf main.RegistrationToolStrip.PerformClick)
         Assert.Contains("Demo mode*.", seen)
-        seen = RunWithDialogs(AddressOf main.RegistrationToolStrip.PerformClick, "TESTCODE0000000000000000")
+        seen = AnsweringText(Typing("TESTCODE0000000000000000"), AddressOf main.RegistrationToolStrip.PerformClick)
         Assert.Contains("Demo mode**.", seen)
         Assert.True(demoversion)
         Assert.True(main.RegistrationToolStrip.Enabled)
         ' Cancel asks nothing further.
-        seen = RunWithDialogs(AddressOf main.RegistrationToolStrip.PerformClick, "<cancel>")
+        seen = AnsweringText(Typing("<cancel>"), AddressOf main.RegistrationToolStrip.PerformClick)
         Assert.DoesNotContain("license code.  System", seen)
         main.Hide()
     End Sub
@@ -222,7 +154,7 @@ Public Class MainWindowMenuTests
     <Fact>
     Public Sub AboutNamesTheProgramAndItsVersion()
         Dim main As Form1 = OpenMainWindow()
-        Dim seen As String = RunWithDialogs(AddressOf main.AboutToolStripMenu.PerformClick)
+        Dim seen As String = AnsweringText(Typing(), AddressOf main.AboutToolStripMenu.PerformClick)
         Assert.Contains(main.Text.Trim(), seen)
         Assert.Contains("Version " & GetType(Form1).Assembly.GetName().Version.ToString(), seen)
         main.Hide()
@@ -234,8 +166,8 @@ Public Class MainWindowMenuTests
         toprecord = -1
         main.ButtonClearAll.PerformClick()
         ' F10: the acres, perimeter and gap message; Ctrl+O: the open dialog.
-        Assert.Contains("Calculation Result", RunWithDialogs(AddressOf main.CalcToolStripMenuItem.PerformClick))
-        Assert.Contains("Map Files (*.map)", RunWithDialogs(AddressOf main.OpenToolStripMenuItem.PerformClick))
+        Assert.Contains("Calculation Result", AnsweringText(Typing(), AddressOf main.CalcToolStripMenuItem.PerformClick))
+        Assert.Contains("Map Files (*.map)", AnsweringText(Typing(), AddressOf main.OpenToolStripMenuItem.PerformClick))
         main.Hide()
     End Sub
 

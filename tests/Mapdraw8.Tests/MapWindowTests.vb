@@ -25,27 +25,6 @@ Public Class MapWindowTests
     End Function
 
     ''' <summary>
-    ''' Runs act on the first open form (a dialog) whose type name contains typename, from a
-    ''' timer, while the code under test waits in ShowDialog. Returns the names seen.
-    ''' </summary>
-    Private Function OnDialog(typename As String, act As Action(Of Form)) As List(Of String)
-        Dim seen As New List(Of String)
-        Dim t As New Timer With {.Interval = 150}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms
-                                   If f.Visible AndAlso f.GetType.Name.Contains(typename) Then
-                                       t.Stop()
-                                       seen.Add(f.Text)
-                                       act(f)
-                                       Exit For
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Return seen
-    End Function
-
-    ''' <summary>
     ''' Types filename into the open/save file dialog (Mono's own dialog form) and presses Save.
     ''' </summary>
     Private Sub FillFileDialog(dlg As FileDialog, filename As String)
@@ -156,13 +135,12 @@ Public Class MapWindowTests
         Dim main As Form1 = OpenMapWindow()
         Dim before As Image = frmImage.PictureBox1.Image
         frmImage.ListBox1.SelectedIndex = 0
-        OnDialog("FormSections", Sub(f)
-                                     Dim d As FormSections = f
-                                     d.TextBox1.Text = "Ridge"
-                                     d.ColorDialog1.Color = Color.Red
-                                     d.OK.PerformClick()
-                                 End Sub)
-        frmImage.ButtonOptions.PerformClick()
+        Answering(Sub(f)
+                      Dim d As FormSections = f
+                      d.TextBox1.Text = "Ridge"
+                      d.ColorDialog1.Color = Color.Red
+                      d.OK.PerformClick()
+                  End Sub, AddressOf frmImage.ButtonOptions.PerformClick, "FormSections")
         Assert.Equal("Ridge", paths_text(0))
         Assert.Equal(Color.Red, paths_color(0))
         Assert.Equal("#1. N 0° E 100'", frmImage.ListBox1.Items(0))
@@ -179,12 +157,11 @@ Public Class MapWindowTests
 
         frmImage.ListBox1.ClearSelected()
         frmImage.ListBox1.SelectedIndex = 1
-        OnDialog("FormSections", Sub(f)
-                                     Dim d As FormSections = f
-                                     d.CheckBoxHideLabel.Checked = True
-                                     d.OK.PerformClick()
-                                 End Sub)
-        frmImage.ButtonOptions.PerformClick()
+        Answering(Sub(f)
+                      Dim d As FormSections = f
+                      d.CheckBoxHideLabel.Checked = True
+                      d.OK.PerformClick()
+                  End Sub, AddressOf frmImage.ButtonOptions.PerformClick, "FormSections")
         Assert.True(paths_blank(1))
         Assert.Equal("", paths_text(1))
         Assert.Equal("#2. N 90° E 100'", frmImage.ListBox1.Items(1))
@@ -200,16 +177,17 @@ Public Class MapWindowTests
         Dim up As MethodInfo = GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance)
         Dim args As New MouseEventArgs(MouseButtons.Left, 1, 10, 40, 0)
 
-        Dim seen As List(Of String) = OnDialog("FormSections", Sub(f) CType(f, FormSections).Cancel.PerformClick())
-        down.Invoke(frmImage.ListBox1, {args})
-        Pump(500)
-        up.Invoke(frmImage.ListBox1, {args})
-        Pump(1000)
-        Assert.Empty(seen)
+        Assert.Empty(Answering(Click("Cancel"), Sub()
+                                                    down.Invoke(frmImage.ListBox1, {args})
+                                                    Pump(500)
+                                                    up.Invoke(frmImage.ListBox1, {args})
+                                                    Pump(1000)
+                                                End Sub, "FormSections"))
 
-        down.Invoke(frmImage.ListBox1, {args})
-        Pump(1500)
-        Assert.Single(seen)
+        Assert.Single(Answering(Click("Cancel"), Sub()
+                                                     down.Invoke(frmImage.ListBox1, {args})
+                                                     Pump(1500)
+                                                 End Sub, "FormSections"))
         Assert.False(frmImage.Timer1.Enabled)
         main.Hide()
     End Sub
@@ -227,14 +205,13 @@ Public Class MapWindowTests
         frmImage.ListBox1.ClearSelected()
         frmImage.ListBox1.SelectedIndex = 3
         Dim pasted As String = Nothing
-        OnDialog("FormSections", Sub(f)
-                                     Dim d As FormSections = f
-                                     d.TextBox1.Text = ""
-                                     d.ButtonPaste.PerformClick()
-                                     pasted = d.TextBox1.Text
-                                     d.Cancel.PerformClick()
-                                 End Sub)
-        frmImage.ButtonOptions.PerformClick()
+        Answering(Sub(f)
+                      Dim d As FormSections = f
+                      d.TextBox1.Text = ""
+                      d.ButtonPaste.PerformClick()
+                      pasted = d.TextBox1.Text
+                      d.Cancel.PerformClick()
+                  End Sub, AddressOf frmImage.ButtonOptions.PerformClick, "FormSections")
         Assert.Equal("N 0° E 100'" & vbCrLf & "S 0° W 100'", pasted)
         main.Hide()
     End Sub
@@ -250,13 +227,9 @@ Public Class MapWindowTests
         frmImage.ContextMenuStripFile.Close()
 
         ' Mono 6.8 cannot hand the guide to an opener: the program's own message tells so.
-        Dim help As List(Of String) = OnDialog("MessageBox", Sub(f) f.Close())
-        frmImage.ButtonMenuHelp.PerformClick()
-        Assert.Equal({"Help"}, help)
+        Assert.Equal({"Help"}, Answering(Click("OK"), AddressOf frmImage.ButtonMenuHelp.PerformClick, "MessageBox"))
 
-        Dim setup As List(Of String) = OnDialog("FormSetup", Sub(f) f.Close())
-        frmImage.ButtonMenuSetup.PerformClick()
-        Assert.Single(setup)
+        Assert.Single(Answering(Sub(f) f.Close(), AddressOf frmImage.ButtonMenuSetup.PerformClick, "FormSetup"))
         main.Hide()
     End Sub
 
@@ -288,8 +261,7 @@ Public Class MapWindowTests
         Dim main As Form1 = OpenMapWindow()
         ' OK with nothing changed: no custom text, no colour, no mark.
         frmImage.ListBox1.SelectedIndex = 0
-        OnDialog("FormSections", Sub(f) CType(f, FormSections).OK.PerformClick())
-        frmImage.ButtonOptions.PerformClick()
+        Answering(Click("OK"), AddressOf frmImage.ButtonOptions.PerformClick, "FormSections")
         Assert.Equal("", paths_text(0))
         Assert.Equal(Color.Empty, paths_color(0))
         Assert.Equal("1. N 0° E 100'", frmImage.ListBox1.Items(0))
@@ -297,13 +269,12 @@ Public Class MapWindowTests
         ' Several labels: only the boxes apply, to each of them.
         frmImage.ListBox1.SetSelected(1, True)
         frmImage.ListBox1.SetSelected(3, True)
-        OnDialog("FormSections", Sub(f)
-                                     Dim d As FormSections = f
-                                     d.CheckBoxSmallFont.Checked = True
-                                     d.CheckBoxInOutReversed.Checked = True
-                                     d.OK.PerformClick()
-                                 End Sub)
-        frmImage.ButtonOptions.PerformClick()
+        Answering(Sub(f)
+                      Dim d As FormSections = f
+                      d.CheckBoxSmallFont.Checked = True
+                      d.CheckBoxInOutReversed.Checked = True
+                      d.OK.PerformClick()
+                  End Sub, AddressOf frmImage.ButtonOptions.PerformClick, "FormSections")
         For Each i As Integer In {0, 1, 3}
             Assert.True(paths_font(i))
             Assert.True(paths_opposite(i))
@@ -319,11 +290,10 @@ Public Class MapWindowTests
         Dim file As String = TempFile(".map")
         Dim png As String = TempFile(".png")
         FillFileDialog(frmImage.SaveFileDialog1, file)
-        Dim msg As List(Of String) = OnDialog("MessageBox", Sub(f)
-                                                                f.Close()
-                                                                FillFileDialog(frmImage.SaveFileDialog1, png)
-                                                            End Sub)
-        frmImage.SaveMapimageToolStripMenuItem.PerformClick()
+        Dim msg As List(Of String) = Answering(Sub(f)
+                                                   f.Close()
+                                                   FillFileDialog(frmImage.SaveFileDialog1, png)
+                                               End Sub, AddressOf frmImage.SaveMapimageToolStripMenuItem.PerformClick, "MessageBox")
         Assert.Equal({"Error"}, msg)
         Assert.False(IO.File.Exists(file))
         Assert.True(IO.File.Exists(png))

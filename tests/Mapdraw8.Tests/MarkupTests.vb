@@ -60,31 +60,12 @@ Public Class MarkupTests
         Drag(x, y, x, y)
     End Sub
 
-    ''' <summary>
-    ''' Runs action once a form whose type name holds name is shown (a modal dialog that the next
-    ''' step opens).
-    ''' </summary>
-    Private Sub WhenShown(ByVal name As String, ByVal action As Action(Of Form))
-        Dim tm As New Timer With {.Interval = 100}
-        AddHandler tm.Tick, Sub()
-                                For Each f As Form In Application.OpenForms
-                                    If f.GetType.Name.Contains(name) AndAlso f.Visible Then
-                                        tm.Stop()
-                                        action(f)
-                                        Exit For
-                                    End If
-                                Next
-                            End Sub
-        tm.Start()
-    End Sub
-
     Private Function Bounds(ByVal i As Integer) As RectangleF
         Return mPaths(i).GetBounds
     End Function
 
     Private Sub DrawShape(ByVal kind As String, ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer)
-        WhenShown("FormShapes", Sub(f) CType(f.Controls(kind), Button).PerformClick())
-        frmImage.SquareToolStripMenuItem.PerformClick()
+        Answering(Sub(f) CType(f.Controls(kind), Button).PerformClick(), AddressOf frmImage.SquareToolStripMenuItem.PerformClick, "FormShapes")
         Drag(x1, y1, x2, y2)
     End Sub
 
@@ -129,11 +110,10 @@ Public Class MarkupTests
     <Fact>
     Public Sub TextIsPlacedAndFilledByTheTextWindow()
         frmImage.TextToolStripMenuItem.PerformClick()
-        WhenShown("FormTextInput", Sub(f)
-                                       frmtextinput.TextBox1.Text = "Lot 7"
-                                       frmtextinput.ButtonOK.PerformClick()
-                                   End Sub)
-        ClickAt(50, 60)
+        Answering(Sub(f)
+                      frmtextinput.TextBox1.Text = "Lot 7"
+                      frmtextinput.ButtonOK.PerformClick()
+                  End Sub, Sub() ClickAt(50, 60), "FormTextInput")
         Assert.Equal("text", mOptions(1))
         Assert.Equal("Lot 7", mText(1))
         Assert.Equal(150.0!, Bounds(1).X)
@@ -164,15 +144,12 @@ Public Class MarkupTests
             b.Save(file, Imaging.ImageFormat.Png)
         End Using
         ' Mono's file dialog: type the name into its file name box and press Open.
-        WhenShown("DialogForm", Sub(f)
-                                    For Each c As Control In f.Controls
-                                        If TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then c.Text = file
-                                    Next
-                                    For Each c As Control In f.Controls
-                                        If TypeOf c Is Button AndAlso c.Text = "Open" Then CType(c, Button).PerformClick()
-                                    Next
-                                End Sub)
-        frmImage.ImageToolStripMenuItem.PerformClick()
+        Answering(Sub(f)
+                      For Each c As Control In f.Controls
+                          If TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then c.Text = file
+                      Next
+                      Click("Open")(f)
+                  End Sub, AddressOf frmImage.ImageToolStripMenuItem.PerformClick, "DialogForm")
         ClickAt(100, 100)
         Assert.Equal("image", mOptions(1))
         Assert.Equal(New RectangleF(300, 300, 90, 60), Bounds(1))

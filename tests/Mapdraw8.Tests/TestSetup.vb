@@ -47,21 +47,24 @@ Public Module TestSetup
     End Sub
 
     ''' <summary>
-    ''' Runs the action while a timer answers each dialog that opens: answer(form) gets the
-    ''' dialog and clicks or closes it. Returns the captions of the dialogs, in order.
+    ''' Runs the action while a timer answers each dialog that opens (whose type name holds typeName,
+    ''' if given): answer(form) gets the dialog and clicks or closes it; a dialog shown again is
+    ''' answered again. Returns the captions of the dialogs, in order, or with wholeText their whole
+    ''' text (see DialogText).
     ''' </summary>
-    Public Function Answering(answer As Action(Of Form), action As Action) As List(Of String)
+    Public Function Answering(answer As Action(Of Form), action As Action, Optional typeName As String = "", Optional wholeText As Boolean = False) As List(Of String)
         Dim captions As New List(Of String)
         Dim known As New List(Of Form)
         For Each frm As Form In Application.OpenForms
-            known.Add(frm)
+            If frm.Visible Then known.Add(frm)
         Next
         Dim tmr As New Timer With {.Interval = 150}
         AddHandler tmr.Tick, Sub()
+                                 known.RemoveAll(Function(f) Not f.Visible)
                                  For Each frm As Form In Application.OpenForms
-                                     If frm.Visible AndAlso frm.Modal AndAlso Not known.Contains(frm) Then
+                                     If frm.Visible AndAlso frm.Modal AndAlso Not known.Contains(frm) AndAlso frm.GetType().Name.Contains(typeName) Then
                                          known.Add(frm)
-                                         captions.Add(frm.Text)
+                                         captions.Add(If(wholeText, DialogText(frm), frm.Text))
                                          answer(frm)
                                          Exit For
                                      End If
@@ -78,6 +81,29 @@ Public Module TestSetup
     End Function
 
     ''' <summary>
+    ''' Answering, returning the whole text of the dialogs, one dialog a line.
+    ''' </summary>
+    Public Function AnsweringText(answer As Action(Of Form), action As Action) As String
+        Return String.Join(vbLf, Answering(answer, action, wholeText:=True))
+    End Function
+
+    ''' <summary>
+    ''' The caption, the controls' texts and the form's own string fields (a Mono message box keeps
+    ''' its message in a field).
+    ''' </summary>
+    Public Function DialogText(frm As Form) As String
+        Dim s As String = frm.Text & " " & String.Join(" ", AllControls(frm).Select(Function(c) c.Text))
+        Dim ty As Type = frm.GetType()
+        While ty IsNot GetType(Form)
+            For Each fi As Reflection.FieldInfo In ty.GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.DeclaredOnly)
+                If fi.FieldType Is GetType(String) Then s &= " " & CStr(fi.GetValue(frm))
+            Next
+            ty = ty.BaseType
+        End While
+        Return s
+    End Function
+
+    ''' <summary>
     ''' Answers a message box or dialog with the button that carries this text.
     ''' </summary>
     Public Function Click(buttonText As String) As Action(Of Form)
@@ -89,6 +115,28 @@ Public Module TestSetup
                        End If
                    Next
                    frm.Close()
+               End Sub
+    End Function
+
+    ''' <summary>
+    ''' Answers each dialog that has text boxes with the next answer: it goes into the boxes ("|"
+    ''' between boxes, top to bottom) and OK is pressed, or Cancel for "&lt;cancel&gt;". Any other
+    ''' dialog (a message) is closed.
+    ''' </summary>
+    Public Function Typing(ParamArray answers() As String) As Action(Of Form)
+        Dim queue As New Queue(Of String)(answers)
+        Return Sub(frm As Form)
+                   Dim boxes = AllControls(frm).OfType(Of TextBox)().OrderBy(Function(b) b.Top).ToList()
+                   If boxes.Count > 0 AndAlso queue.Count > 0 Then
+                       Dim answer As String = queue.Dequeue()
+                       Dim values() As String = answer.Split("|"c)
+                       For i As Integer = 0 To Math.Min(values.Length, boxes.Count) - 1
+                           boxes(i).Text = values(i)
+                       Next
+                       Click(If(answer = "<cancel>", "Cancel", "OK"))(frm)
+                   Else
+                       frm.Close()
+                   End If
                End Sub
     End Function
 
