@@ -37,10 +37,10 @@ Partial Public Class FormImage
 
                         Dim r1 As RectangleF
                         r1 = mPaths(t).GetBounds
-                        ' The area under the path's bounding box is copied onto a white 24-bit
+                        ' The area under the path's bounding box is copied onto a white 32-bit
                         ' bitmap. A box narrower or shorter than one pixel after rounding makes
                         ' the Bitmap constructor throw, which ends the whole save.
-                        Dim bmptemp As New Bitmap(r1.Width, r1.Height, Imaging.PixelFormat.Format24bppRgb)
+                        Dim bmptemp As New Bitmap(r1.Width, r1.Height, Imaging.PixelFormat.Format32bppArgb)
 
                         Dim gbmp As Graphics
                         gbmp = Graphics.FromImage(bmptemp)

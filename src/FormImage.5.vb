@@ -48,7 +48,7 @@ Partial Public Class FormImage
                         ' The copy covers only the path's bounding box. A width or height that
                         ' rounds to 0 makes the Bitmap constructor throw, which ends the whole
                         ' paint.
-                        Dim bitmap As Bitmap = New Bitmap(CInt(rect.Width), CInt(rect.Height), PixelFormat.Format24bppRgb)
+                        Dim bitmap As Bitmap = New Bitmap(CInt(rect.Width), CInt(rect.Height), PixelFormat.Format32bppArgb)
                         Dim g As Graphics = Graphics.FromImage(bitmap)
                         g.Clear(Color.White)
                         g.DrawImage(bmp, New Rectangle(0, 0, CInt(rect.Width), CInt(rect.Height)), rect, GraphicsUnit.Pixel)

@@ -166,6 +166,11 @@ Public Class MarkupTests
         Assert.Equal("redact", mOptions(2))
         Assert.Equal(Color.White, mColors(2))
         Assert.Equal(New RectangleF(150, 150, 60, 90), Bounds(2))
+        ' The highlight shows yellow over the white page when it is burned in.
+        bmp3 = New Bitmap(bmp)
+        gt = Graphics.FromImage(bmp3)
+        frmImage.savemarkup()
+        Assert.Equal(Color.Yellow.ToArgb, bmp3.GetPixel(75, 45).ToArgb)
     End Sub
 
     <Fact>
