@@ -82,6 +82,12 @@ Public Class DataWindowTests
     End Sub
 
     <Fact>
+    Public Sub PrintPointsToTheMapWindow()
+        Dim main As Form1 = OpenMainWindow()
+        Assert.Equal({"Print"}, Answering(Click("OK"), Sub() main.PrintMenu.PerformClick()).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub BackupsKeepTheLastTwoTables()
         Dim main As Form1 = OpenMainWindow()
         FillRows(main, "N,10,0,0,E,100", "S,10,0,0,W,100")

@@ -107,6 +107,31 @@ Public Class MapWindowTests
     End Sub
 
     <Fact>
+    Public Sub ExistingMapImageOpensInTheMapWindowOnlyAtThePageSize()
+        Dim main As Form1 = OpenMainWindow()
+        If frmImage IsNot Nothing Then frmImage.Hide()
+        Answering(Click("Yes"), Sub() main.ButtonClearAll.PerformClick())
+        Dim small As String = TempFile(".png")
+        Using b As New Bitmap(100, 100)
+            b.Save(small, Imaging.ImageFormat.Png)
+        End Using
+        FillFileDialog(main.OpenFileDialog1, small)
+        Assert.Equal({"Open image file"}, Answering(Click("OK"), Sub() main.OpenExistingMapImage.PerformClick(), "MessageBox").ToArray())
+        Assert.False(frmImage.Visible)
+        Dim page As String = TempFile(".png")
+        Using b As New Bitmap(bmpsize.Width, bmpsize.Height)
+            Graphics.FromImage(b).Clear(Color.White)
+            b.Save(page, Imaging.ImageFormat.Png)
+        End Using
+        FillFileDialog(main.OpenFileDialog1, page)
+        main.OpenExistingMapImage.PerformClick()
+        Assert.True(frmImage.Visible)
+        Assert.False(frmImage.ButtonBack.Enabled)
+        Assert.Equal(bmpsize, bmp.Size)
+        frmImage.Hide()
+    End Sub
+
+    <Fact>
     Public Sub SaveCourseLabelListWritesTheListWithoutMarks()
         Dim main As Form1 = OpenMapWindow()
         frmImage.ListBox1.Items(1) = "#*" & frmImage.ListBox1.Items(1)
