@@ -90,14 +90,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub ContextMenuEdit_Opening(sender As System.Object, e As System.ComponentModel.CancelEventArgs) Handles ContextMenuEdit.Opening
-        ' Paste is offered only when the clipboard holds text. An empty clipboard gives Nothing
-        ' under Mono.
-        Dim d As IDataObject = Clipboard.GetDataObject()
-        If d IsNot Nothing AndAlso d.GetDataPresent(DataFormats.Text) Then
-            PasteToolStripMenu.Enabled = True
-        Else
-            PasteToolStripMenu.Enabled = False
-        End If
+        ' Paste is offered only when the clipboard holds text, as in FormImage.editlabels.
+        PasteToolStripMenu.Enabled = Clipboard.ContainsText()
     End Sub
 #End Region
 
