@@ -301,6 +301,11 @@ Partial Public Class Form1
                     recentfiles(2) = dr("RecentFile2")
                     recentfiles(3) = dr("RecentFile3")
                 Next
+                ' The File menu shows the loaded names as updaterecentfiles captions them.
+                If recentfiles(0) <> "" Then RecentFile1.Text = "1. " & recentfiles(0)
+                If recentfiles(1) <> "" Then RecentFile2.Text = "2. " & recentfiles(1)
+                If recentfiles(2) <> "" Then RecentFile3.Text = "3. " & recentfiles(2)
+                If recentfiles(3) <> "" Then RecentFile4.Text = "4. " & recentfiles(3)
                 ds.Clear()
             End If
         Catch ex As Exception
@@ -319,7 +324,7 @@ Partial Public Class Form1
         ComboBoxRef.Items.Add("Reference list bottom")
         ComboBoxRef.Items.Add("Reference list vertical")
         ComboBoxRef.Items.Add("No reference list")
-        ComboBoxRef.SelectedIndex = 0
+        ComboBoxRef.SelectedIndex = Coursetable
         ' A preregistered value always forces the full version. Otherwise a stored code is
         ' checked, and no code means demo mode.
         If preregistered = "" Then

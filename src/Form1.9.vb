@@ -443,7 +443,7 @@ Partial Public Class Form1
             ' The fraction becomes seconds, then whole minutes and the remaining seconds. Example:
             ' 12.5 degrees gives 1800 seconds, 30 minutes and 0 seconds.
             angle = (angle - deg) * 3600
-            min = angle \ 60
+            min = Int(angle / 60)
             sec = angle - min * 60
 
             str = "Arc Distance: " & CStr(arclength) & "  Radius: " & CStr(radius) & vbCrLf
@@ -637,6 +637,7 @@ Partial Public Class Form1
             If ActiveControl.Name = "TextBoxDescription" Then
                 TextBoxDescription.Undo()
             Else
+                f(c, r).Focus()
                 f(c, r).Undo()
             End If
         Catch : End Try

@@ -21,6 +21,7 @@ Public Class FormSetup
         Me.ComboBoxMetrics.Items.Add("Meters")
         Me.ComboBoxMetrics.Items.Add("Chains/Links")
         Me.ComboBoxMetrics.Items.Add("Varas")
+        Me.ComboBoxMetrics.Items.Add("Rods/Perches")
 
         Me.ComboBoxLabels.Items.Add("Numbered course labels")
         Me.ComboBoxLabels.Items.Add("Text-only course cabels")
@@ -78,7 +79,7 @@ Public Class FormSetup
         CheckBoxPromptScale.Checked = promptScale
         CheckBoxThickLines.Checked = ThickLines
         CheckBoxAzimuth.Checked = Azimuth
-        ' Coursetable must be 0 to 2 and metrics 0 to 3, or setting the index throws here, outside
+        ' Coursetable must be 0 to 2 and metrics 0 to 4, or setting the index throws here, outside
         ' the Try.
         ComboBoxRef.SelectedIndex = Coursetable
 

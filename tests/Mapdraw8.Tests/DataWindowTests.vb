@@ -106,24 +106,35 @@ Public Class DataWindowTests
     <Fact>
     Public Sub SetupIsSavedAppliedAndReadAtTheNextStart()
         Dim main As Form1 = OpenMainWindow()
+        ' Setup opens with each of the main window's units, Rods/Perches the last of them.
+        main.ComboBoxMetrics.SelectedIndex = 4
+        Dim unit As Object = Nothing
         Try
             Answering(Sub(frm As Form)
                           Dim setup As FormSetup = CType(frm, FormSetup)
+                          unit = setup.ComboBoxMetrics.SelectedItem
                           setup.CheckBoxShowAcres.Checked = True
                           setup.ComboBoxLabels.SelectedIndex = 2
+                          setup.ComboBoxRef.SelectedIndex = 1
                           setup.ButtonOK.PerformClick()
-                      End Sub, Sub() main.ButtonMenuSetup.PerformClick())
+                      End Sub, Sub() main.ButtonMenuSetup.PerformClick(), "FormSetup")
+            Assert.Equal("Rods/Perches", unit)
             Assert.True(main.CheckBoxShowAcres.Checked)
             Assert.Equal(2, main.ComboBoxLabels.SelectedIndex)
             ShowAcres = False
             Labels = 0
+            Coursetable = 0
             Dim again As Form1 = OpenMainWindow()
             Assert.True(again.CheckBoxShowAcres.Checked)
             Assert.Equal(2, Labels)
+            Assert.Equal(1, again.ComboBoxRef.SelectedIndex)
+            Assert.Equal(1, Coursetable)
         Finally
             IO.File.Delete(setup1)
             ShowAcres = False
             Labels = 0
+            Coursetable = 0
+            main.ComboBoxMetrics.SelectedIndex = 0
         End Try
     End Sub
 
@@ -160,6 +171,8 @@ Public Class DataWindowTests
         Dim ds As New DataSet
         ds.ReadXml(setup2)
         Assert.Equal(file, ds.Tables(0).Rows(0)("RecentFile0"))
+        ' The next start shows the file in the File menu.
+        Assert.Equal("1. " & file, OpenMainWindow().RecentFile1.Text)
     End Sub
 
 End Class

@@ -27,7 +27,7 @@ Public Class MainWindowMenuTests
     <InlineData("CalcArcLengthgivenChord", "10|10", "Arc length  = 10.47")>
     <InlineData("CalcArcLengthgivenCentralAngle", "10|90 0 0", "Arc length  = 15.70")>
     <InlineData("CalcChord", "10.472|10", "Chord  = 10.00")>
-    <InlineData("CalcAnglefromArcDistance", "15.708|10", "Angle = 90")>
+    <InlineData("CalcAnglefromArcDistance", "157.0796|100", "Angle = 89" & ChrW(176) & " 59' 59.9")>
     <InlineData("CalcAnglefromChord", "10|10", "Inner angle = 60")>
     <InlineData("CalculateCounterangle", "10,40,25", "79,19,35")>
     <InlineData("ConvertDecAngle", "10.125", "10.125 = 10" & ChrW(176) & "  7'  30''")>
@@ -90,6 +90,17 @@ Public Class MainWindowMenuTests
         Assert.Equal("", main.TextBoxDescription.Text)
         Assert.Equal("Lot 5", Clipboard.GetText())
         Assert.Equal("45", Cell(main, 2, 0).Text)
+        ' Edit > Undo, with the focus on the menu button, takes the undone text to arr as well.
+        min.Focus()
+        min.SelectAll()
+        Clipboard.SetText("400")
+        main.PasteToolStripMenuItem.PerformClick()
+        main.ButtonMenuEdit.Focus()
+        main.UndoToolStripMenuItem.PerformClick()
+        main.ButtonMenuEdit.Focus()
+        Application.DoEvents()
+        Assert.Equal("45", min.Text)
+        Assert.Equal("45", arr(0, 2))
         main.Hide()
     End Sub
 
