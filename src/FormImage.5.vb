@@ -110,6 +110,17 @@ ezit:
 
                     ElseIf mOptions(i) = "outline" Then
                         e.Graphics.ScaleTransform(1 / ratiox, 1 / ratioy)
+                        ' Kind 4 is turned by mArray(i, 2) degrees with its bounds' top-left kept, as
+                        ' savemarkup draws it.
+                        If mArray(i, 3) = 4 Then
+                            Dim turned As New Drawing2D.GraphicsPath
+                            turned.AddRectangle(mPaths(i).GetBounds)
+                            Dim turn As New Drawing2D.Matrix
+                            turn.Rotate(mArray(i, 2))
+                            turned.Transform(turn)
+                            e.Graphics.TranslateTransform(mPaths(i).GetBounds.X - turned.GetBounds.X, mPaths(i).GetBounds.Y - turned.GetBounds.Y)
+                            e.Graphics.RotateTransform(mArray(i, 2))
+                        End If
                         'broad line=
                         If mArray(i, 5) > 0 Then
                             Paint_Pen2.Width = mArray(i, 5) * ratiox

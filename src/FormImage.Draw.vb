@@ -202,7 +202,7 @@ Partial Public Class FormImage
         End If
         ' Text and pictures keep their proportions: only the height buttons size them.
         frmresize.Button3.Visible = Not (mOptions(i) = "text" Or mOptions(i) = "image" Or mOptions(i) = "curved text")
-        frmresize.Button9.Visible = frmresize.Button3.Visible
+        frmresize.Button9.Visible = Not (mOptions(i) = "text" Or mOptions(i) = "image" Or mOptions(i) = "curved text")
         Dim b As RectangleF = mPaths(i).GetBounds
         ' Past the resize grip on the right side.
         Dim pt As Point = PictureBox1.PointToScreen(New Point(CInt((b.X + b.Width) / ratiox) + PanelResize.Width + 20, CInt(b.Y / ratioy)))
@@ -315,6 +315,7 @@ Partial Public Class FormImage
                     If operationtype = "outline" Then
                         mArray(mCount, 3) = frmShapes.shape
                         mArray(mCount, 5) = LineThickness
+                        mArray(mCount, 15) = 1
                         mColors(mCount) = Color.Black
                     ElseIf operationtype = "highlight" Then
                         mColors(mCount) = Color.Yellow
@@ -439,8 +440,8 @@ Partial Public Class FormImage
         Dim dx As Integer = p.X - gripstart.X
         Dim dy As Integer = p.Y - gripstart.Y
         If dx = 0 And dy = 0 Then Exit Sub
-        frmresize.movemarkups(currentitem, CInt(dx * ratiox), CInt(dy * ratioy))
         gripstart = p
+        frmresize.movemarkups(currentitem, CInt(dx * ratiox), CInt(dy * ratioy))
         showgrip()
         PanelResize.Capture = True
     End Sub

@@ -134,10 +134,10 @@ Public Class FormTextInput
             ' Bounds are read before the path is replaced below, so the new box keeps the old
             ' top-left corner.
             Dim rctf1 As RectangleF = mPaths(currentitem).GetBounds
-            Dim onelinetextsize = gpb.MeasureString(mText(mCount), grfont)
+            Dim onelinetextsize = gpb.MeasureString(mText(currentitem), grfont)
 
 
-            mPaths(mCount) = New GraphicsPath
+            mPaths(currentitem) = New GraphicsPath
             ' Scales measured sizes to the bitmap's resolution; a 300 dpi bitmap gives 3.
             Dim conversion As Single = bmp.HorizontalResolution / 100
             Dim rect As Rectangle

@@ -40,8 +40,8 @@ Public Class MarkupTests
         main.Hide()
     End Sub
 
-    Private Sub Raise(ByVal name As String, ByVal args As EventArgs)
-        GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pb, New Object() {args})
+    Private Sub Raise(ByVal name As String, ByVal args As EventArgs, Optional ByVal target As Control = Nothing)
+        GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(If(target, pb), New Object() {args})
         Application.DoEvents()
     End Sub
 
@@ -119,6 +119,17 @@ Public Class MarkupTests
         Assert.Equal(150.0!, Bounds(1).X)
         Assert.Equal(180.0!, Bounds(1).Y)
         Assert.True(Bounds(1).Width > 10)
+        ' Edited from the tool window when another item was drawn after it: the text keeps its
+        ' place and the last item stays.
+        DrawShape("ButtonRectangle", 100, 100, 160, 160)
+        ClickAt(52, 62)
+        Answering(Sub(f)
+                      frmtextinput.TextBox1.Text = "Lot 8"
+                      frmtextinput.ButtonOK.PerformClick()
+                  End Sub, AddressOf frmresize.ButtonText.PerformClick, "FormTextInput")
+        Assert.Equal("Lot 8", mText(1))
+        Assert.Equal(150.0!, Bounds(1).X)
+        Assert.Equal(New RectangleF(300, 300, 180, 180), Bounds(2))
     End Sub
 
     <Fact>
@@ -200,6 +211,9 @@ Public Class MarkupTests
         ClickAt(30, 60)
         Assert.Equal(1, currentitem)
         Assert.True(frmresize.Visible)
+        ' A shape takes both width buttons.
+        Assert.True(frmresize.Button3.Visible)
+        Assert.True(frmresize.Button9.Visible)
         frmresize.ButtonFill.PerformClick()
         frmresize.ButtonOpacity.PerformClick()
         frmresize.ButtonRotate_Dash.PerformClick()
@@ -221,6 +235,60 @@ Public Class MarkupTests
         frmresize.Button3.PerformClick()
         Assert.Equal(8, mPaths(1).PointCount)
         Assert.True(Bounds(1).Width > 180)
+        ' Moving its pointer in the adjustments window keeps the bubble closed.
+        Dim pointer As PointF = mPaths(1).PathPoints(3)
+        frmresize.ButtonAdjustments.PerformClick()
+        ' As a click on the window activates it (Mono without a window manager does not).
+        GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frmAdj, New Object() {EventArgs.Empty})
+        frmAdj.Button12x.PerformClick()
+        Assert.True(mPaths(1).PathPoints(3).Y < pointer.Y)
+        Assert.Equal(8, mPaths(1).PointCount)
+        Assert.Equal(CByte(&H80), CByte(mPaths(1).PathTypes(7) And &H80))
+    End Sub
+
+    <Fact>
+    Public Sub ResizeGripFollowsTheMouse()
+        DrawShape("ButtonRectangle", 30, 30, 90, 90)
+        ClickAt(30, 60)
+        Dim grip As Panel = frmImage.PanelResize
+        Cursor.Position = New Point(500, 500)
+        Raise("OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0), grip)
+        ' The next move of the mouse arrives while the first one still resizes (its repaint).
+        Dim nested As Boolean = False
+        Dim nextMove As PaintEventHandler = Sub(s, e)
+                                                If nested Then Return
+                                                nested = True
+                                                Cursor.Position = New Point(520, 500)
+                                                Raise("OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 25, 5, 0), grip)
+                                            End Sub
+        AddHandler pb.Paint, nextMove
+        Cursor.Position = New Point(510, 500)
+        Raise("OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 15, 5, 0), grip)
+        RemoveHandler pb.Paint, nextMove
+        Assert.True(nested)
+        ' 20 screen pixels in all, 60 page pixels at ratio 3.
+        Assert.Equal(240.0!, Bounds(1).Width)
+    End Sub
+
+    <Fact>
+    Public Sub RotatableRectangleShowsTurnedOnScreenAsOnThePage()
+        DrawShape("ButtonRotatable", 30, 30, 90, 50)
+        ClickAt(60, 30)
+        frmresize.ButtonFill.PerformClick()
+        Answering(Typing("90"), AddressOf frmresize.ButtonRotatePlus.PerformClick, "FormRotation")
+        Assert.Equal(90.0!, mArray(1, 2))
+        ' Turned about its top-left corner: 20 wide and 60 high on screen.
+        Using shot As New Bitmap(pb.Width, pb.Height), g As Graphics = Graphics.FromImage(shot)
+            g.Clear(Color.White)
+            Raise("OnPaint", New PaintEventArgs(g, pb.ClientRectangle))
+            Assert.Equal(Color.Black.ToArgb, shot.GetPixel(40, 80).ToArgb)
+            Assert.Equal(Color.White.ToArgb, shot.GetPixel(80, 40).ToArgb)
+        End Using
+        bmp3 = New Bitmap(bmp)
+        gt = Graphics.FromImage(bmp3)
+        frmImage.savemarkup()
+        Assert.Equal(Color.Black.ToArgb, bmp3.GetPixel(120, 240).ToArgb)
+        Assert.Equal(Color.White.ToArgb, bmp3.GetPixel(240, 120).ToArgb)
     End Sub
 
     <Fact>
