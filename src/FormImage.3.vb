@@ -570,9 +570,9 @@ Partial Public Class FormImage
         End Try
     End Sub
 
-    Private Sub ButtonMenuFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMenuFile.Click
-        ' The File menu does not open while the confirmation window is visible; that window is
-        ' brought forward instead.
+    Private Sub ButtonMenuFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMenuFile.Click, ButtonMenuDraw.Click
+        ' The File (or Draw) menu does not open while the confirmation window is visible; that
+        ' window is brought forward instead.
         If frmConfirmation.Visible Then
             Beep()
             frmConfirmation.Focus()
@@ -583,7 +583,8 @@ Partial Public Class FormImage
             ButtonMenuHelp.Refresh()
             ButtonMenuSetup.Refresh()
             ButtonMenuFile.Refresh()
-            ContextMenuStripFile.Show(Me.Left + ButtonMenuFile.Left + 8, _
+            Dim menu As ContextMenuStrip = If(sender Is ButtonMenuDraw, ContextMenuStripDraw, ContextMenuStripFile)
+            menu.Show(Me.Left + CType(sender, Button).Left + 8, _
                 Me.Top + PanelMenu.Height + 30)
             PanelMenu.Focus()
         End If
@@ -617,23 +618,6 @@ Partial Public Class FormImage
         Catch ex As Exception
 
         End Try
-    End Sub
-
-    Private Sub ButtonMenuDraw_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMenuDraw.Click
-        ' As the File menu: not while the confirmation window is visible.
-        If frmConfirmation.Visible Then
-            Beep()
-            frmConfirmation.Focus()
-        Else
-            bdr1 = False
-            ButtonMenuDraw.Refresh()
-            ButtonMenuHelp.Refresh()
-            ButtonMenuSetup.Refresh()
-            ButtonMenuFile.Refresh()
-            ContextMenuStripDraw.Show(Me.Left + ButtonMenuDraw.Left + 8, _
-                Me.Top + PanelMenu.Height + 30)
-            PanelMenu.Focus()
-        End If
     End Sub
 
     ' The Draw, Help and Setup buttons show the hover border as ButtonMenuFile does.
