@@ -150,7 +150,12 @@ Public Class MarkupTests
 
     <Fact>
     Public Sub ImageFileIsPlacedByAClick()
-        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "markuptest.png")
+        ' In a new folder of its own, where the dialog opens: Mono's file dialog can hang in a folder
+        ' that no longer exists (it falls back to the desktop) or that holds many images.
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "markup-" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(dir)
+        frmImage.OpenFileDialog1.InitialDirectory = dir
+        Dim file As String = IO.Path.Combine(dir, "markuptest.png")
         Using b As New Bitmap(90, 60)
             b.Save(file, Imaging.ImageFormat.Png)
         End Using
