@@ -150,12 +150,12 @@ Public Class MarkupTests
 
     <Fact>
     Public Sub ImageFileIsPlacedByAClick()
-        ' In a new folder of its own, where the dialog opens: Mono's file dialog can hang in a folder
-        ' that no longer exists (it falls back to the desktop) or that holds many images.
+        ' The image lies in a subfolder of the new folder where the dialog opens: Mono's file dialog
+        ' hangs when it closes while it still makes thumbnails of the images in its folder.
         Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "markup-" & Guid.NewGuid.ToString("N"))
-        IO.Directory.CreateDirectory(dir)
+        IO.Directory.CreateDirectory(IO.Path.Combine(dir, "files"))
         frmImage.OpenFileDialog1.InitialDirectory = dir
-        Dim file As String = IO.Path.Combine(dir, "markuptest.png")
+        Dim file As String = IO.Path.Combine(dir, "files", "markuptest.png")
         Using b As New Bitmap(90, 60)
             b.Save(file, Imaging.ImageFormat.Png)
         End Using
