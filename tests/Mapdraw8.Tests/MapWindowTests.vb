@@ -49,17 +49,6 @@ Public Class MapWindowTests
         End While
     End Sub
 
-    ''' <summary>
-    ''' A file name in a subfolder of a new folder, where the dialogs open: Mono's file dialog hangs
-    ''' when it closes while it still makes thumbnails of the images in its folder.
-    ''' </summary>
-    Private Function TempFile(ext As String) As String
-        Dim dir As String = Path.Combine(Path.GetTempPath(), "mapwin-" & Guid.NewGuid.ToString("N"))
-        Directory.CreateDirectory(Path.Combine(dir, "files"))
-        initdirimage = dir : initdirdata = dir : defaultfilenameimage = ""
-        Return Path.Combine(dir, "files", "map" & ext)
-    End Function
-
     ' ---- One test a job ------------------------------------------------------------------
 
     <Fact>

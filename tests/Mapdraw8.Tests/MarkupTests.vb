@@ -150,12 +150,9 @@ Public Class MarkupTests
 
     <Fact>
     Public Sub ImageFileIsPlacedByAClick()
-        ' The image lies in a subfolder of the new folder where the dialog opens: Mono's file dialog
-        ' hangs when it closes while it still makes thumbnails of the images in its folder.
-        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "markup-" & Guid.NewGuid.ToString("N"))
-        IO.Directory.CreateDirectory(IO.Path.Combine(dir, "files"))
-        frmImage.OpenFileDialog1.InitialDirectory = dir
-        Dim file As String = IO.Path.Combine(dir, "files", "markuptest.png")
+        ' The image dialog opens where the program's other dialogs open (see TempFile).
+        Dim file As String = TempFile(".png")
+        frmImage.OpenFileDialog1.InitialDirectory = initdirimage
         Using b As New Bitmap(90, 60)
             b.Save(file, Imaging.ImageFormat.Png)
         End Using

@@ -140,6 +140,18 @@ Public Module TestSetup
                End Sub
     End Function
 
+    ''' <summary>
+    ''' A file name in a subfolder of a new folder, where the program's dialogs open (initdirimage,
+    ''' initdirdata): Mono's file dialog hangs when it closes while it still makes thumbnails of the
+    ''' images in its folder.
+    ''' </summary>
+    Public Function TempFile(ext As String) As String
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "mapwin-" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(IO.Path.Combine(dir, "files"))
+        initdirimage = dir : initdirdata = dir : defaultfilenameimage = ""
+        Return IO.Path.Combine(dir, "files", "map" & ext)
+    End Function
+
     Public Function AllControls(parent As Control) As IEnumerable(Of Control)
         Dim found As New List(Of Control)
         For Each ctl As Control In parent.Controls
