@@ -98,6 +98,7 @@ Partial Public Class Form1
         fs.Top = Me.Top + PanelMenu.Height + 30
         ' Modal, so focus only returns to the panel after the setup form closes.
         fs.ShowDialog()
+        fs.Dispose()
         PanelMenu.Focus()
 
     End Sub

@@ -456,7 +456,7 @@ Partial Public Class Form1
             Exit Sub
         End If
         ' A row can only be inserted inside or just after the filled records, never below them.
-        If toprecord < r Then Exit Sub
+        If toprecord < r + VScrollBar1.Value Then Exit Sub
         Try
             If r >= 0 Then
                 For j = 0 To nr_columns

@@ -399,11 +399,11 @@ Partial Public Class Form1
                 Exit Function
             End If
 
-            Array.Clear(temp, 0, 999)
-            Array.Clear(points, 0, 999)
-            Array.Clear(arr_sections, 0, 999)
-            Array.Clear(curves, 0, 999)
-            Array.Clear(temp, 0, 999)
+            Array.Clear(temp, 0, temp.Length)
+            Array.Clear(points, 0, points.Length)
+            Array.Clear(arr_sections, 0, arr_sections.Length)
+            Array.Clear(curves, 0, curves.Length)
+            Array.Clear(temp, 0, temp.Length)
             Array.Clear(pens_color, 0, 999)
             Array.Clear(dashstyle, 0, 999)
 
@@ -474,7 +474,7 @@ Partial Public Class Form1
                             ElseIf directionchange = "+" Then
                                 azimuth1 = azimuth1 + additional
                             ElseIf directionchange = "-" Then
-                                azimuth1 = azimuth1 - additional
+                                azimuth1 = additional - azimuth1
                             Else
                                 azimuth1 = azimuth1 + 0
                             End If

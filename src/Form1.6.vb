@@ -16,7 +16,6 @@ Partial Public Class Form1
         Dim drFont As Font = New Font(DefaultFontname, 9)
         Dim tempgraphics As Graphics
         tempgraphics = Graphics.FromImage(bmp)
-        tempgraphics = Graphics.FromImage(bmp)
 
         totallines = nr_paths + 1
         k = 0
@@ -498,13 +497,13 @@ Partial Public Class Form1
             LabelError.Text = ""
             TextBoxRotation.Text = 0
             LabelRecordNr.Text = "Map data"
-            ' Array.Clear counts elements across all dimensions in row-major order, so 999 is an
-            ' element count, not a row count.
-            Array.Clear(arr, 0, 999)
-            Array.Clear(arr_sections, 0, 999)
-            Array.Clear(curves, 0, 999)
-            Array.Clear(points, 0, 999)
-            Array.Clear(temp, 0, 999)
+            ' Array.Clear counts elements across all dimensions, so each array's Length clears all
+            ' its rows.
+            Array.Clear(arr, 0, arr.Length)
+            Array.Clear(arr_sections, 0, arr_sections.Length)
+            Array.Clear(curves, 0, curves.Length)
+            Array.Clear(points, 0, points.Length)
+            Array.Clear(temp, 0, temp.Length)
             VScrollBar1.Value = 0
             For col = 0 To nr_columns
                 For row = 0 To 9

@@ -15,10 +15,10 @@ Partial Public Class Form1
             Do While fr.Peek <> -1
                 ' A Dim without an initializer inside a loop keeps its value from one pass to the
                 ' next. Once a "~" line is seen, every later line is therefore treated as
-                ' description text.
+                ' description text. A "*" line ends the data.
                 Dim desc As Boolean
                 r = fr.ReadLine
-                If r.StartsWith("*") Then Exit Sub
+                If r.StartsWith("*") Then Exit Do
                 If r.StartsWith("~") Then
                     desc = True
                     r = r.Substring(1)
@@ -45,8 +45,8 @@ Partial Public Class Form1
                             arr(c, h) = a(h)
                         End If
                     Next h
+                    c += 1
                 End If
-                c += 1
             Loop
             fr.Close()
             toprecord = c - 1

@@ -283,9 +283,9 @@ Partial Public Class Form1
                     If ydiff > 0 Then
 
                         azimuths = azimuths - 90
-                    ElseIf ydiff < 0 Then
+                    Else
                         ' Example: from (0,0) to (3,4) gives Acos(-0.6) = 126.87, then 360 -
-                        ' (126.87 + 90) = 143.13.
+                        ' (126.87 + 90) = 143.13. A level line gives 90 east and 270 west.
                         azimuths = 360 - (azimuths + 90)
                     End If
                     If azimuths < 0 Then azimuths = azimuths + 360

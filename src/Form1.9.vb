@@ -185,7 +185,7 @@ Partial Public Class Form1
             Dim Angle As Double = Alpha * 180 / Math.PI
             If y > 0 Then Angle -= 90
             If y < 0 Then Angle = 360 - (Angle + 90)
-            Angle -= 90
+            If y = 0 Then Angle -= 90
             If Angle < 0 Then Angle += 360
             If Angle >= 360 Then Angle -= 360
             Return Angle
@@ -376,7 +376,7 @@ Partial Public Class Form1
                     Exit Sub
                 Else
                     If absdistance = radius * Math.PI Then
-                        arclength = CSng(absdistance / Math.PI)
+                        arclength = CSng(2 * absdistance / Math.PI)
                     Else
 
                         Dim circumference, degInner As Single
@@ -566,6 +566,7 @@ Partial Public Class Form1
                 ' ok
             Else
                 MessageBox.Show("Only original images created with Mapdraw can be opened.", "Open image file", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                b.Dispose()
                 Exit Sub
             End If
 

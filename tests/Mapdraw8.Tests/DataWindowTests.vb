@@ -49,6 +49,10 @@ Public Class DataWindowTests
         Answering(Click("Yes"), Sub() main.ButtonClearAll.PerformClick())
         Assert.Equal(-1, toprecord)
         Assert.Equal("", Cell(main, 0, 0).Text)
+        ' A table of a hundred rows is cleared to its last row.
+        FillRows(main, Enumerable.Repeat("E,,,,,10", 100).ToArray())
+        Answering(Click("Yes"), Sub() main.ButtonClearAll.PerformClick())
+        Assert.Equal("", arr(99, 0) & "")
     End Sub
 
     <Fact>

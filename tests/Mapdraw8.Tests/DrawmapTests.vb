@@ -56,6 +56,18 @@ Public Class DrawmapTests
         Assert.Equal("100.000", res(0))
         Assert.Equal("South", res(1).Trim)
         main.Hide()
+        ' A minus row with no angle goes on in the direction of the line before it.
+        main = OpenWithCourses("S,,,,,100", "-,,,,,100")
+        main.drawmap_prepare(False, True, False)
+        Assert.Equal(200, points(1, 2).Y, 3)
+        ' In azimuth mode a line due east reads 90 degrees.
+        main.CheckBoxAzimuth.Checked = True
+        Try
+            Assert.Equal("90" & Chr(176) & "  0'", main.CalcCoordinates(New PointF(0, 0), New PointF(100, 0))(1).Trim)
+        Finally
+            main.CheckBoxAzimuth.Checked = False
+            main.Hide()
+        End Try
     End Sub
 
     <Fact>
