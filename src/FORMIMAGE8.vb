@@ -8,8 +8,8 @@ Partial Public Class FormImage
 
     ''' <summary>
     ''' This draws every markup whose mvalidate flag is True onto gt, in index order 1 to mCount, so
-    ''' later markups paint over earlier ones. Any exception not caught inside a branch stops the
-    ''' loop. Markups already drawn remain, later ones are skipped, and the method beeps.
+    ''' later markups paint over earlier ones. A markup that throws is left out with a beep; the
+    ''' later ones are still drawn.
     ''' </summary>
     Sub savemarkup()
 
@@ -18,6 +18,7 @@ Partial Public Class FormImage
         Try
 
             For t = 1 To mCount
+                Try
                 If mvalidate(t) = True Then
 
                     ' Dash style and transform are reset per markup because earlier markups change
@@ -39,7 +40,7 @@ Partial Public Class FormImage
                         r1 = mPaths(t).GetBounds
                         ' The area under the path's bounding box is copied onto a white 32-bit
                         ' bitmap. A box narrower or shorter than one pixel after rounding makes
-                        ' the Bitmap constructor throw, which ends the whole save.
+                        ' the Bitmap constructor throw, which leaves this markup out.
                         Dim bmptemp As New Bitmap(r1.Width, r1.Height, Imaging.PixelFormat.Format32bppArgb)
 
                         Dim gbmp As Graphics
@@ -256,8 +257,9 @@ Partial Public Class FormImage
                                 If mArray(t, 6) > 2 Then
 
                                     ' Clipping to the path keeps the full-bitmap hatch lines
-                                    ' inside the shape. Hatch spacing is 8 × ratiox for the grid
-                                    ' and 5 × ratiox for the single-direction patterns.
+                                    ' inside the shape, until the clip is reset after them. Hatch
+                                    ' spacing is 8 × ratiox for the grid and 5 × ratiox for the
+                                    ' single-direction patterns.
                                     gt.SetClip(mPaths(t))
                                     Dim p As Pen
                                     If mArray(t, 4) > 0 Then
@@ -289,6 +291,8 @@ Partial Public Class FormImage
                                                 gt.DrawLine(p, New Drawing.Point(0, xk), New Drawing.Point(xk, 0))
                                             Next
                                     End Select
+                                    gt.ResetClip()
+                                    p.Dispose()
 
 
                                     If mArray(t, 4) > 0 Then
@@ -430,6 +434,8 @@ Partial Public Class FormImage
                                             gt.DrawLine(p, New Drawing.Point(0, xk), New Drawing.Point(xk, 0))
                                         Next
                                 End Select
+                                gt.ResetClip()
+                                p.Dispose()
 
                                 Paint_Pen2.Width = 1 * ratiox
                                 If mArray(t, 4) > 0 Then
@@ -540,7 +546,7 @@ Partial Public Class FormImage
                             ' This is the circle radius from half-chord and bulge, (c/2)² + h²
                             ' over 2h. With chord 100 and bulge 10 at ratiox 1, it gives (2500 +
                             ' 100) / 20 = 130.
-                            len = (lenx / 2 * (lenx / 2) + (rad * mArray(t, 13))) / (rad * 2)
+                            len = (lenx / 2 * (lenx / 2) + (rad * rad)) / (rad * 2)
 
                             Dim lend As Single = len * 2
                             ' This is the swept angle, twice acos((R - h) / R). For R = 130 and h
@@ -561,6 +567,7 @@ Partial Public Class FormImage
 
                             gt.TranslateTransform(xd1, yd1)
                             gt.DrawPath(Paint_Pen2, gptemp)
+                            gptemp.Dispose()
                         Else
                             If mColors(t) = Color.FromArgb(255, 245, 245, 245) Then
                                 Paint_Pen2.Color = Color.White
@@ -671,6 +678,7 @@ Partial Public Class FormImage
                             gt.DrawString(mText(t), f, Paint_brush, rb.X, rb.Y)
 
                         End If
+                        f.Dispose()
 
                     ElseIf mOptions(t) = "image" Or mOptions(t) = "barcode" Or mOptions(t) = "curved text" Then
                         Dim rb As RectangleF
@@ -728,9 +736,11 @@ Partial Public Class FormImage
                 ' The transform is reset after every index, including invalid ones, so no rotation
                 ' or translation carries into the next markup.
                 gt.ResetTransform()
+                Catch ex As Exception
+                    Beep()
+                End Try
 
             Next
-            ' The panel is hidden only when every markup was drawn without an uncaught exception.
             PanelResize.Visible = False
         Catch ex As Exception
             Beep()

@@ -112,10 +112,6 @@ Public Class FormAdjustment
         Try
             Dim p(mPaths(currentitem).PointCount - 1) As PointF
             p = DirectCast(mPaths(currentitem).PathPoints.Clone, PointF())
-            mPaths(currentitem).Dispose()
-            ' The path is rebuilt from its points as connected lines. The old path is disposed
-            ' first, since it is replaced.
-            mPaths(currentitem) = New Drawing2D.GraphicsPath
             ratiox = bmp.Width / frmImage.PictureBox1.Image.Width
             ratioy = bmp.Height / frmImage.PictureBox1.Image.Height
             Select Case v
@@ -134,6 +130,10 @@ Public Class FormAdjustment
                     p(selectedpathpoint).Y = p(selectedpathpoint).Y + stps * ratioy
                     controlpaintrect.Y = controlpaintrect.Y + stps
             End Select
+            ' The path is rebuilt from its points as connected lines once the point has moved. The
+            ' old path is disposed first, since it is replaced.
+            mPaths(currentitem).Dispose()
+            mPaths(currentitem) = New Drawing2D.GraphicsPath
             mPaths(currentitem).AddLines(p)
             ' The rebuilt path starts open, so it is closed again when column 15 is 1.
             If mArray(currentitem, 15) = 1 Then mPaths(currentitem).CloseFigure()

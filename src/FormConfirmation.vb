@@ -78,12 +78,14 @@ Public Class FormConfirmation
         End Try
     End Sub
     ''' <summary>
-    ''' The window's close button discards the path and keeps the form alive for reuse.
+    ''' The window's close button discards the path and ends the tool, as Cancel does, and keeps the
+    ''' form alive for reuse; a close by Windows or the application goes on.
     ''' </summary>
     Private Sub FormConfirmation_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         abort()
+        ModuleMarkup.operationtype = ""
         Me.Hide()
-        e.Cancel = True
+        e.Cancel = e.CloseReason = CloseReason.UserClosing
     End Sub
     Private Sub FormConfirmation_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.BackColor = ModuleMarkup.wincolor

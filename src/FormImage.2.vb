@@ -416,10 +416,12 @@ Partial Public Class FormImage
 
     Private Sub FormImage_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-        returntodatawindow()
-        ' Cancelling the close keeps this form instance alive, so closing only ever returns to the
-        ' data entry window.
-        e.Cancel = True
+        ' Cancelling the user's close keeps this form instance alive, so closing only returns to the
+        ' data entry window; a close by Windows or the application goes on.
+        If e.CloseReason = CloseReason.UserClosing Then
+            returntodatawindow()
+            e.Cancel = True
+        End If
 
     End Sub
 
@@ -526,7 +528,7 @@ Partial Public Class FormImage
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show("Error printing the map image.  " & vbCrLf & ex.Message, "Print", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub

@@ -226,8 +226,6 @@ Partial Public Class FormImage
         Dim rubdis As Single, rubang As Single, lenx, y1 As Integer
         Dim sineval, hyplen As Single
         Try
-            gr = Graphics.FromImage(bmp)
-
             fsize = ModuleMain.DefaultFontsize / 4 * 3    '3 / 4 * DefaultFontsize
             fi2 = New System.Drawing.Font(ModuleMain.DefaultFontname, fsize, ModuleMain.DefaultFontstyle)
 
@@ -320,7 +318,7 @@ Partial Public Class FormImage
                                         ' first space at or after index 5 into two lines. If there
                                         ' is no such space, or it is still too wide after
                                         ' splitting, it is dropped.
-                                        ind = stra.IndexOf(" ", 5)
+                                        ind = stra.IndexOf(" ", Math.Min(5, stra.Length))
                                         If ind > 0 Then
                                             stra = stra.Substring(0, ind) & vbCrLf & stra.Substring(ind + 1)
                                             sizeg = gr.MeasureString(stra, fi3)
@@ -433,7 +431,8 @@ Partial Public Class FormImage
     End Sub
     Public Sub savereferencelist() Handles SaveCourseLabelListToolStripMenuItem.Click
         ' SaveFileDialog1 is shared with savefile, which sets OverwritePrompt and CheckFileExists
-        ' to False. Those settings stay in effect here.
+        ' to False; the overwrite prompt is turned on again here.
+        SaveFileDialog1.OverwritePrompt = True
         SaveFileDialog1.Filter = "Text File (*.txt)|*.txt|All Files (*.*)|*.*"
         SaveFileDialog1.FilterIndex = 1
         SaveFileDialog1.AddExtension = True

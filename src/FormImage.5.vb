@@ -14,10 +14,11 @@ Partial Public Class FormImage
         Catch ex As Exception
         End Try
         Dim i As Integer
-        ' One exception anywhere in the loop stops the remaining items and the red frame. It also
-        ' beeps.
+        ' An item that throws is left out with a beep; the other items and the red frame still
+        ' draw.
         Try
             For i = 1 To mCount
+                Try
                 ' Skipped items also keep whatever region they had from an earlier paint.
                 If mvalidate(i) = True Then 'in case of upgrade versions
                     ' Paint_Pen2 is shared by every item, so its width, colour, caps and dash
@@ -46,8 +47,8 @@ Partial Public Class FormImage
                         Paint_brush.Color = Color.FromArgb(128, mColors(i))
                         Dim rect As RectangleF = mPaths(i).GetBounds
                         ' The copy covers only the path's bounding box. A width or height that
-                        ' rounds to 0 makes the Bitmap constructor throw, which ends the whole
-                        ' paint.
+                        ' rounds to 0 makes the Bitmap constructor throw, which leaves this item
+                        ' out.
                         Dim bitmap As Bitmap = New Bitmap(CInt(rect.Width), CInt(rect.Height), PixelFormat.Format32bppArgb)
                         Dim g As Graphics = Graphics.FromImage(bitmap)
                         g.Clear(Color.White)
@@ -180,6 +181,7 @@ ezit:
                                 hatchBrush = New Drawing2D.HatchBrush(hatchStyle, mColors(i), Color.White)
                             End If
                             e.Graphics.FillPath(hatchBrush, mPaths(i))
+                            hatchBrush.Dispose()
                             If mArray(i, 4) > 0 Then
                                 Paint_Pen2.Color = Color.FromArgb(mArray(i, 4), mColors(i)) 'handle transparency
                             Else
@@ -327,6 +329,7 @@ ezit:
                                 hatchBrush = New Drawing2D.HatchBrush(hatchStyle, mColors(i), Color.White)
                             End If
                             e.Graphics.FillPath(hatchBrush, mPaths(i))
+                            hatchBrush.Dispose()
                             If mArray(i, 4) > 0 Then
                                 Paint_Pen2.Color = Color.FromArgb(mArray(i, 4), mColors(i)) 'handle transparency
                             Else
@@ -446,7 +449,7 @@ ezit:
                                 sweepangle = 360 - sweepangle
                             End If
                             'the radius of the circle needs to be a formula 
-                            Dim smallrad As Integer = CInt(((length / 2) * (length / 2) + radius * mArray(i, 13)) / (radius * 2))
+                            Dim smallrad As Integer = CInt(((length / 2) * (length / 2) + radius * radius) / (radius * 2))
                             size = smallrad * 2
                             Dim sweep As Integer = CInt(Math.Acos((smallrad - radius) / smallrad) * 180 / Math.PI * 2)
                             ' Centres the arc's sweep on the chord direction turned by 270
@@ -551,6 +554,7 @@ ezit:
                                 hatchBrush = New Drawing2D.HatchBrush(hatchStyle, mColors(i), Color.White)
                             End If
                             e.Graphics.FillPath(hatchBrush, mPaths(i))
+                            hatchBrush.Dispose()
                             If mArray(i, 4) > 0 Then
                                 Paint_Pen2.Color = Color.FromArgb(mArray(i, 4), mColors(i)) 'handle transparency
                             Else
@@ -772,11 +776,13 @@ ezit:
                         e.Graphics.ResetTransform()
                     End If
                 End If
+                Catch ex As Exception
+                    Beep()
+                End Try
 
                 Try
-                    ' The flag is cleared on the first pass through the loop. The hint therefore
-                    ' appears only when the last item is also the first, so mCount = 1, and that
-                    ' item is unrotated. It is painted in screen pixels over the item.
+                    ' On the pass over the last item the hint is shown, if that item is
+                    ' unrotated, and the flag is cleared. It is painted in screen pixels.
                     If showredmessage = True Then
                         If i = mCount Then
                             If mArray(i, 2) = 0 Then
@@ -790,8 +796,8 @@ ezit:
                                 e.Graphics.DrawString(r, New Font("Arial", 10, FontStyle.Bold), Brushes.White, CSng(rectButton.X + rectButton.Width / 2), CInt(rectButton.Y + 15), stringFormat)
 
                             End If
+                            showredmessage = False
                         End If
-                        showredmessage = False
                     End If
                 Catch ex As Exception
 

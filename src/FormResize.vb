@@ -119,6 +119,11 @@ Public Class FormResize
             Dim fam As String = mFonts(currentitem).Name
             Dim sz As Single = mFonts(currentitem).Size - 1
             Dim st As String = mFonts(currentitem).Style
+            ' A font needs a size above 0: at 1 point the text gets no smaller.
+            If sz <= 0 Then
+                Beep()
+                Exit Sub
+            End If
 
             mFonts(currentitem) = New Font(fam, sz, CType(st, FontStyle), GraphicsUnit.Point)
             frmImage.PictureBox1.Refresh()
@@ -130,6 +135,8 @@ Public Class FormResize
             rct.Width = rct.Width - stp * bmp.HorizontalResolution / 100
 
             rct.Height = rct.Width * (imagesize.Height / imagesize.Width)
+            ' The same smallest size as movemarkups keeps.
+            If rct.Height < 11 Or rct.Width < 21 Then Exit Sub
             mPaths(currentitem) = Nothing
             mPaths(currentitem) = New Drawing2D.GraphicsPath
             mPaths(currentitem).AddRectangle(rct)
@@ -424,12 +431,11 @@ Public Class FormResize
     Private Sub ButtonWhite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonWhite.Click
         Try
             op = "white"
-            ' Column 8 is the white-transparency flag. The backup is taken only when none exists,
-            ' and restoring clones it, so it can be restored again after later toggles.
+            ' Column 8 is the white-transparency flag. The backup is taken each time white is
+            ' switched on, so it holds the image as it is then (turned or flipped), and restoring
+            ' clones it.
             If mArray(currentitem, 8) = 0 Then
-                If mImagebackup(currentitem) Is Nothing Then
-                    mImagebackup(currentitem) = CType(mImage(currentitem).Clone, Bitmap)
-                End If
+                mImagebackup(currentitem) = CType(mImage(currentitem).Clone, Bitmap)
                 ' Only pixels that exactly match Color.White become transparent.
                 mImage(currentitem).MakeTransparent(Color.White)
                 mArray(currentitem, 8) = 1
@@ -1087,9 +1093,9 @@ Public Class FormResize
             ' names after this call.
             mCount_increase()
 
-            ' Copies columns 0 to 16 only. A per-item value kept in another column, or in a new
-            ' array, must be moved here too, or it stays with the emptied slot.
-            For i As Integer = 0 To 16
+            ' Copies every column. A per-item value kept in a new array must be moved here too, or
+            ' it stays with the emptied slot.
+            For i As Integer = 0 To mArray.GetUpperBound(1)
                 mArray(mCount, i) = mArray(currentitem, i)
                 mArray(currentitem, i) = Nothing
             Next

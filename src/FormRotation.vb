@@ -25,7 +25,8 @@ Public Class FormRotation
     Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
 
         Dim Scratch As String = Mapdraw8.frmRotation.TextBox1.Text
-        Scratch = Scratch.Trim()
+        ' A decimal comma, which the key filter lets through, reads as a point.
+        Scratch = Scratch.Trim().Replace(",", ".")
         ' Empty text leaves the stored angle unchanged.
         If Scratch = "" Then
             Me.Close()
@@ -33,12 +34,12 @@ Public Class FormRotation
             mArray(CurrentItem, 2) = 0
         ElseIf Val(Scratch) > 0 And Val(Scratch) < 360 Then
             mArray(CurrentItem, 2) = Val(Scratch)
-        ElseIf Val(Scratch) < 0 And Val(Scratch) >= -180 Then
-            ' Negative angles down to -180 become their clockwise equivalent, so -90 is stored as
+        ElseIf Val(Scratch) < 0 And Val(Scratch) > -360 Then
+            ' Negative angles above -360 become their clockwise equivalent, so -90 is stored as
             ' 270.
             mArray(CurrentItem, 2) = 360 + Val(Scratch)
         Else
-            ' Anything below -180 or at 360 and above resets the angle to 0.
+            ' Anything at -360 and below or above 360 resets the angle to 0.
             mArray(CurrentItem, 2) = 0
         End If
 

@@ -11,13 +11,13 @@ Public Class MapWindowTests
     ' ---- Helpers -------------------------------------------------------------------------
 
     ''' <summary>
-    ''' Opens the map window as a user does: a 100 x 100 square (north, east, south, west) typed,
-    ''' refreshed and finalized.
+    ''' Opens the map window as a user does: these courses, or a 100 x 100 square (north, east,
+    ''' south, west), typed, refreshed and finalized.
     ''' </summary>
-    Private Function OpenMapWindow() As Form1
+    Private Function OpenMapWindow(ParamArray rows() As String) As Form1
         Dim main As Form1 = OpenMainWindow()
         If frmImage IsNot Nothing Then frmImage.Hide()
-        FillRows(main, "N,0,,,E,100", "N,90,,,E,100", "S,0,,,W,100", "S,90,,,W,100")
+        FillRows(main, If(rows.Length > 0, rows, {"N,0,,,E,100", "N,90,,,E,100", "S,0,,,W,100", "S,90,,,W,100"}))
         main.ButtonRedraw.PerformClick()
         main.ButtonRealize.PerformClick()
         Application.DoEvents()
@@ -180,6 +180,22 @@ Public Class MapWindowTests
         Assert.Equal("", paths_text(1))
         Assert.Equal("#2. N 90° E 100'", frmImage.ListBox1.Items(1))
         Assert.Equal("Ridge", paths_text(0))
+        main.Hide()
+        ' A label under five characters that is too wide for its short course is left off, with
+        ' no error.
+        main = OpenMapWindow("N,0,,,E,100", "N,90,,,E,100", "S,0,,,W,100", "S,90,,,W,99.8", "S,90,,,W,0.2")
+        frmImage.ListBox1.SelectedIndex = 4
+        Assert.DoesNotContain("Error57", Answering(Sub(f)
+                                                       Dim d = TryCast(f, FormSections)
+                                                       If d Is Nothing Then
+                                                           Click("OK")(f)
+                                                       Else
+                                                           ' Pressed after this answer, so a message it shows is answered too.
+                                                           d.TextBox1.Text = "A"
+                                                           d.BeginInvoke(New Action(AddressOf d.OK.PerformClick))
+                                                       End If
+                                                   End Sub, AddressOf frmImage.ButtonOptions.PerformClick))
+        Assert.Equal("A", paths_text(4))
         main.Hide()
     End Sub
 

@@ -93,6 +93,19 @@ Public Class MarkupTests
         ClickAt(35, 21)
         Assert.Equal(1, currentitem)
         Assert.True(frmresize.Visible)
+        ' Bent the other way, the arc still joins both ends of the line, on the page and on screen.
+        For i As Integer = 1 To 4
+            frmresize.ButtonBendMinus.PerformClick()
+        Next
+        bmp3 = New Bitmap(bmp)
+        gt = Graphics.FromImage(bmp3)
+        frmImage.savemarkup()
+        Assert.True(bmp3.GetPixel(31, 60).R < 128 And bmp3.GetPixel(179, 60).R < 128)
+        Using shot As New Bitmap(pb.Width, pb.Height), g As Graphics = Graphics.FromImage(shot)
+            g.Clear(Color.White)
+            Raise("OnPaint", New PaintEventArgs(g, pb.ClientRectangle))
+            Assert.True(shot.GetPixel(10, 20).R < 128 And shot.GetPixel(60, 20).R < 128)
+        End Using
     End Sub
 
     <Fact>
@@ -130,6 +143,11 @@ Public Class MarkupTests
         Assert.Equal("Lot 8", mText(1))
         Assert.Equal(150.0!, Bounds(1).X)
         Assert.Equal(New RectangleF(300, 300, 180, 180), Bounds(2))
+        ' Height minus makes the text smaller down to the smallest font, and no further.
+        For i As Integer = 1 To 40
+            frmresize.Button6.PerformClick()
+        Next
+        Assert.True(mFonts(1).Size > 0)
     End Sub
 
     <Fact>
@@ -166,6 +184,14 @@ Public Class MarkupTests
         ClickAt(100, 100)
         Assert.Equal("image", mOptions(1))
         Assert.Equal(New RectangleF(300, 300, 90, 60), Bounds(1))
+        ' White background off again after a rotation keeps the turned image.
+        ClickAt(110, 110)
+        frmresize.ButtonWhite.PerformClick()
+        frmresize.ButtonWhite.PerformClick()
+        frmresize.ButtonRotate_Dash.PerformClick()
+        frmresize.ButtonWhite.PerformClick()
+        frmresize.ButtonWhite.PerformClick()
+        Assert.Equal(New Size(60, 90), mImage(1).Size)
     End Sub
 
     <Fact>
@@ -246,6 +272,16 @@ Public Class MarkupTests
         Assert.True(mPaths(1).PathPoints(3).Y < pointer.Y)
         Assert.Equal(8, mPaths(1).PointCount)
         Assert.Equal(CByte(&H80), CByte(mPaths(1).PathTypes(7) And &H80))
+        ' A line adjusted next, with fewer points than the point the bubble left selected, keeps them.
+        frmImage.LineToolStripMenuItem.PerformClick()
+        ClickAt(10, 200)
+        ClickAt(60, 200)
+        frmConfirmation.ButtonConfirmOK.PerformClick()
+        ClickAt(35, 200)
+        frmresize.ButtonAdjustments.PerformClick()
+        GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frmAdj, New Object() {EventArgs.Empty})
+        frmAdj.Button12x.PerformClick()
+        Assert.Equal(2, mPaths(2).PointCount)
     End Sub
 
     <Fact>
@@ -279,6 +315,9 @@ Public Class MarkupTests
         frmresize.ButtonFill.PerformClick()
         Answering(Typing("90"), AddressOf frmresize.ButtonRotatePlus.PerformClick, "FormRotation")
         Assert.Equal(90.0!, mArray(1, 2))
+        ' A counterclockwise angle is kept as its clockwise equal.
+        Answering(Typing("-270"), AddressOf frmresize.ButtonRotatePlus.PerformClick, "FormRotation")
+        Assert.Equal(90.0!, mArray(1, 2))
         ' Turned about its top-left corner: 20 wide and 60 high on screen.
         Using shot As New Bitmap(pb.Width, pb.Height), g As Graphics = Graphics.FromImage(shot)
             g.Clear(Color.White)
@@ -303,6 +342,30 @@ Public Class MarkupTests
         frmImage.savemarkup()
         Assert.Equal(Color.Black.ToArgb, bmp3.GetPixel(180, 180).ToArgb)
         Assert.Equal(Color.White.ToArgb, bmp3.GetPixel(400, 400).ToArgb)
+        ' A hatched shape, and a hatched path, cut nothing drawn after them.
+        frmresize.ButtonFill.PerformClick()
+        frmresize.ButtonFill.PerformClick()
+        DrawShape("ButtonRectangle", 100, 30, 160, 90)
+        ClickAt(100, 60)
+        frmresize.ButtonFill.PerformClick()
+        frmImage.PathToolStripMenuItem.PerformClick()
+        ClickAt(10, 150)
+        ClickAt(50, 150)
+        ClickAt(50, 190)
+        frmConfirmation.ButtonConfirmClose.PerformClick()
+        ClickAt(30, 150)
+        For i As Integer = 1 To 3
+            frmresize.ButtonFill.PerformClick()
+        Next
+        DrawShape("ButtonRectangle", 100, 150, 160, 210)
+        ClickAt(100, 180)
+        frmresize.ButtonFill.PerformClick()
+        Assert.Equal({3.0!, 1.0!, 3.0!, 1.0!}, {mArray(1, 6), mArray(2, 6), mArray(3, 6), mArray(4, 6)})
+        bmp3 = New Bitmap(bmp)
+        gt = Graphics.FromImage(bmp3)
+        frmImage.savemarkup()
+        Assert.Equal(Color.Black.ToArgb, bmp3.GetPixel(390, 180).ToArgb)
+        Assert.Equal(Color.Black.ToArgb, bmp3.GetPixel(390, 540).ToArgb)
     End Sub
 
     <Fact>

@@ -142,13 +142,13 @@ Public Module TestSetup
 
     ''' <summary>
     ''' A file name in a subfolder of a new folder, where the program's dialogs open (initdirimage,
-    ''' initdirdata): Mono's file dialog hangs when it closes while it still makes thumbnails of the
-    ''' images in its folder.
+    ''' initdirdata, and no default file name elsewhere): Mono's file dialog hangs when it closes
+    ''' while it still makes thumbnails of the images in its folder.
     ''' </summary>
     Public Function TempFile(ext As String) As String
         Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "mapwin-" & Guid.NewGuid.ToString("N"))
         IO.Directory.CreateDirectory(IO.Path.Combine(dir, "files"))
-        initdirimage = dir : initdirdata = dir : defaultfilenameimage = ""
+        initdirimage = dir : initdirdata = dir : defaultfilenameimage = "" : defaultfilenamedata = ""
         Return IO.Path.Combine(dir, "files", "map" & ext)
     End Function
 
