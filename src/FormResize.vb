@@ -341,9 +341,10 @@ Public Class FormResize
             frmImage.PanelResize.Visible = False
 
             If mOptions(currentitem) = "image" Or mOptions(currentitem) = "barcode" Then
-                ' RotateFlip changes the bitmap in place. The bounds then swap width and height
-                ' around the same top-left corner.
+                ' RotateFlip changes the bitmap in place, and its white backup with it. The bounds
+                ' then swap width and height around the same top-left corner.
                 mImage(currentitem).RotateFlip(RotateFlipType.Rotate90FlipNone)
+                If mImagebackup(currentitem) IsNot Nothing Then mImagebackup(currentitem).RotateFlip(RotateFlipType.Rotate90FlipNone)
                 Dim rect As RectangleF = mPaths(currentitem).GetBounds()
                 Dim x As Integer = CType(rect.Height, Integer)
                 rect.Height = rect.Width
@@ -938,6 +939,7 @@ Public Class FormResize
 
 
                 mImage(currentitem).RotateFlip(RotateFlipType.RotateNoneFlipX)
+                If mImagebackup(currentitem) IsNot Nothing Then mImagebackup(currentitem).RotateFlip(RotateFlipType.RotateNoneFlipX)
                 frmImage.PictureBox1.Refresh()
             Else
                 ' Bubble kinds 5 to 8 cycle; any other kind is left as it is.

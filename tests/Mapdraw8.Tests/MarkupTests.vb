@@ -184,7 +184,7 @@ Public Class MarkupTests
         ClickAt(100, 100)
         Assert.Equal("image", mOptions(1))
         Assert.Equal(New RectangleF(300, 300, 90, 60), Bounds(1))
-        ' White background off again after a rotation keeps the turned image.
+        ' White background off again keeps a turn made before or while it was on.
         ClickAt(110, 110)
         frmresize.ButtonWhite.PerformClick()
         frmresize.ButtonWhite.PerformClick()
@@ -192,6 +192,10 @@ Public Class MarkupTests
         frmresize.ButtonWhite.PerformClick()
         frmresize.ButtonWhite.PerformClick()
         Assert.Equal(New Size(60, 90), mImage(1).Size)
+        frmresize.ButtonWhite.PerformClick()
+        frmresize.ButtonRotate_Dash.PerformClick()
+        frmresize.ButtonWhite.PerformClick()
+        Assert.Equal(New Size(90, 60), mImage(1).Size)
     End Sub
 
     <Fact>
