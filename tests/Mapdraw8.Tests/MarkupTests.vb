@@ -64,6 +64,27 @@ Public Class MarkupTests
         Return mPaths(i).GetBounds
     End Function
 
+    ''' <summary>
+    ''' Burns the markup into a copy of the page (bmp3), as Save map image and Print do.
+    ''' </summary>
+    Private Sub Burn()
+        bmp3 = New Bitmap(bmp)
+        gt = Graphics.FromImage(bmp3)
+        frmImage.savemarkup()
+    End Sub
+
+    ''' <summary>
+    ''' The map window's picture box as its Paint draws it over a white background.
+    ''' </summary>
+    Private Function Painted() As Bitmap
+        Dim shot As New Bitmap(pb.Width, pb.Height)
+        Using g As Graphics = Graphics.FromImage(shot)
+            g.Clear(Color.White)
+            Raise("OnPaint", New PaintEventArgs(g, pb.ClientRectangle))
+        End Using
+        Return shot
+    End Function
+
     Private Sub DrawShape(ByVal kind As String, ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer)
         Answering(Sub(f) CType(f.Controls(kind), Button).PerformClick(), AddressOf frmImage.SquareToolStripMenuItem.PerformClick, "FormShapes")
         Drag(x1, y1, x2, y2)
@@ -97,13 +118,9 @@ Public Class MarkupTests
         For i As Integer = 1 To 4
             frmresize.ButtonBendMinus.PerformClick()
         Next
-        bmp3 = New Bitmap(bmp)
-        gt = Graphics.FromImage(bmp3)
-        frmImage.savemarkup()
+        Burn()
         Assert.True(bmp3.GetPixel(31, 60).R < 128 And bmp3.GetPixel(179, 60).R < 128)
-        Using shot As New Bitmap(pb.Width, pb.Height), g As Graphics = Graphics.FromImage(shot)
-            g.Clear(Color.White)
-            Raise("OnPaint", New PaintEventArgs(g, pb.ClientRectangle))
+        Using shot As Bitmap = Painted()
             Assert.True(shot.GetPixel(10, 20).R < 128 And shot.GetPixel(60, 20).R < 128)
         End Using
     End Sub
@@ -210,9 +227,7 @@ Public Class MarkupTests
         Assert.Equal(Color.White, mColors(2))
         Assert.Equal(New RectangleF(150, 150, 60, 90), Bounds(2))
         ' The highlight shows yellow over the white page when it is burned in.
-        bmp3 = New Bitmap(bmp)
-        gt = Graphics.FromImage(bmp3)
-        frmImage.savemarkup()
+        Burn()
         Assert.Equal(Color.Yellow.ToArgb, bmp3.GetPixel(75, 45).ToArgb)
     End Sub
 
@@ -323,15 +338,11 @@ Public Class MarkupTests
         Answering(Typing("-270"), AddressOf frmresize.ButtonRotatePlus.PerformClick, "FormRotation")
         Assert.Equal(90.0!, mArray(1, 2))
         ' Turned about its top-left corner: 20 wide and 60 high on screen.
-        Using shot As New Bitmap(pb.Width, pb.Height), g As Graphics = Graphics.FromImage(shot)
-            g.Clear(Color.White)
-            Raise("OnPaint", New PaintEventArgs(g, pb.ClientRectangle))
+        Using shot As Bitmap = Painted()
             Assert.Equal(Color.Black.ToArgb, shot.GetPixel(40, 80).ToArgb)
             Assert.Equal(Color.White.ToArgb, shot.GetPixel(80, 40).ToArgb)
         End Using
-        bmp3 = New Bitmap(bmp)
-        gt = Graphics.FromImage(bmp3)
-        frmImage.savemarkup()
+        Burn()
         Assert.Equal(Color.Black.ToArgb, bmp3.GetPixel(120, 240).ToArgb)
         Assert.Equal(Color.White.ToArgb, bmp3.GetPixel(240, 120).ToArgb)
     End Sub
@@ -341,9 +352,7 @@ Public Class MarkupTests
         DrawShape("ButtonRectangle", 30, 30, 90, 90)
         ClickAt(30, 60)
         frmresize.ButtonFill.PerformClick()
-        bmp3 = New Bitmap(bmp)
-        gt = Graphics.FromImage(bmp3)
-        frmImage.savemarkup()
+        Burn()
         Assert.Equal(Color.Black.ToArgb, bmp3.GetPixel(180, 180).ToArgb)
         Assert.Equal(Color.White.ToArgb, bmp3.GetPixel(400, 400).ToArgb)
         ' A hatched shape, and a hatched path, cut nothing drawn after them.
@@ -365,9 +374,7 @@ Public Class MarkupTests
         ClickAt(100, 180)
         frmresize.ButtonFill.PerformClick()
         Assert.Equal({3.0!, 1.0!, 3.0!, 1.0!}, {mArray(1, 6), mArray(2, 6), mArray(3, 6), mArray(4, 6)})
-        bmp3 = New Bitmap(bmp)
-        gt = Graphics.FromImage(bmp3)
-        frmImage.savemarkup()
+        Burn()
         Assert.Equal(Color.Black.ToArgb, bmp3.GetPixel(390, 180).ToArgb)
         Assert.Equal(Color.Black.ToArgb, bmp3.GetPixel(390, 540).ToArgb)
     End Sub
@@ -396,9 +403,7 @@ Public Class MarkupTests
         Assert.False(frmresize.Visible)
         ClickAt(30, 60)
         Assert.False(frmresize.Visible)
-        bmp3 = New Bitmap(bmp)
-        gt = Graphics.FromImage(bmp3)
-        frmImage.savemarkup()
+        Burn()
         Assert.Equal(Color.White.ToArgb, bmp3.GetPixel(180, 180).ToArgb)
     End Sub
 
