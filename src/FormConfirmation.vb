@@ -91,7 +91,7 @@ Public Class FormConfirmation
         Me.BackColor = ModuleMarkup.wincolor
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles ButtonUndo.Click
+    Private Sub ButtonUndo_Click(sender As Object, e As EventArgs) Handles ButtonUndo.Click
         Try
             Dim path As New System.Drawing.Drawing2D.GraphicsPath
             ' Copy every segment but the last: 4 points keep points 0 to 2. Fewer than 3 points

@@ -333,7 +333,7 @@ Public Class FormResize
 
     End Sub
 
-    Private Sub ButtonRotate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRotate_Dash.Click
+    Private Sub ButtonRotate_Dash_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRotate_Dash.Click
 
         Try
 
@@ -456,7 +456,7 @@ Public Class FormResize
     ''' <summary>
     ''' Makes the same call as the Delete key handler.
     ''' </summary>
-    Private Sub ButtonDelete_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDelete.Click
+    Private Sub ButtonDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDelete.Click
 
         op = ""
         deletecurrentitem(currentitem, False)
@@ -661,7 +661,7 @@ Public Class FormResize
     ''' <summary>
     ''' The wording depends on whether the width buttons are visible.
     ''' </summary>
-    Private Sub GroupBox1_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles GroupBoxResize.MouseEnter
+    Private Sub GroupBoxResize_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles GroupBoxResize.MouseEnter
         If mOptions(currentitem) = "image" Then
             help = vbCrLf
             help += "Use these options to"
@@ -711,7 +711,7 @@ Public Class FormResize
         Label1.Text = help
     End Sub
 
-    Private Sub ButtonRotate_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonRotate_Dash.MouseEnter
+    Private Sub ButtonRotate_Dash_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonRotate_Dash.MouseEnter
         If mOptions(currentitem) = "line" Or mOptions(currentitem) = "path" Or mOptions(currentitem) = "outline" Then
             help = "Select a line style:"
             help += vbCrLf
@@ -804,7 +804,7 @@ Public Class FormResize
     End Sub
 
 
-    Private Sub labelOpacity_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles LabelOpacity.MouseEnter
+    Private Sub LabelOpacity_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles LabelOpacity.MouseEnter
         help = "Change the opacity. Press "
         help += vbCrLf
         help += "Plus or Minus button. Press"
@@ -869,7 +869,7 @@ Public Class FormResize
     End Sub
 
 
-    Private Sub labelBend_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles LabelBend.MouseEnter
+    Private Sub LabelBend_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles LabelBend.MouseEnter
         help = "Bend the line."
         help += vbCrLf
         help += "Plus or Minus button. Press"

@@ -23,7 +23,7 @@ Public Class FormTextInput
         frmImage.PictureBox1.Cursor = Cursors.Default
     End Sub
 
-    Private Sub MyInputboxSmall_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormTextInput_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             If CheckBoxMultiline.Checked = True Then
                 TextBox1.Multiline = True
