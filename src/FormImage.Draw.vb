@@ -201,8 +201,8 @@ Partial Public Class FormImage
             frmcurb.CheckBoxCounterclock.Checked = CType(mArray(i, 12), Boolean)
         End If
         ' Text and pictures keep their proportions: only the height buttons size them.
-        frmresize.Button3.Visible = Not (mOptions(i) = "text" Or mOptions(i) = "image" Or mOptions(i) = "curved text")
-        frmresize.Button9.Visible = Not (mOptions(i) = "text" Or mOptions(i) = "image" Or mOptions(i) = "curved text")
+        frmresize.ButtonWidthPlus.Visible = Not (mOptions(i) = "text" Or mOptions(i) = "image" Or mOptions(i) = "curved text")
+        frmresize.ButtonWidthMinus.Visible = Not (mOptions(i) = "text" Or mOptions(i) = "image" Or mOptions(i) = "curved text")
         Dim b As RectangleF = mPaths(i).GetBounds
         ' Past the resize grip on the right side.
         Dim pt As Point = PictureBox1.PointToScreen(New Point(CInt((b.X + b.Width) / ratiox) + PanelResize.Width + 20, CInt(b.Y / ratioy)))

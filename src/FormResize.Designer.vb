@@ -37,12 +37,12 @@ Partial Class FormResize
         Me.ButtonFlip = New System.Windows.Forms.Button()
         Me.ButtonAdjustments = New System.Windows.Forms.Button()
         Me.GroupBoxResize = New System.Windows.Forms.GroupBox()
-        Me.Button6 = New System.Windows.Forms.Button()
-        Me.Button12 = New System.Windows.Forms.Button()
-        Me.Button9 = New System.Windows.Forms.Button()
-        Me.Button3 = New System.Windows.Forms.Button()
-        Me.LabelResize2 = New System.Windows.Forms.Label()
-        Me.LabelResize1 = New System.Windows.Forms.Label()
+        Me.ButtonHeightMinus = New System.Windows.Forms.Button()
+        Me.ButtonHeightPlus = New System.Windows.Forms.Button()
+        Me.ButtonWidthMinus = New System.Windows.Forms.Button()
+        Me.ButtonWidthPlus = New System.Windows.Forms.Button()
+        Me.LabelHeight = New System.Windows.Forms.Label()
+        Me.LabelWidth = New System.Windows.Forms.Label()
         Me.LabelSteps = New System.Windows.Forms.Label()
         Me.ButtonThicknessPlus = New System.Windows.Forms.Button()
         Me.ButtonThicknessMinus = New System.Windows.Forms.Button()
@@ -212,12 +212,12 @@ Partial Class FormResize
         'GroupBoxResize
         '
         Me.GroupBoxResize.BackColor = System.Drawing.SystemColors.ScrollBar
-        Me.GroupBoxResize.Controls.Add(Me.Button6)
-        Me.GroupBoxResize.Controls.Add(Me.Button12)
-        Me.GroupBoxResize.Controls.Add(Me.Button9)
-        Me.GroupBoxResize.Controls.Add(Me.Button3)
-        Me.GroupBoxResize.Controls.Add(Me.LabelResize2)
-        Me.GroupBoxResize.Controls.Add(Me.LabelResize1)
+        Me.GroupBoxResize.Controls.Add(Me.ButtonHeightMinus)
+        Me.GroupBoxResize.Controls.Add(Me.ButtonHeightPlus)
+        Me.GroupBoxResize.Controls.Add(Me.ButtonWidthMinus)
+        Me.GroupBoxResize.Controls.Add(Me.ButtonWidthPlus)
+        Me.GroupBoxResize.Controls.Add(Me.LabelHeight)
+        Me.GroupBoxResize.Controls.Add(Me.LabelWidth)
         Me.GroupBoxResize.Controls.Add(Me.LabelSteps)
         Me.GroupBoxResize.Location = New System.Drawing.Point(4, 2)
         Me.GroupBoxResize.Name = "GroupBoxResize"
@@ -226,71 +226,71 @@ Partial Class FormResize
         Me.GroupBoxResize.TabStop = False
         Me.GroupBoxResize.Text = "Resize"
         '
-        'Button6
+        'ButtonHeightMinus
         '
-        Me.Button6.BackColor = System.Drawing.SystemColors.Control
-        Me.Button6.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Button6.Image = CType(resources.GetObject("Button6.Image"), System.Drawing.Image)
-        Me.Button6.Location = New System.Drawing.Point(91, 38)
-        Me.Button6.Name = "Button6"
-        Me.Button6.Size = New System.Drawing.Size(30, 30)
-        Me.Button6.TabIndex = 90
-        Me.Button6.TabStop = False
-        Me.Button6.UseVisualStyleBackColor = False
+        Me.ButtonHeightMinus.BackColor = System.Drawing.SystemColors.Control
+        Me.ButtonHeightMinus.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ButtonHeightMinus.Image = CType(resources.GetObject("ButtonHeightMinus.Image"), System.Drawing.Image)
+        Me.ButtonHeightMinus.Location = New System.Drawing.Point(91, 38)
+        Me.ButtonHeightMinus.Name = "ButtonHeightMinus"
+        Me.ButtonHeightMinus.Size = New System.Drawing.Size(30, 30)
+        Me.ButtonHeightMinus.TabIndex = 90
+        Me.ButtonHeightMinus.TabStop = False
+        Me.ButtonHeightMinus.UseVisualStyleBackColor = False
         '
-        'Button12
+        'ButtonHeightPlus
         '
-        Me.Button12.BackColor = System.Drawing.SystemColors.Control
-        Me.Button12.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Button12.Image = CType(resources.GetObject("Button12.Image"), System.Drawing.Image)
-        Me.Button12.Location = New System.Drawing.Point(122, 38)
-        Me.Button12.Name = "Button12"
-        Me.Button12.Size = New System.Drawing.Size(30, 30)
-        Me.Button12.TabIndex = 89
-        Me.Button12.TabStop = False
-        Me.Button12.UseVisualStyleBackColor = False
+        Me.ButtonHeightPlus.BackColor = System.Drawing.SystemColors.Control
+        Me.ButtonHeightPlus.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ButtonHeightPlus.Image = CType(resources.GetObject("ButtonHeightPlus.Image"), System.Drawing.Image)
+        Me.ButtonHeightPlus.Location = New System.Drawing.Point(122, 38)
+        Me.ButtonHeightPlus.Name = "ButtonHeightPlus"
+        Me.ButtonHeightPlus.Size = New System.Drawing.Size(30, 30)
+        Me.ButtonHeightPlus.TabIndex = 89
+        Me.ButtonHeightPlus.TabStop = False
+        Me.ButtonHeightPlus.UseVisualStyleBackColor = False
         '
-        'Button9
+        'ButtonWidthMinus
         '
-        Me.Button9.BackColor = System.Drawing.SystemColors.Control
-        Me.Button9.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Button9.Image = CType(resources.GetObject("Button9.Image"), System.Drawing.Image)
-        Me.Button9.Location = New System.Drawing.Point(12, 38)
-        Me.Button9.Name = "Button9"
-        Me.Button9.Size = New System.Drawing.Size(30, 30)
-        Me.Button9.TabIndex = 88
-        Me.Button9.TabStop = False
-        Me.Button9.UseVisualStyleBackColor = False
+        Me.ButtonWidthMinus.BackColor = System.Drawing.SystemColors.Control
+        Me.ButtonWidthMinus.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ButtonWidthMinus.Image = CType(resources.GetObject("ButtonWidthMinus.Image"), System.Drawing.Image)
+        Me.ButtonWidthMinus.Location = New System.Drawing.Point(12, 38)
+        Me.ButtonWidthMinus.Name = "ButtonWidthMinus"
+        Me.ButtonWidthMinus.Size = New System.Drawing.Size(30, 30)
+        Me.ButtonWidthMinus.TabIndex = 88
+        Me.ButtonWidthMinus.TabStop = False
+        Me.ButtonWidthMinus.UseVisualStyleBackColor = False
         '
-        'Button3
+        'ButtonWidthPlus
         '
-        Me.Button3.BackColor = System.Drawing.SystemColors.Control
-        Me.Button3.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Button3.Image = CType(resources.GetObject("Button3.Image"), System.Drawing.Image)
-        Me.Button3.Location = New System.Drawing.Point(44, 38)
-        Me.Button3.Name = "Button3"
-        Me.Button3.Size = New System.Drawing.Size(30, 30)
-        Me.Button3.TabIndex = 87
-        Me.Button3.TabStop = False
-        Me.Button3.UseVisualStyleBackColor = False
+        Me.ButtonWidthPlus.BackColor = System.Drawing.SystemColors.Control
+        Me.ButtonWidthPlus.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ButtonWidthPlus.Image = CType(resources.GetObject("ButtonWidthPlus.Image"), System.Drawing.Image)
+        Me.ButtonWidthPlus.Location = New System.Drawing.Point(44, 38)
+        Me.ButtonWidthPlus.Name = "ButtonWidthPlus"
+        Me.ButtonWidthPlus.Size = New System.Drawing.Size(30, 30)
+        Me.ButtonWidthPlus.TabIndex = 87
+        Me.ButtonWidthPlus.TabStop = False
+        Me.ButtonWidthPlus.UseVisualStyleBackColor = False
         '
-        'LabelResize2
+        'LabelHeight
         '
-        Me.LabelResize2.AutoSize = True
-        Me.LabelResize2.Location = New System.Drawing.Point(90, 20)
-        Me.LabelResize2.Name = "LabelResize2"
-        Me.LabelResize2.Size = New System.Drawing.Size(38, 13)
-        Me.LabelResize2.TabIndex = 36
-        Me.LabelResize2.Text = "Height"
+        Me.LabelHeight.AutoSize = True
+        Me.LabelHeight.Location = New System.Drawing.Point(90, 20)
+        Me.LabelHeight.Name = "LabelHeight"
+        Me.LabelHeight.Size = New System.Drawing.Size(38, 13)
+        Me.LabelHeight.TabIndex = 36
+        Me.LabelHeight.Text = "Height"
         '
-        'LabelResize1
+        'LabelWidth
         '
-        Me.LabelResize1.AutoSize = True
-        Me.LabelResize1.Location = New System.Drawing.Point(12, 20)
-        Me.LabelResize1.Name = "LabelResize1"
-        Me.LabelResize1.Size = New System.Drawing.Size(35, 13)
-        Me.LabelResize1.TabIndex = 35
-        Me.LabelResize1.Text = "Width"
+        Me.LabelWidth.AutoSize = True
+        Me.LabelWidth.Location = New System.Drawing.Point(12, 20)
+        Me.LabelWidth.Name = "LabelWidth"
+        Me.LabelWidth.Size = New System.Drawing.Size(35, 13)
+        Me.LabelWidth.TabIndex = 35
+        Me.LabelWidth.Text = "Width"
         '
         'LabelSteps
         '
@@ -529,10 +529,10 @@ Partial Class FormResize
     Friend WithEvents ButtonText As System.Windows.Forms.Button
     Friend WithEvents ButtonFill As System.Windows.Forms.Button
     Friend WithEvents ButtonShape As System.Windows.Forms.Button
-    Friend WithEvents LabelResize2 As System.Windows.Forms.Label
-    Friend WithEvents Button6 As System.Windows.Forms.Button
-    Friend WithEvents Button12 As System.Windows.Forms.Button
-    Friend WithEvents Button9 As System.Windows.Forms.Button
-    Friend WithEvents Button3 As System.Windows.Forms.Button
-    Friend WithEvents LabelResize1 As System.Windows.Forms.Label
+    Friend WithEvents LabelHeight As System.Windows.Forms.Label
+    Friend WithEvents ButtonHeightMinus As System.Windows.Forms.Button
+    Friend WithEvents ButtonHeightPlus As System.Windows.Forms.Button
+    Friend WithEvents ButtonWidthMinus As System.Windows.Forms.Button
+    Friend WithEvents ButtonWidthPlus As System.Windows.Forms.Button
+    Friend WithEvents LabelWidth As System.Windows.Forms.Label
 End Class

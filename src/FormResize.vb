@@ -27,10 +27,10 @@ Public Class FormResize
     Private pn1 As Pen = New Pen(Color.FromArgb(255, 51, 153, 255), 3)
 
     ''' <summary>
-    ''' Height plus. Button12 and Button6 sit under the Height label, Button9 and Button3 under
+    ''' Height plus. The two height buttons sit under the Height label, the two width buttons under
     ''' Width; each one recomputes stp before using it.
     ''' </summary>
-    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
+    Private Sub ButtonHeightPlus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonHeightPlus.Click
 
         op = ""
 
@@ -84,7 +84,7 @@ Public Class FormResize
     ''' Width minus; outlines of kind 3 use twice the step. movemarkups refreshes the picture box
     ''' itself.
     ''' </summary>
-    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
+    Private Sub ButtonWidthMinus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonWidthMinus.Click
 
         op = ""
         If Control.ModifierKeys = Keys.Control Then
@@ -105,9 +105,9 @@ Public Class FormResize
 
 
     ''' <summary>
-    ''' Height minus. It mirrors Button12, and for text it shrinks the font by one point.
+    ''' Height minus. It mirrors ButtonHeightPlus, and for text it shrinks the font by one point.
     ''' </summary>
-    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
+    Private Sub ButtonHeightMinus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonHeightMinus.Click
 
         op = ""
         If Control.ModifierKeys = Keys.Control Then
@@ -155,7 +155,7 @@ Public Class FormResize
     ''' <summary>
     ''' Width plus; outlines of kind 3 use twice the step.
     ''' </summary>
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+    Private Sub ButtonWidthPlus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonWidthPlus.Click
 
         op = ""
         If Control.ModifierKeys = Keys.Control Then
@@ -671,7 +671,7 @@ Public Class FormResize
             help = "Use these options to "
             help += vbCrLf
             help += "resize the object"
-            If Button9.Visible Then
+            If ButtonWidthMinus.Visible Then
                 help += vbCrLf
                 help += "horizontally or vertically."
             Else

@@ -162,7 +162,7 @@ Public Class MarkupTests
         Assert.Equal(New RectangleF(300, 300, 180, 180), Bounds(2))
         ' Height minus makes the text smaller down to the smallest font, and no further.
         For i As Integer = 1 To 40
-            frmresize.Button6.PerformClick()
+            frmresize.ButtonHeightMinus.PerformClick()
         Next
         Assert.True(mFonts(1).Size > 0)
     End Sub
@@ -259,15 +259,15 @@ Public Class MarkupTests
         Assert.Equal(1, currentitem)
         Assert.True(frmresize.Visible)
         ' A shape takes both width buttons.
-        Assert.True(frmresize.Button3.Visible)
-        Assert.True(frmresize.Button9.Visible)
+        Assert.True(frmresize.ButtonWidthPlus.Visible)
+        Assert.True(frmresize.ButtonWidthMinus.Visible)
         frmresize.ButtonFill.PerformClick()
         frmresize.ButtonOpacity.PerformClick()
         frmresize.ButtonRotate_Dash.PerformClick()
         Assert.Equal(1.0!, mArray(1, 6))
         Assert.Equal(128.0!, mArray(1, 4))
         Assert.Equal(1.0!, mArray(1, 14))
-        frmresize.Button12.PerformClick()
+        frmresize.ButtonHeightPlus.PerformClick()
         Assert.True(Bounds(1).Height > 180)
     End Sub
 
@@ -279,7 +279,7 @@ Public Class MarkupTests
         frmresize.ButtonFlip.PerformClick()
         Assert.Equal(6.0!, mArray(1, 3))
         Assert.True(mPaths(1).PathPoints(3).X > tip.X)
-        frmresize.Button3.PerformClick()
+        frmresize.ButtonWidthPlus.PerformClick()
         Assert.Equal(8, mPaths(1).PointCount)
         Assert.True(Bounds(1).Width > 180)
         ' Moving its pointer in the adjustments window keeps the bubble closed.
