@@ -23,8 +23,8 @@ Partial Class FormCurbedText
    <System.Diagnostics.DebuggerStepThrough()> _
   Private Sub InitializeComponent()
       Me.components = New System.ComponentModel.Container
-      Me.Label5 = New System.Windows.Forms.Label
-      Me.LabePlacement = New System.Windows.Forms.Label
+      Me.LabelText = New System.Windows.Forms.Label
+      Me.LabelPlacement = New System.Windows.Forms.Label
       Me.LabelDiameter = New System.Windows.Forms.Label
       Me.ButtonColor = New System.Windows.Forms.Button
       Me.ButtonFont = New System.Windows.Forms.Button
@@ -36,33 +36,33 @@ Partial Class FormCurbedText
       Me.ButtonHelp = New System.Windows.Forms.Button
       Me.ButtonDiameterMinus = New System.Windows.Forms.Button
       Me.ButtonDiameterPlus = New System.Windows.Forms.Button
-      Me.Button2 = New System.Windows.Forms.Button
-      Me.Button1 = New System.Windows.Forms.Button
+      Me.ButtonLocationPlus = New System.Windows.Forms.Button
+      Me.ButtonLocationMinus = New System.Windows.Forms.Button
       Me.LabelInstructions = New System.Windows.Forms.Label
       Me.ColorDialog1 = New System.Windows.Forms.ColorDialog
       Me.ButtonPaste = New System.Windows.Forms.Button
       Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
       Me.SuspendLayout()
       '
-      'Label5
+      'LabelText
       '
-      Me.Label5.AutoSize = True
-      Me.Label5.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-      Me.Label5.Location = New System.Drawing.Point(8, 14)
-      Me.Label5.Name = "Label5"
-      Me.Label5.Size = New System.Drawing.Size(28, 13)
-      Me.Label5.TabIndex = 23
-      Me.Label5.Text = "Text"
+      Me.LabelText.AutoSize = True
+      Me.LabelText.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+      Me.LabelText.Location = New System.Drawing.Point(8, 14)
+      Me.LabelText.Name = "LabelText"
+      Me.LabelText.Size = New System.Drawing.Size(28, 13)
+      Me.LabelText.TabIndex = 23
+      Me.LabelText.Text = "Text"
       '
-      'LabePlacement
+      'LabelPlacement
       '
-      Me.LabePlacement.AutoSize = True
-      Me.LabePlacement.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-      Me.LabePlacement.Location = New System.Drawing.Point(120, 139)
-      Me.LabePlacement.Name = "LabePlacement"
-      Me.LabePlacement.Size = New System.Drawing.Size(75, 13)
-      Me.LabePlacement.TabIndex = 22
-      Me.LabePlacement.Text = "Aspect (angle)"
+      Me.LabelPlacement.AutoSize = True
+      Me.LabelPlacement.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+      Me.LabelPlacement.Location = New System.Drawing.Point(120, 139)
+      Me.LabelPlacement.Name = "LabelPlacement"
+      Me.LabelPlacement.Size = New System.Drawing.Size(75, 13)
+      Me.LabelPlacement.TabIndex = 22
+      Me.LabelPlacement.Text = "Aspect (angle)"
       '
       'LabelDiameter
       '
@@ -192,27 +192,27 @@ Partial Class FormCurbedText
       Me.ButtonDiameterPlus.Text = "+"
       Me.ButtonDiameterPlus.UseVisualStyleBackColor = True
       '
-      'Button2
+      'ButtonLocationPlus
       '
-      Me.Button2.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-      Me.Button2.Location = New System.Drawing.Point(206, 155)
-      Me.Button2.Name = "Button2"
-      Me.Button2.Size = New System.Drawing.Size(24, 25)
-      Me.Button2.TabIndex = 30
-      Me.Button2.TabStop = False
-      Me.Button2.Text = "+"
-      Me.Button2.UseVisualStyleBackColor = True
+      Me.ButtonLocationPlus.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+      Me.ButtonLocationPlus.Location = New System.Drawing.Point(206, 155)
+      Me.ButtonLocationPlus.Name = "ButtonLocationPlus"
+      Me.ButtonLocationPlus.Size = New System.Drawing.Size(24, 25)
+      Me.ButtonLocationPlus.TabIndex = 30
+      Me.ButtonLocationPlus.TabStop = False
+      Me.ButtonLocationPlus.Text = "+"
+      Me.ButtonLocationPlus.UseVisualStyleBackColor = True
       '
-      'Button1
+      'ButtonLocationMinus
       '
-      Me.Button1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-      Me.Button1.Location = New System.Drawing.Point(121, 155)
-      Me.Button1.Name = "Button1"
-      Me.Button1.Size = New System.Drawing.Size(24, 25)
-      Me.Button1.TabIndex = 31
-      Me.Button1.TabStop = False
-      Me.Button1.Text = "-"
-      Me.Button1.UseVisualStyleBackColor = True
+      Me.ButtonLocationMinus.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+      Me.ButtonLocationMinus.Location = New System.Drawing.Point(121, 155)
+      Me.ButtonLocationMinus.Name = "ButtonLocationMinus"
+      Me.ButtonLocationMinus.Size = New System.Drawing.Size(24, 25)
+      Me.ButtonLocationMinus.TabIndex = 31
+      Me.ButtonLocationMinus.TabStop = False
+      Me.ButtonLocationMinus.Text = "-"
+      Me.ButtonLocationMinus.UseVisualStyleBackColor = True
       '
       'LabelInstructions
       '
@@ -243,13 +243,13 @@ Partial Class FormCurbedText
       Me.ClientSize = New System.Drawing.Size(557, 117)
       Me.Controls.Add(Me.ButtonPaste)
       Me.Controls.Add(Me.LabelInstructions)
-      Me.Controls.Add(Me.Button1)
-      Me.Controls.Add(Me.Button2)
+      Me.Controls.Add(Me.ButtonLocationMinus)
+      Me.Controls.Add(Me.ButtonLocationPlus)
       Me.Controls.Add(Me.ButtonDiameterPlus)
       Me.Controls.Add(Me.ButtonDiameterMinus)
       Me.Controls.Add(Me.ButtonHelp)
-      Me.Controls.Add(Me.Label5)
-      Me.Controls.Add(Me.LabePlacement)
+      Me.Controls.Add(Me.LabelText)
+      Me.Controls.Add(Me.LabelPlacement)
       Me.Controls.Add(Me.LabelDiameter)
       Me.Controls.Add(Me.ButtonColor)
       Me.Controls.Add(Me.ButtonFont)
@@ -270,8 +270,8 @@ Partial Class FormCurbedText
       Me.PerformLayout()
 
    End Sub
-   Friend WithEvents Label5 As System.Windows.Forms.Label
-   Friend WithEvents LabePlacement As System.Windows.Forms.Label
+   Friend WithEvents LabelText As System.Windows.Forms.Label
+   Friend WithEvents LabelPlacement As System.Windows.Forms.Label
    Friend WithEvents LabelDiameter As System.Windows.Forms.Label
    Friend WithEvents ButtonColor As System.Windows.Forms.Button
    Friend WithEvents ButtonFont As System.Windows.Forms.Button
@@ -283,8 +283,8 @@ Partial Class FormCurbedText
    Friend WithEvents ButtonHelp As System.Windows.Forms.Button
    Friend WithEvents ButtonDiameterMinus As System.Windows.Forms.Button
    Friend WithEvents ButtonDiameterPlus As System.Windows.Forms.Button
-   Friend WithEvents Button2 As System.Windows.Forms.Button
-   Friend WithEvents Button1 As System.Windows.Forms.Button
+   Friend WithEvents ButtonLocationPlus As System.Windows.Forms.Button
+   Friend WithEvents ButtonLocationMinus As System.Windows.Forms.Button
    Friend WithEvents LabelInstructions As System.Windows.Forms.Label
    Friend WithEvents ColorDialog1 As System.Windows.Forms.ColorDialog
    Friend WithEvents ButtonPaste As System.Windows.Forms.Button

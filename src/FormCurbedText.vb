@@ -90,7 +90,7 @@ Public Class FormCurbedText
   ''' Negative angles are first moved into 0 to 360, stepped by 5, then anything over 180 is moved
   ''' back, so the result stays between -180 and 180; -178 gives 182, then 177.
   ''' </summary>
-  Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
+  Private Sub ButtonLocationMinus_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonLocationMinus.Click
     Try
       Dim current As Single = CSng(TextBoxLocation.Text)
       If current < 0 Then current = 360 + current
@@ -102,7 +102,7 @@ Public Class FormCurbedText
     End Try
   End Sub
 
-  Private Sub Button2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button2.Click
+  Private Sub ButtonLocationPlus_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonLocationPlus.Click
     Try
       Dim current As Single = CSng(TextBoxLocation.Text)
       If current < 0 Then current = 360 + current
