@@ -1208,8 +1208,8 @@ Public Class FormResize
             frmRotation.Location = frmresize.Location
             frmRotation.TopMost = True
             ' Opens with the current angle from column 2.
-            frmRotation.TextBox1.Text = CType(mArray(currentitem, 2), String)
-            frmRotation.TextBox1.Focus()
+            frmRotation.TextBoxAngle.Text = CType(mArray(currentitem, 2), String)
+            frmRotation.TextBoxAngle.Focus()
             frmRotation.ShowDialog()
         Catch ex As Exception
             Beep()

@@ -26,8 +26,8 @@ Partial Class FormRotation
         Me.ButtonOK = New System.Windows.Forms.Button()
         Me.ButtonPlus = New System.Windows.Forms.Button()
         Me.ButtonMinus = New System.Windows.Forms.Button()
-        Me.TextBox1 = New System.Windows.Forms.TextBox()
-        Me.Label1 = New System.Windows.Forms.Label()
+        Me.TextBoxAngle = New System.Windows.Forms.TextBox()
+        Me.LabelInstructions = New System.Windows.Forms.Label()
         Me.SuspendLayout()
         '
         'ButtonOK
@@ -61,21 +61,21 @@ Partial Class FormRotation
         Me.ButtonMinus.TabStop = False
         Me.ButtonMinus.UseVisualStyleBackColor = True
         '
-        'TextBox1
+        'TextBoxAngle
         '
-        Me.TextBox1.Location = New System.Drawing.Point(15, 83)
-        Me.TextBox1.Name = "TextBox1"
-        Me.TextBox1.Size = New System.Drawing.Size(82, 20)
-        Me.TextBox1.TabIndex = 45
+        Me.TextBoxAngle.Location = New System.Drawing.Point(15, 83)
+        Me.TextBoxAngle.Name = "TextBoxAngle"
+        Me.TextBoxAngle.Size = New System.Drawing.Size(82, 20)
+        Me.TextBoxAngle.TabIndex = 45
         '
-        'Label1
+        'LabelInstructions
         '
-        Me.Label1.AutoSize = True
-        Me.Label1.Location = New System.Drawing.Point(12, 9)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(176, 65)
-        Me.Label1.TabIndex = 46
-        Me.Label1.Text = "Enter a rotation angle (1 - 360): " & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "Positive clockwise. " & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "Negative for counterc" & _
+        Me.LabelInstructions.AutoSize = True
+        Me.LabelInstructions.Location = New System.Drawing.Point(12, 9)
+        Me.LabelInstructions.Name = "LabelInstructions"
+        Me.LabelInstructions.Size = New System.Drawing.Size(176, 65)
+        Me.LabelInstructions.TabIndex = 46
+        Me.LabelInstructions.Text = "Enter a rotation angle (1 - 360): " & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "Positive clockwise. " & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "Negative for counterc" & _
             "lockwise." & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "Or, click on +/- for small increments." & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "Or, draw a line at an angl" & _
             "e."
         '
@@ -87,8 +87,8 @@ Partial Class FormRotation
         Me.Controls.Add(Me.ButtonOK)
         Me.Controls.Add(Me.ButtonPlus)
         Me.Controls.Add(Me.ButtonMinus)
-        Me.Controls.Add(Me.TextBox1)
-        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.TextBoxAngle)
+        Me.Controls.Add(Me.LabelInstructions)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
         Me.MaximizeBox = False
         Me.MinimizeBox = False
@@ -104,6 +104,6 @@ Partial Class FormRotation
     Friend WithEvents ButtonOK As System.Windows.Forms.Button
     Friend WithEvents ButtonPlus As System.Windows.Forms.Button
     Friend WithEvents ButtonMinus As System.Windows.Forms.Button
-    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
-    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxAngle As System.Windows.Forms.TextBox
+    Friend WithEvents LabelInstructions As System.Windows.Forms.Label
 End Class

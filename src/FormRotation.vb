@@ -1,5 +1,5 @@
 Public Class FormRotation
-    Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress
+    Private Sub TextBoxAngle_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBoxAngle.KeyPress
         Try
 
             Dim key As String
@@ -24,7 +24,7 @@ Public Class FormRotation
 
     Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
 
-        Dim Scratch As String = Mapdraw8.frmRotation.TextBox1.Text
+        Dim Scratch As String = Mapdraw8.frmRotation.TextBoxAngle.Text
         ' A decimal comma, which the key filter lets through, reads as a point.
         Scratch = Scratch.Trim().Replace(",", ".")
         ' Empty text leaves the stored angle unchanged.
@@ -87,7 +87,7 @@ Public Class FormRotation
     End Sub
 
 
-    Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
+    Private Sub TextBoxAngle_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxAngle.TextChanged
 
     End Sub
 End Class

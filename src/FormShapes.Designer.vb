@@ -29,7 +29,7 @@ Partial Class FormShapes
         Me.ButtonArrow = New System.Windows.Forms.Button()
         Me.ButtonRotatable = New System.Windows.Forms.Button()
         Me.ButtonBubble = New System.Windows.Forms.Button()
-        Me.Label1 = New System.Windows.Forms.Label()
+        Me.LabelInstructions = New System.Windows.Forms.Label()
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.SuspendLayout()
         '
@@ -93,21 +93,21 @@ Partial Class FormShapes
         Me.ToolTip1.SetToolTip(Me.ButtonBubble, "Text bubble (Flip button for the other three)")
         Me.ButtonBubble.UseVisualStyleBackColor = True
         '
-        'Label1
+        'LabelInstructions
         '
-        Me.Label1.AutoSize = True
-        Me.Label1.Location = New System.Drawing.Point(9, 9)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(175, 13)
-        Me.Label1.TabIndex = 6
-        Me.Label1.Text = "Pick a shape, then drag it on the map."
+        Me.LabelInstructions.AutoSize = True
+        Me.LabelInstructions.Location = New System.Drawing.Point(9, 9)
+        Me.LabelInstructions.Name = "LabelInstructions"
+        Me.LabelInstructions.Size = New System.Drawing.Size(175, 13)
+        Me.LabelInstructions.TabIndex = 6
+        Me.LabelInstructions.Text = "Pick a shape, then drag it on the map."
         '
         'FormShapes
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(204, 144)
-        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.LabelInstructions)
         Me.Controls.Add(Me.ButtonBubble)
         Me.Controls.Add(Me.ButtonRotatable)
         Me.Controls.Add(Me.ButtonArrow)
@@ -132,6 +132,6 @@ Partial Class FormShapes
     Friend WithEvents ButtonArrow As System.Windows.Forms.Button
     Friend WithEvents ButtonRotatable As System.Windows.Forms.Button
     Friend WithEvents ButtonBubble As System.Windows.Forms.Button
-    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents LabelInstructions As System.Windows.Forms.Label
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
 End Class
