@@ -23,61 +23,61 @@ Partial Class FormAdjustment
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FormAdjustment))
-        Me.Button9x = New System.Windows.Forms.Button()
-        Me.Button3x = New System.Windows.Forms.Button()
-        Me.Button6x = New System.Windows.Forms.Button()
-        Me.Button12x = New System.Windows.Forms.Button()
+        Me.ButtonLeft = New System.Windows.Forms.Button()
+        Me.ButtonRight = New System.Windows.Forms.Button()
+        Me.ButtonDown = New System.Windows.Forms.Button()
+        Me.ButtonUp = New System.Windows.Forms.Button()
         Me.ButtonFind = New System.Windows.Forms.Button()
         Me.GroupBox2 = New System.Windows.Forms.GroupBox()
         Me.LabelSteps = New System.Windows.Forms.Label()
         Me.GroupBox2.SuspendLayout()
         Me.SuspendLayout()
         '
-        'Button9x
+        'ButtonLeft
         '
-        Me.Button9x.AccessibleRole = System.Windows.Forms.AccessibleRole.None
-        Me.Button9x.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.Button9x.Image = CType(resources.GetObject("Button9x.Image"), System.Drawing.Image)
-        Me.Button9x.Location = New System.Drawing.Point(6, 50)
-        Me.Button9x.Name = "Button9x"
-        Me.Button9x.Size = New System.Drawing.Size(36, 36)
-        Me.Button9x.TabIndex = 25
-        Me.Button9x.TabStop = False
-        Me.Button9x.UseVisualStyleBackColor = True
+        Me.ButtonLeft.AccessibleRole = System.Windows.Forms.AccessibleRole.None
+        Me.ButtonLeft.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.ButtonLeft.Image = CType(resources.GetObject("ButtonLeft.Image"), System.Drawing.Image)
+        Me.ButtonLeft.Location = New System.Drawing.Point(6, 50)
+        Me.ButtonLeft.Name = "ButtonLeft"
+        Me.ButtonLeft.Size = New System.Drawing.Size(36, 36)
+        Me.ButtonLeft.TabIndex = 25
+        Me.ButtonLeft.TabStop = False
+        Me.ButtonLeft.UseVisualStyleBackColor = True
         '
-        'Button3x
+        'ButtonRight
         '
-        Me.Button3x.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.Button3x.Image = CType(resources.GetObject("Button3x.Image"), System.Drawing.Image)
-        Me.Button3x.Location = New System.Drawing.Point(77, 50)
-        Me.Button3x.Name = "Button3x"
-        Me.Button3x.Size = New System.Drawing.Size(36, 36)
-        Me.Button3x.TabIndex = 26
-        Me.Button3x.TabStop = False
-        Me.Button3x.UseVisualStyleBackColor = True
+        Me.ButtonRight.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.ButtonRight.Image = CType(resources.GetObject("ButtonRight.Image"), System.Drawing.Image)
+        Me.ButtonRight.Location = New System.Drawing.Point(77, 50)
+        Me.ButtonRight.Name = "ButtonRight"
+        Me.ButtonRight.Size = New System.Drawing.Size(36, 36)
+        Me.ButtonRight.TabIndex = 26
+        Me.ButtonRight.TabStop = False
+        Me.ButtonRight.UseVisualStyleBackColor = True
         '
-        'Button6x
+        'ButtonDown
         '
-        Me.Button6x.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.Button6x.Image = CType(resources.GetObject("Button6x.Image"), System.Drawing.Image)
-        Me.Button6x.Location = New System.Drawing.Point(42, 87)
-        Me.Button6x.Name = "Button6x"
-        Me.Button6x.Size = New System.Drawing.Size(36, 36)
-        Me.Button6x.TabIndex = 28
-        Me.Button6x.TabStop = False
-        Me.Button6x.UseVisualStyleBackColor = True
+        Me.ButtonDown.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.ButtonDown.Image = CType(resources.GetObject("ButtonDown.Image"), System.Drawing.Image)
+        Me.ButtonDown.Location = New System.Drawing.Point(42, 87)
+        Me.ButtonDown.Name = "ButtonDown"
+        Me.ButtonDown.Size = New System.Drawing.Size(36, 36)
+        Me.ButtonDown.TabIndex = 28
+        Me.ButtonDown.TabStop = False
+        Me.ButtonDown.UseVisualStyleBackColor = True
         '
-        'Button12x
+        'ButtonUp
         '
-        Me.Button12x.AccessibleRole = System.Windows.Forms.AccessibleRole.None
-        Me.Button12x.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.Button12x.Image = CType(resources.GetObject("Button12x.Image"), System.Drawing.Image)
-        Me.Button12x.Location = New System.Drawing.Point(42, 13)
-        Me.Button12x.Name = "Button12x"
-        Me.Button12x.Size = New System.Drawing.Size(36, 36)
-        Me.Button12x.TabIndex = 27
-        Me.Button12x.TabStop = False
-        Me.Button12x.UseVisualStyleBackColor = True
+        Me.ButtonUp.AccessibleRole = System.Windows.Forms.AccessibleRole.None
+        Me.ButtonUp.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.ButtonUp.Image = CType(resources.GetObject("ButtonUp.Image"), System.Drawing.Image)
+        Me.ButtonUp.Location = New System.Drawing.Point(42, 13)
+        Me.ButtonUp.Name = "ButtonUp"
+        Me.ButtonUp.Size = New System.Drawing.Size(36, 36)
+        Me.ButtonUp.TabIndex = 27
+        Me.ButtonUp.TabStop = False
+        Me.ButtonUp.UseVisualStyleBackColor = True
         '
         'ButtonFind
         '
@@ -91,10 +91,10 @@ Partial Class FormAdjustment
         '
         'GroupBox2
         '
-        Me.GroupBox2.Controls.Add(Me.Button9x)
-        Me.GroupBox2.Controls.Add(Me.Button6x)
-        Me.GroupBox2.Controls.Add(Me.Button12x)
-        Me.GroupBox2.Controls.Add(Me.Button3x)
+        Me.GroupBox2.Controls.Add(Me.ButtonLeft)
+        Me.GroupBox2.Controls.Add(Me.ButtonDown)
+        Me.GroupBox2.Controls.Add(Me.ButtonUp)
+        Me.GroupBox2.Controls.Add(Me.ButtonRight)
         Me.GroupBox2.Location = New System.Drawing.Point(3, 37)
         Me.GroupBox2.Name = "GroupBox2"
         Me.GroupBox2.Size = New System.Drawing.Size(121, 139)
@@ -135,10 +135,10 @@ Partial Class FormAdjustment
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents Button9x As System.Windows.Forms.Button
-    Friend WithEvents Button3x As System.Windows.Forms.Button
-    Friend WithEvents Button6x As System.Windows.Forms.Button
-    Friend WithEvents Button12x As System.Windows.Forms.Button
+    Friend WithEvents ButtonLeft As System.Windows.Forms.Button
+    Friend WithEvents ButtonRight As System.Windows.Forms.Button
+    Friend WithEvents ButtonDown As System.Windows.Forms.Button
+    Friend WithEvents ButtonUp As System.Windows.Forms.Button
     Friend WithEvents ButtonFind As System.Windows.Forms.Button
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
     Friend WithEvents LabelSteps As System.Windows.Forms.Label

@@ -5,11 +5,11 @@ Public Class FormAdjustment
     Dim pn2 As New Pen(Color.FromArgb(255, 144, 144, 144), 3)
     Dim pn1 As New Pen(Color.FromArgb(255, 51, 153, 255), 3)
     Dim ptr As Integer = 0
-    Private Sub Button12x_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12x.Click
+    Private Sub ButtonUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonUp.Click
         Dim stp As Integer
         Try
             bdr = True
-            Button12x.Refresh()
+            ButtonUp.Refresh()
             ' Only Ctrl alone counts; Ctrl with Shift or Alt takes the large step.
             If ModifierKeys = Keys.Control Then
                 stp = CInt(bmp.HorizontalResolution / 100)
@@ -32,11 +32,11 @@ Public Class FormAdjustment
             Exit Sub
         End Try
     End Sub
-    Private Sub Button9x_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button9x.Click
+    Private Sub ButtonLeft_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonLeft.Click
         Dim stp As Integer
         Try
             bdr = True
-            Button9x.Refresh()
+            ButtonLeft.Refresh()
             If ModifierKeys = Keys.Control Then
                 stp = CInt(bmp.HorizontalResolution / 100)
             Else
@@ -56,11 +56,11 @@ Public Class FormAdjustment
             Exit Sub
         End Try
     End Sub
-    Private Sub Button3x_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button3x.Click
+    Private Sub ButtonRight_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonRight.Click
         Dim stp As Integer
         Try
             bdr = True
-            Button3x.Refresh()
+            ButtonRight.Refresh()
             If ModifierKeys = Keys.Control Then
                 stp = CInt(bmp.HorizontalResolution / 100)
             Else
@@ -80,11 +80,11 @@ Public Class FormAdjustment
             Exit Sub
         End Try
     End Sub
-    Private Sub Button6x_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button6x.Click
+    Private Sub ButtonDown_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonDown.Click
         Dim stp As Integer
         Try
             bdr = True
-            Button6x.Refresh()
+            ButtonDown.Refresh()
             If ModifierKeys = Keys.Control Then
                 stp = CInt(bmp.HorizontalResolution / 100)
             Else
@@ -205,11 +205,11 @@ Public Class FormAdjustment
                 ' Up and down stay enabled only on point 3 or 7, the middle point when ptr is 2 or
                 ' 6.
                 If selectedpathpoint = 3 Or selectedpathpoint = 7 Then
-                    Button12x.Enabled = True
-                    Button6x.Enabled = True
+                    ButtonUp.Enabled = True
+                    ButtonDown.Enabled = True
                 Else
-                    Button12x.Enabled = False
-                    Button6x.Enabled = False
+                    ButtonUp.Enabled = False
+                    ButtonDown.Enabled = False
                 End If
             Else
                 ' Only forw 1 steps forward. 0 and -1 step back with wraparound, so activation
@@ -242,77 +242,77 @@ Public Class FormAdjustment
     ''' bdr is cleared, then the other three buttons repaint grey. It is set again just before this
     ''' one repaints, so only it gets the blue border.
     ''' </summary>
-    Private Sub Button12x_Mouseenter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12x.MouseEnter
+    Private Sub ButtonUp_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonUp.MouseEnter
         bdr = False
-        Button3x.Refresh()
-        Button6x.Refresh()
-        Button9x.Refresh()
+        ButtonRight.Refresh()
+        ButtonDown.Refresh()
+        ButtonLeft.Refresh()
         bdr = True
-        Button12x.Refresh()
+        ButtonUp.Refresh()
     End Sub
-    Private Sub Button9x_Mouseenter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button9x.MouseEnter
+    Private Sub ButtonLeft_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonLeft.MouseEnter
         bdr = False
-        Button3x.Refresh()
-        Button6x.Refresh()
-        Button12x.Refresh()
+        ButtonRight.Refresh()
+        ButtonDown.Refresh()
+        ButtonUp.Refresh()
         bdr = True
-        Button9x.Refresh()
+        ButtonLeft.Refresh()
     End Sub
-    Private Sub Button6x_Mouseenter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button6x.MouseEnter
+    Private Sub ButtonDown_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonDown.MouseEnter
         bdr = False
-        Button3x.Refresh()
-        Button12x.Refresh()
-        Button9x.Refresh()
+        ButtonRight.Refresh()
+        ButtonUp.Refresh()
+        ButtonLeft.Refresh()
         bdr = True
-        Button6x.Refresh()
+        ButtonDown.Refresh()
     End Sub
-    Private Sub Button3x_Mouseenter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button3x.MouseEnter
+    Private Sub ButtonRight_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonRight.MouseEnter
         bdr = False
-        Button12x.Refresh()
-        Button6x.Refresh()
-        Button9x.Refresh()
+        ButtonUp.Refresh()
+        ButtonDown.Refresh()
+        ButtonLeft.Refresh()
         bdr = True
-        Button3x.Refresh()
+        ButtonRight.Refresh()
     End Sub
-    Private Sub Button12x_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Button12x.Paint
-        If Button12x.Enabled Then
+    Private Sub ButtonUp_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonUp.Paint
+        If ButtonUp.Enabled Then
             ' The flag is used once: the first enabled button painted while it is set gets the
             ' blue pen, and later paints get grey.
             If bdr Then
                 bdr = False
-                e.Graphics.DrawRectangle(pn1, New Rectangle(1, 1, Button12x.Width - 3, Button12x.Height - 3))
+                e.Graphics.DrawRectangle(pn1, New Rectangle(1, 1, ButtonUp.Width - 3, ButtonUp.Height - 3))
             Else
-                e.Graphics.DrawRectangle(pn2, New Rectangle(1, 1, Button12x.Width - 3, Button12x.Height - 3))
+                e.Graphics.DrawRectangle(pn2, New Rectangle(1, 1, ButtonUp.Width - 3, ButtonUp.Height - 3))
             End If
         End If
     End Sub
-    Private Sub Button9x_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Button9x.Paint
-        If Button9x.Enabled Then
+    Private Sub ButtonLeft_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonLeft.Paint
+        If ButtonLeft.Enabled Then
             If bdr Then
                 bdr = False
-                e.Graphics.DrawRectangle(pn1, New Rectangle(1, 1, Button9x.Width - 3, Button9x.Height - 3))
+                e.Graphics.DrawRectangle(pn1, New Rectangle(1, 1, ButtonLeft.Width - 3, ButtonLeft.Height - 3))
             Else
-                e.Graphics.DrawRectangle(pn2, New Rectangle(1, 1, Button9x.Width - 3, Button9x.Height - 3))
+                e.Graphics.DrawRectangle(pn2, New Rectangle(1, 1, ButtonLeft.Width - 3, ButtonLeft.Height - 3))
             End If
         End If
     End Sub
-    Private Sub Button6x_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Button6x.Paint
-        If Button6x.Enabled Then
+    Private Sub ButtonDown_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonDown.Paint
+        If ButtonDown.Enabled Then
             If bdr Then
                 bdr = False
-                e.Graphics.DrawRectangle(pn1, New Rectangle(1, 1, Button6x.Width - 3, Button6x.Height - 3))
+                e.Graphics.DrawRectangle(pn1, New Rectangle(1, 1, ButtonDown.Width - 3, ButtonDown.Height - 3))
             Else
-                e.Graphics.DrawRectangle(pn2, New Rectangle(1, 1, Button6x.Width - 3, Button6x.Height - 3))
+                e.Graphics.DrawRectangle(pn2, New Rectangle(1, 1, ButtonDown.Width - 3, ButtonDown.Height - 3))
             End If
         End If
     End Sub
-    Private Sub Button3x_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Button3x.Paint
-        If Button3x.Enabled Then
+    Private Sub ButtonRight_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonRight.Paint
+        If ButtonRight.Enabled Then
             If bdr Then
                 bdr = False
-                e.Graphics.DrawRectangle(pn1, New Rectangle(1, 1, Button3x.Width - 3, Button3x.Height - 3))
+                e.Graphics.DrawRectangle(pn1, New Rectangle(1, 1, ButtonRight.Width - 3, ButtonRight.Height - 3))
             Else
-                e.Graphics.DrawRectangle(pn2, New Rectangle(1, 1, Button3x.Width - 3, Button3x.Height - 3))
+                e.Graphics.DrawRectangle(pn2, New Rectangle(1, 1, ButtonRight.Width - 3, ButtonRight.Height - 3))
             End If
         End If
     End Sub

@@ -287,7 +287,7 @@ Public Class MarkupTests
         frmresize.ButtonAdjustments.PerformClick()
         ' As a click on the window activates it (Mono without a window manager does not).
         GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frmAdj, New Object() {EventArgs.Empty})
-        frmAdj.Button12x.PerformClick()
+        frmAdj.ButtonUp.PerformClick()
         Assert.True(mPaths(1).PathPoints(3).Y < pointer.Y)
         Assert.Equal(8, mPaths(1).PointCount)
         Assert.Equal(CByte(&H80), CByte(mPaths(1).PathTypes(7) And &H80))
@@ -299,7 +299,7 @@ Public Class MarkupTests
         ClickAt(35, 200)
         frmresize.ButtonAdjustments.PerformClick()
         GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frmAdj, New Object() {EventArgs.Empty})
-        frmAdj.Button12x.PerformClick()
+        frmAdj.ButtonUp.PerformClick()
         Assert.Equal(2, mPaths(2).PointCount)
     End Sub
 
