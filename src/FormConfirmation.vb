@@ -105,7 +105,6 @@ Public Class FormConfirmation
                 p2.Y = ModuleMarkup.linepath.PathPoints(i0 + 1).Y
                 path.AddLine(p1.X, p1.Y, p2.X, p2.Y)
             Next
-            ModuleMarkup.linepath = New Drawing2D.GraphicsPath
             ModuleMarkup.linepath = path.Clone
             ' Repaint first, then draw the shortened path over it in dark red.
             ModuleMain.frmImage.PictureBox1.Refresh()

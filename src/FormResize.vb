@@ -277,7 +277,6 @@ Public Class FormResize
 
                 frmcurb.Location = New Point(xx, yy)
                 frmcurb.TopMost = True
-                frmcurb.TopMost = True
                 frmcurb.ShowDialog()
 
             End If
@@ -348,7 +347,7 @@ Public Class FormResize
                 Dim rect As RectangleF = mPaths(currentitem).GetBounds()
                 Dim x As Integer = CType(rect.Height, Integer)
                 rect.Height = rect.Width
-                rect.Width = CType(x, Single)
+                rect.Width = x
 
                 mPaths(currentitem) = Nothing
                 mPaths(currentitem) = New Drawing2D.GraphicsPath
@@ -358,8 +357,6 @@ Public Class FormResize
                 frmImage.PanelResize.Left = CInt((rect.X + rect.Width + 2) / ratiox)
                 frmImage.PanelResize.Top = CInt((rect.Y + rect.Height / 2 - 10) / ratioy)
 
-                If mOptions(currentitem) = "image" Then
-                End If
             ElseIf mOptions(currentitem) = "outline" Then
                 ' Outline kind 4 rotates through column 2 (0, 90, 180, 270), and any other angle
                 ' restarts at 0. Other outlines, paths and lines cycle column 14 through 0, 1 and
@@ -587,10 +584,10 @@ Public Class FormResize
                 ' The location angle in degrees is kept in (-180, 180]. Negatives are first mapped
                 ' to 0..360, then anything above 180 wraps back. For example, -179 becomes 181,
                 ' and minus 3 gives 178.
-                If loc < 0 Then loc = 360 + CSng(loc)
+                If loc < 0 Then loc = 360 + loc
                 loc = loc - 3
                 If loc > 180 Then loc = loc - 360
-                frmcurb.TextBoxLocation.Text = Format(CSng(loc), "0.00")
+                frmcurb.TextBoxLocation.Text = Format(loc, "0.00")
 
 
                 Dim rct As RectangleF = mPaths(currentitem).GetBounds()
@@ -625,11 +622,11 @@ Public Class FormResize
             If mOptions(currentitem) = "curved text" Then
                 op = ""
                 Dim loc As Single = CType(frmcurb.TextBoxLocation.Text, Single)
-                If loc < 0 Then loc = 360 + CSng(loc)
+                If loc < 0 Then loc = 360 + loc
                 loc = loc + 3
                 ' After the increment, 179 + 3 = 182 wraps to -178.
                 If loc > 180 Then loc = loc - 360
-                frmcurb.TextBoxLocation.Text = Format(CSng(loc), "0.00")
+                frmcurb.TextBoxLocation.Text = Format(loc, "0.00")
 
 
                 Dim rct As RectangleF = mPaths(currentitem).GetBounds()
@@ -890,7 +887,6 @@ Public Class FormResize
             op = "adj"
             frmAdj.Text = "Adjustments"
             frmAdj.ButtonFind.Visible = True
-            frmAdj.GroupBox2.Top = 10
             frmAdj.GroupBox2.Top = 37
             frmAdj.Height = 230
             frmAdj.Tag = "adj"

@@ -143,11 +143,10 @@ Public Class FormTextInput
             Dim rect As Rectangle
 
             rect = New Rectangle(rctf1.X, rctf1.Y, CInt(onelinetextsize.Width * conversion), CInt(onelinetextsize.Height * conversion))
-            mPaths(currentitem) = New GraphicsPath
             mPaths(currentitem).AddRectangle(rect)
 
             ' Same scale as the box: at 300 dpi a 12 pt font is stored as 36.
-            mFonts(currentitem) = New Drawing.Font(grfont.Name, CSng(grfont.Size * bmp.HorizontalResolution / 100), grfont.Style)
+            mFonts(currentitem) = New Drawing.Font(grfont.Name, grfont.Size * bmp.HorizontalResolution / 100, grfont.Style)
 
             mColors(currentitem) = TextBox1.ForeColor
 
