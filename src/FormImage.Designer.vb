@@ -6,7 +6,7 @@ Partial Class FormImage
 	Friend WithEvents PanelResize As System.Windows.Forms.Panel
     Friend WithEvents FontDialog1 As System.Windows.Forms.FontDialog
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
-    Friend WithEvents UdoCutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UndoCutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
     Friend WithEvents ButtonBack As Button
     Friend WithEvents ContextMenuStripFile As ContextMenuStrip
@@ -16,9 +16,9 @@ Partial Class FormImage
     Friend WithEvents LabelCourseLabels As Label
     Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
     Friend WithEvents CloseToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents PrintMapImageToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents ToolStripSeparator3 As ToolStripSeparator
-    Friend WithEvents ToolStripMenuItem2 As ToolStripMenuItem
+    Friend WithEvents HighlightToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents SaveDataToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents ButtonLabelsMagnifier As Button
 End Class

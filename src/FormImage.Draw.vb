@@ -100,7 +100,7 @@ Partial Public Class FormImage
         End Try
     End Sub
 
-    Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem2.Click
+    Private Sub HighlightToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HighlightToolStripMenuItem.Click
         starttool("highlight", 1)
     End Sub
 
@@ -108,7 +108,7 @@ Partial Public Class FormImage
         starttool("redact", 5)
     End Sub
 
-    Private Sub MoveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MoveToolStripMenuItem.Click
+    Private Sub CutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CutToolStripMenuItem.Click
         starttool("cut", -1)
     End Sub
 
@@ -116,7 +116,7 @@ Partial Public Class FormImage
     ''' Takes out every cut: the white holes (redactions with column 17 set) and the pieces lifted
     ''' from them (images with column 9 set), wherever the pieces were moved.
     ''' </summary>
-    Private Sub UdoCutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UdoCutToolStripMenuItem.Click
+    Private Sub UndoCutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UndoCutToolStripMenuItem.Click
         For t As Integer = 1 To mCount
             If mvalidate(t) = True Then
                 If (mOptions(t) = "redact" And mArray(t, 17) <> 0) Or (mOptions(t) = "image" And mArray(t, 9) <> 0) Then

@@ -199,7 +199,7 @@ Partial Public Class FormImage
 
     End Sub
 
-    Private Sub MenuItemHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMenuHelp.Click
+    Private Sub ButtonMenuHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMenuHelp.Click
         helpoption()
     End Sub
 
@@ -488,7 +488,7 @@ Partial Public Class FormImage
         End Try
     End Sub
 
-    Private Sub LinkLabelCourseLabels_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabelHelp.LinkClicked
+    Private Sub LinkLabelHelp_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabelHelp.LinkClicked
         Dim temps As String
         temps = "Before you make any markup changes, finalize the scale and style of the map."
         temps = temps & vbCrLf & vbCrLf & "For map re-scaling, map styles, etc., press the 'Return to data entry window', select the options, and run 'Finalize' again."
@@ -658,7 +658,7 @@ Partial Public Class FormImage
         For i As Integer = 1 To mCount
             If mvalidate(i) And mOptions(i) = "redact" And mArray(i, 17) <> 0 Then cutmade = True
         Next
-        UdoCutToolStripMenuItem.Enabled = cutmade
+        UndoCutToolStripMenuItem.Enabled = cutmade
     End Sub
 
     Private Sub SaveDataToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveDataToolStripMenuItem.Click

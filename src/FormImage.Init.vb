@@ -48,11 +48,11 @@ Partial Public Class FormImage
         Me.TextToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.CurvedTextToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ImageToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MoveToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.HighlightToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.EraseToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
-        Me.UdoCutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.UndoCutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ImageListCursors = New System.Windows.Forms.ImageList(Me.components)
         Me.FontDialog1 = New System.Windows.Forms.FontDialog()
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
@@ -60,7 +60,7 @@ Partial Public Class FormImage
         Me.SaveMapimageToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SaveCourseLabelListToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
-        Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.PrintMapImageToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator()
         Me.CloseToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ButtonCopy = New System.Windows.Forms.Button()
@@ -234,7 +234,7 @@ Partial Public Class FormImage
         'ContextMenuStripDraw
         '
         Me.ContextMenuStripDraw.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.ContextMenuStripDraw.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SquareToolStripMenuItem, Me.LineToolStripMenuItem, Me.PathToolStripMenuItem, Me.TextToolStripMenuItem, Me.CurvedTextToolStripMenuItem, Me.ImageToolStripMenuItem, Me.ToolStripMenuItem2, Me.MoveToolStripMenuItem, Me.EraseToolStripMenuItem, Me.ToolStripSeparator1, Me.UdoCutToolStripMenuItem})
+        Me.ContextMenuStripDraw.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SquareToolStripMenuItem, Me.LineToolStripMenuItem, Me.PathToolStripMenuItem, Me.TextToolStripMenuItem, Me.CurvedTextToolStripMenuItem, Me.ImageToolStripMenuItem, Me.HighlightToolStripMenuItem, Me.CutToolStripMenuItem, Me.EraseToolStripMenuItem, Me.ToolStripSeparator1, Me.UndoCutToolStripMenuItem})
         Me.ContextMenuStripDraw.Name = "ContextMenuStripDraw"
         Me.ContextMenuStripDraw.Size = New System.Drawing.Size(204, 270)
         '
@@ -274,17 +274,17 @@ Partial Public Class FormImage
         Me.ImageToolStripMenuItem.Size = New System.Drawing.Size(203, 26)
         Me.ImageToolStripMenuItem.Text = "Image"
         '
-        'ToolStripMenuItem2
+        'HighlightToolStripMenuItem
         '
-        Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
-        Me.ToolStripMenuItem2.Size = New System.Drawing.Size(203, 26)
-        Me.ToolStripMenuItem2.Text = "Highlight"
+        Me.HighlightToolStripMenuItem.Name = "HighlightToolStripMenuItem"
+        Me.HighlightToolStripMenuItem.Size = New System.Drawing.Size(203, 26)
+        Me.HighlightToolStripMenuItem.Text = "Highlight"
         '
-        'MoveToolStripMenuItem
+        'CutToolStripMenuItem
         '
-        Me.MoveToolStripMenuItem.Name = "MoveToolStripMenuItem"
-        Me.MoveToolStripMenuItem.Size = New System.Drawing.Size(203, 26)
-        Me.MoveToolStripMenuItem.Text = "Cut (and move)"
+        Me.CutToolStripMenuItem.Name = "CutToolStripMenuItem"
+        Me.CutToolStripMenuItem.Size = New System.Drawing.Size(203, 26)
+        Me.CutToolStripMenuItem.Text = "Cut (and move)"
         '
         'EraseToolStripMenuItem
         '
@@ -297,11 +297,11 @@ Partial Public Class FormImage
         Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
         Me.ToolStripSeparator1.Size = New System.Drawing.Size(200, 6)
         '
-        'UdoCutToolStripMenuItem
+        'UndoCutToolStripMenuItem
         '
-        Me.UdoCutToolStripMenuItem.Name = "UdoCutToolStripMenuItem"
-        Me.UdoCutToolStripMenuItem.Size = New System.Drawing.Size(203, 26)
-        Me.UdoCutToolStripMenuItem.Text = "Undo cut(s)"
+        Me.UndoCutToolStripMenuItem.Name = "UndoCutToolStripMenuItem"
+        Me.UndoCutToolStripMenuItem.Size = New System.Drawing.Size(203, 26)
+        Me.UndoCutToolStripMenuItem.Text = "Undo cut(s)"
         '
         'ImageListCursors
         '
@@ -317,7 +317,7 @@ Partial Public Class FormImage
         'ContextMenuStripFile
         '
         Me.ContextMenuStripFile.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.ContextMenuStripFile.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SaveMapimageToolStripMenuItem, Me.SaveCourseLabelListToolStripMenuItem, Me.SaveDataToolStripMenuItem, Me.ToolStripSeparator2, Me.ToolStripMenuItem1, Me.ToolStripSeparator3, Me.CloseToolStripMenuItem})
+        Me.ContextMenuStripFile.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SaveMapimageToolStripMenuItem, Me.SaveCourseLabelListToolStripMenuItem, Me.SaveDataToolStripMenuItem, Me.ToolStripSeparator2, Me.PrintMapImageToolStripMenuItem, Me.ToolStripSeparator3, Me.CloseToolStripMenuItem})
         Me.ContextMenuStripFile.Name = "ContextMenuStripFile"
         Me.ContextMenuStripFile.Size = New System.Drawing.Size(234, 168)
         '
@@ -338,11 +338,11 @@ Partial Public Class FormImage
         Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
         Me.ToolStripSeparator2.Size = New System.Drawing.Size(230, 6)
         '
-        'ToolStripMenuItem1
+        'PrintMapImageToolStripMenuItem
         '
-        Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
-        Me.ToolStripMenuItem1.Size = New System.Drawing.Size(233, 26)
-        Me.ToolStripMenuItem1.Text = "Print map image..."
+        Me.PrintMapImageToolStripMenuItem.Name = "PrintMapImageToolStripMenuItem"
+        Me.PrintMapImageToolStripMenuItem.Size = New System.Drawing.Size(233, 26)
+        Me.PrintMapImageToolStripMenuItem.Text = "Print map image..."
         '
         'ToolStripSeparator3
         '
@@ -512,7 +512,7 @@ Partial Public Class FormImage
 #End Region
 
 #Region "Print"
-    Private Sub printimage() Handles ToolStripMenuItem1.Click
+    Private Sub printimage() Handles PrintMapImageToolStripMenuItem.Click
 
         Try
 

@@ -5,7 +5,7 @@ Partial Public Class FormImage
     Inherits System.Windows.Forms.Form
 #Region " Windows Form Designer generated code "
 
-    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonLabelsMagnifier.Click
+    Private Sub ButtonLabelsMagnifier_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonLabelsMagnifier.Click
         ' Width 280 doubles as the enlarged-state flag; any other width is treated as normal.
         If ListBox1.Width = 280 Then
             ListBox1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!)

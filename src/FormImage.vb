@@ -62,7 +62,7 @@ Partial Public Class FormImage
     Friend WithEvents TextToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents CurvedTextToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ImageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MoveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 
     Dim bdr1 As Boolean = False ' flag for manipulation of border
     Private pts As Point

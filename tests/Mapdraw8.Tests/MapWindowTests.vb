@@ -270,17 +270,17 @@ Public Class MapWindowTests
         Dim main As Form1 = OpenMapWindow()
         mCount = 1 : mvalidate(1) = True : mOptions(1) = "redact" : mArray(1, 17) = 0
         frmImage.ButtonMenuDraw.PerformClick()
-        Assert.False(frmImage.UdoCutToolStripMenuItem.Enabled)
+        Assert.False(frmImage.UndoCutToolStripMenuItem.Enabled)
         frmImage.ContextMenuStripDraw.Close()
 
         mArray(1, 17) = 2
         frmImage.ButtonMenuDraw.PerformClick()
-        Assert.True(frmImage.UdoCutToolStripMenuItem.Enabled)
+        Assert.True(frmImage.UndoCutToolStripMenuItem.Enabled)
         frmImage.ContextMenuStripDraw.Close()
 
         mvalidate(1) = False
         frmImage.ButtonMenuDraw.PerformClick()
-        Assert.False(frmImage.UdoCutToolStripMenuItem.Enabled)
+        Assert.False(frmImage.UndoCutToolStripMenuItem.Enabled)
         frmImage.ContextMenuStripDraw.Close()
         mArray(1, 17) = 0 : mCount = 0
         main.Hide()

@@ -217,7 +217,7 @@ Public Class MarkupTests
 
     <Fact>
     Public Sub HighlightAndEraseAreDragged()
-        frmImage.ToolStripMenuItem2.PerformClick()
+        frmImage.HighlightToolStripMenuItem.PerformClick()
         Drag(10, 10, 40, 20)
         frmImage.EraseToolStripMenuItem.PerformClick()
         Drag(50, 50, 70, 80)
@@ -236,7 +236,7 @@ Public Class MarkupTests
         Using g As Graphics = Graphics.FromImage(bmp)
             g.FillRectangle(Brushes.Black, 300, 300, 60, 60)
         End Using
-        frmImage.MoveToolStripMenuItem.PerformClick()
+        frmImage.CutToolStripMenuItem.PerformClick()
         Drag(90, 90, 130, 130)
         Assert.Equal("redact", mOptions(1))
         Assert.Equal("image", mOptions(2))
@@ -247,7 +247,7 @@ Public Class MarkupTests
         Raise("OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 160, 110, 0))
         Assert.Equal(420.0!, Bounds(2).X)
         Assert.Equal(270.0!, Bounds(1).X)
-        frmImage.UdoCutToolStripMenuItem.PerformClick()
+        frmImage.UndoCutToolStripMenuItem.PerformClick()
         Assert.False(mvalidate(1))
         Assert.False(mvalidate(2))
     End Sub
@@ -409,9 +409,9 @@ Public Class MarkupTests
 
     <Fact>
     Public Sub TopmostItemIsSelectedFirst()
-        frmImage.ToolStripMenuItem2.PerformClick()
+        frmImage.HighlightToolStripMenuItem.PerformClick()
         Drag(10, 10, 60, 60)
-        frmImage.ToolStripMenuItem2.PerformClick()
+        frmImage.HighlightToolStripMenuItem.PerformClick()
         Drag(40, 40, 90, 90)
         ClickAt(50, 50)
         Assert.Equal(2, currentitem)
