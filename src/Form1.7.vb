@@ -539,7 +539,7 @@ Partial Public Class Form1
             Application.DoEvents()
             frmImage = New FormImage
             frmImage.ButtonBack.Enabled = True
-            frmImage.ButtonOptions.Enabled = True
+            frmImage.ButtonEditLabels.Enabled = True
             frmImage.SaveCourseLabelListToolStripMenuItem.Enabled = True
             frmImage.Show()
             drawcoursetable()

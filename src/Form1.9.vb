@@ -579,7 +579,7 @@ Partial Public Class Form1
 
             frmImage = New FormImage
             frmImage.ButtonBack.Enabled = False
-            frmImage.ButtonOptions.Enabled = False
+            frmImage.ButtonEditLabels.Enabled = False
             frmImage.SaveCourseLabelListToolStripMenuItem.Enabled = False
             frmImage.PictureBox1.Image = bmp
             mCount = 0

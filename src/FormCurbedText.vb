@@ -131,7 +131,7 @@ Public Class FormCurbedText
 
   Private Sub ButtonPaste_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPaste.Click
     Try
-      Textbox1.Text = frmImage.ListBox1.SelectedItem
+      Textbox1.Text = frmImage.ListBoxCourseLabels.SelectedItem
     Catch ex As Exception
 
     End Try

@@ -5,7 +5,7 @@ Partial Class FormImage
 	Friend WithEvents ImageListCursors As System.Windows.Forms.ImageList
 	Friend WithEvents PanelResize As System.Windows.Forms.Panel
     Friend WithEvents FontDialog1 As System.Windows.Forms.FontDialog
-    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents TimerLabelHold As System.Windows.Forms.Timer
     Friend WithEvents UndoCutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
     Friend WithEvents ButtonBack As Button

@@ -214,7 +214,7 @@ Partial Public Class FormImage
             MessageBox.Show("Cannot find the Mapdraw_user_guide.pdf, or a PDF viewer is not available.  Please open the user guide from the C:\Program Files\Northwind Software\AppendTIFF folder " & vbCrLf & vbCrLf & ex.Message, "Help", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
-    Private Sub ListBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.Click
+    Private Sub ListBoxCourseLabels_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBoxCourseLabels.Click
 
     End Sub
 
@@ -328,9 +328,9 @@ Partial Public Class FormImage
                                                 ' section number minus one. savereferencelist strips
                                                 ' that prefix again.
                                                 ind1 = (arr_sections(i, 0) - 1)
-                                                temps1 = frmImage.ListBox1.Items(ind1)
+                                                temps1 = frmImage.ListBoxCourseLabels.Items(ind1)
                                                 If Not temps1.StartsWith("*") Then
-                                                    frmImage.ListBox1.Items(ind1) = "*" & temps1.Trim
+                                                    frmImage.ListBoxCourseLabels.Items(ind1) = "*" & temps1.Trim
                                                 End If
                                                 stra = ""
                                             End If
@@ -447,8 +447,8 @@ Partial Public Class FormImage
                 jlast = -1
                 ' Blank entries are skipped. One leading "#" and then one leading "*" are removed,
                 ' so "#*" loses both but "*#" keeps the "#".
-                For j = 0 To ListBox1.Items.Count - 1
-                    s = ListBox1.Items(j).trim
+                For j = 0 To ListBoxCourseLabels.Items.Count - 1
+                    s = ListBoxCourseLabels.Items(j).trim
                     If Not s = "" Then
                         If s.StartsWith("#") Then s = s.Substring(1)
                         If s.StartsWith("*") Then s = s.Substring(1)
@@ -501,24 +501,24 @@ Partial Public Class FormImage
         MessageBox.Show(temps, "Help", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
-    Private Sub Panel1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Panel1.Paint
+    Private Sub PanelMap_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PanelMap.Paint
 
     End Sub
 
-    Private Sub ButtonOptions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOptions.Click
+    Private Sub ButtonEditLabels_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonEditLabels.Click
         editlabels()
     End Sub
 
-    Public Sub editlabels() Handles Timer1.Tick
+    Public Sub editlabels() Handles TimerLabelHold.Tick
         Dim selstart As Integer, ind1 As Integer, s1 As String
         Dim colornow As Color
         Try
             ' Stopping the timer keeps it from firing during the modal dialog's message loop.
-            Timer1.Stop()
-            If ListBox1.SelectedItems.Count = 1 Then
+            TimerLabelHold.Stop()
+            If ListBoxCourseLabels.SelectedItems.Count = 1 Then
                 frmsections = New FormSections
-                ind1 = frmImage.ListBox1.SelectedIndex
-                s1 = frmImage.ListBox1.Text
+                ind1 = frmImage.ListBoxCourseLabels.SelectedIndex
+                s1 = frmImage.ListBoxCourseLabels.Text
                 selstart = s1.IndexOf(".")
                 frmsections.TextBox1.Text = s1.Substring(selstart + 2)
                 frmsections.TextBox1.Font = Control.DefaultFont
@@ -541,8 +541,8 @@ Partial Public Class FormImage
                 frmsections.CheckBoxInOutReversed.Checked = paths_opposite(ind1)
                 frmsections.CheckBoxSmallFont.Checked = paths_font(ind1)
 
-                frmsections.Top = ListBox1.Top + 10
-                frmsections.Left = ListBox1.Left - frmsections.Width
+                frmsections.Top = ListBoxCourseLabels.Top + 10
+                frmsections.Left = ListBoxCourseLabels.Left - frmsections.Width
                 ' Paste is offered only when the clipboard holds text (ContainsText: Mono gives no data
                 ' object for an empty clipboard).
                 If Clipboard.ContainsText() Then
@@ -553,12 +553,12 @@ Partial Public Class FormImage
 
                 frmsections.ShowDialog()
 
-            ElseIf ListBox1.SelectedItems.Count > 1 Then
+            ElseIf ListBoxCourseLabels.SelectedItems.Count > 1 Then
                 frmsections = New FormSections
                 frmsections.TextBox1.Visible = False
                 frmsections.Label1.Visible = False
-                frmsections.Top = ListBox1.Top + 10
-                frmsections.Left = ListBox1.Left - frmsections.Width
+                frmsections.Top = ListBoxCourseLabels.Top + 10
+                frmsections.Left = ListBoxCourseLabels.Left - frmsections.Width
                 frmsections.ButtonPaste.Visible = False
                 frmsections.ButtonColor.Enabled = False
                 frmsections.ShowDialog()
@@ -678,20 +678,20 @@ Partial Public Class FormImage
         frmMain.Activate()
     End Sub
 
-    Private Sub ListBox1_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListBox1.MouseDown
-        ' A label held down for one second opens the editor (Timer1.Tick runs editlabels).
-        Timer1.Stop()
-        Timer1.Interval = 1000
-        Timer1.Start()
+    Private Sub ListBoxCourseLabels_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListBoxCourseLabels.MouseDown
+        ' A label held down for one second opens the editor (TimerLabelHold.Tick runs editlabels).
+        TimerLabelHold.Stop()
+        TimerLabelHold.Interval = 1000
+        TimerLabelHold.Start()
     End Sub
 
-    Private Sub ListBox1_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListBox1.MouseUp
+    Private Sub ListBoxCourseLabels_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListBoxCourseLabels.MouseUp
         ' Let go before the second is up: a plain click, no editor.
-        Timer1.Stop()
+        TimerLabelHold.Stop()
     End Sub
 
-    Private Sub ListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
-        ButtonCopy.Enabled = ListBox1.SelectedItems.Count > 0
+    Private Sub ListBoxCourseLabels_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBoxCourseLabels.SelectedIndexChanged
+        ButtonCopy.Enabled = ListBoxCourseLabels.SelectedItems.Count > 0
     End Sub
 
     Private Sub ButtonCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCopy.Click
@@ -699,7 +699,7 @@ Partial Public Class FormImage
         ' shows it in the editor.
         Dim s As String, temps As String = ""
         Try
-            For Each item As Object In ListBox1.SelectedItems
+            For Each item As Object In ListBoxCourseLabels.SelectedItems
                 s = item.ToString
                 If temps <> "" Then temps = temps & vbCrLf
                 temps = temps & s.Substring(s.IndexOf(".") + 2)
@@ -724,9 +724,9 @@ Partial Public Class FormImage
 
     Private Sub FormImage_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         ' The panel takes the width left after the list box plus a 40-pixel margin.
-        Panel1.Width = Me.Width - Panel1.Left - ListBox1.Width - 40
-        Panel1.Height = Me.Height - Panel1.Top - 44
-        ListBox1.Height = Me.Height - ListBox1.Top - 40
+        PanelMap.Width = Me.Width - PanelMap.Left - ListBoxCourseLabels.Width - 40
+        PanelMap.Height = Me.Height - PanelMap.Top - 44
+        ListBoxCourseLabels.Height = Me.Height - ListBoxCourseLabels.Top - 40
         PanelMenu.Width = Me.Width
     End Sub
 

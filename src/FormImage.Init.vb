@@ -19,10 +19,10 @@ Partial Public Class FormImage
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FormImage))
-        Me.Panel1 = New System.Windows.Forms.Panel()
+        Me.PanelMap = New System.Windows.Forms.Panel()
         Me.PanelResize = New System.Windows.Forms.Panel()
         Me.PictureBox1 = New System.Windows.Forms.PictureBox()
-        Me.ListBox1 = New System.Windows.Forms.ListBox()
+        Me.ListBoxCourseLabels = New System.Windows.Forms.ListBox()
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog()
         Me.PrintDialog1 = New System.Windows.Forms.PrintDialog()
         Me.PrintDocument1 = New System.Drawing.Printing.PrintDocument()
@@ -36,7 +36,7 @@ Partial Public Class FormImage
         Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
         Me.LinkLabelHelp = New System.Windows.Forms.LinkLabel()
         Me.SaveFileDialog2 = New System.Windows.Forms.SaveFileDialog()
-        Me.ButtonOptions = New System.Windows.Forms.Button()
+        Me.ButtonEditLabels = New System.Windows.Forms.Button()
         Me.PanelMenu = New System.Windows.Forms.Panel()
         Me.ButtonBack = New System.Windows.Forms.Button()
         Me.ButtonLabelsMagnifier = New System.Windows.Forms.Button()
@@ -55,7 +55,7 @@ Partial Public Class FormImage
         Me.UndoCutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ImageListCursors = New System.Windows.Forms.ImageList(Me.components)
         Me.FontDialog1 = New System.Windows.Forms.FontDialog()
-        Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
+        Me.TimerLabelHold = New System.Windows.Forms.Timer(Me.components)
         Me.ContextMenuStripFile = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.SaveMapimageToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SaveCourseLabelListToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -66,7 +66,7 @@ Partial Public Class FormImage
         Me.ButtonCopy = New System.Windows.Forms.Button()
         Me.LabelCourseLabels = New System.Windows.Forms.Label()
         Me.SaveDataToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Panel1.SuspendLayout()
+        Me.PanelMap.SuspendLayout()
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ErrorProvider1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.PanelMenu.SuspendLayout()
@@ -74,16 +74,16 @@ Partial Public Class FormImage
         Me.ContextMenuStripFile.SuspendLayout()
         Me.SuspendLayout()
         '
-        'Panel1
+        'PanelMap
         '
-        Me.Panel1.AutoScroll = True
-        Me.Panel1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Panel1.Controls.Add(Me.PanelResize)
-        Me.Panel1.Controls.Add(Me.PictureBox1)
-        Me.Panel1.Location = New System.Drawing.Point(0, 66)
-        Me.Panel1.Name = "Panel1"
-        Me.Panel1.Size = New System.Drawing.Size(500, 279)
-        Me.Panel1.TabIndex = 0
+        Me.PanelMap.AutoScroll = True
+        Me.PanelMap.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.PanelMap.Controls.Add(Me.PanelResize)
+        Me.PanelMap.Controls.Add(Me.PictureBox1)
+        Me.PanelMap.Location = New System.Drawing.Point(0, 66)
+        Me.PanelMap.Name = "PanelMap"
+        Me.PanelMap.Size = New System.Drawing.Size(500, 279)
+        Me.PanelMap.TabIndex = 0
         '
         'PanelResize
         '
@@ -104,16 +104,16 @@ Partial Public Class FormImage
         Me.PictureBox1.TabIndex = 0
         Me.PictureBox1.TabStop = False
         '
-        'ListBox1
+        'ListBoxCourseLabels
         '
-        Me.ListBox1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.ListBox1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.ListBox1.ItemHeight = 16
-        Me.ListBox1.Location = New System.Drawing.Point(936, 130)
-        Me.ListBox1.Name = "ListBox1"
-        Me.ListBox1.SelectionMode = System.Windows.Forms.SelectionMode.MultiExtended
-        Me.ListBox1.Size = New System.Drawing.Size(183, 260)
-        Me.ListBox1.TabIndex = 2
+        Me.ListBoxCourseLabels.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.ListBoxCourseLabels.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ListBoxCourseLabels.ItemHeight = 16
+        Me.ListBoxCourseLabels.Location = New System.Drawing.Point(936, 130)
+        Me.ListBoxCourseLabels.Name = "ListBoxCourseLabels"
+        Me.ListBoxCourseLabels.SelectionMode = System.Windows.Forms.SelectionMode.MultiExtended
+        Me.ListBoxCourseLabels.Size = New System.Drawing.Size(183, 260)
+        Me.ListBoxCourseLabels.TabIndex = 2
         '
         'PrintDialog1
         '
@@ -188,15 +188,15 @@ Partial Public Class FormImage
         Me.LinkLabelHelp.TabStop = True
         Me.LinkLabelHelp.Text = "Help"
         '
-        'ButtonOptions
+        'ButtonEditLabels
         '
-        Me.ButtonOptions.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.ButtonOptions.Location = New System.Drawing.Point(936, 93)
-        Me.ButtonOptions.Name = "ButtonOptions"
-        Me.ButtonOptions.Size = New System.Drawing.Size(61, 23)
-        Me.ButtonOptions.TabIndex = 15
-        Me.ButtonOptions.Text = "Edit"
-        Me.ButtonOptions.UseVisualStyleBackColor = True
+        Me.ButtonEditLabels.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.ButtonEditLabels.Location = New System.Drawing.Point(936, 93)
+        Me.ButtonEditLabels.Name = "ButtonEditLabels"
+        Me.ButtonEditLabels.Size = New System.Drawing.Size(61, 23)
+        Me.ButtonEditLabels.TabIndex = 15
+        Me.ButtonEditLabels.Text = "Edit"
+        Me.ButtonEditLabels.UseVisualStyleBackColor = True
         '
         'PanelMenu
         '
@@ -390,9 +390,9 @@ Partial Public Class FormImage
         Me.Controls.Add(Me.ButtonCopy)
         Me.Controls.Add(Me.ButtonLabelsMagnifier)
         Me.Controls.Add(Me.PanelMenu)
-        Me.Controls.Add(Me.ListBox1)
-        Me.Controls.Add(Me.ButtonOptions)
-        Me.Controls.Add(Me.Panel1)
+        Me.Controls.Add(Me.ListBoxCourseLabels)
+        Me.Controls.Add(Me.ButtonEditLabels)
+        Me.Controls.Add(Me.PanelMap)
         Me.Controls.Add(Me.LinkLabelHelp)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False
@@ -401,7 +401,7 @@ Partial Public Class FormImage
         Me.SizeGripStyle = System.Windows.Forms.SizeGripStyle.Hide
         Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
         Me.Text = "Daldanor Mapdraw (Map Edit)"
-        Me.Panel1.ResumeLayout(False)
+        Me.PanelMap.ResumeLayout(False)
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ErrorProvider1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.PanelMenu.ResumeLayout(False)
@@ -452,31 +452,31 @@ Partial Public Class FormImage
             ' Below 880 px the list is hidden and the panel fills the width, e.g. a 800 px working
             ' area gives cr 792 and a panel 762 wide.
             If cr < 880 Then
-                Panel1.Width = cr - 30
-                ListBox1.Visible = False
+                PanelMap.Width = cr - 30
+                ListBoxCourseLabels.Visible = False
             Else
-                Panel1.Width = 830
-                ListBox1.Visible = True
+                PanelMap.Width = 830
+                ListBoxCourseLabels.Visible = True
             End If
 
 
             row = "D"
-            Panel1.Height = hr - 112
-            Panel1.Top = PanelMenu.Height + 12
+            PanelMap.Height = hr - 112
+            PanelMap.Top = PanelMenu.Height + 12
 
             row = "E"
-            ListBox1.Height = Panel1.Height - 40
+            ListBoxCourseLabels.Height = PanelMap.Height - 40
 
-            LabelCourseLabels.Top = Panel1.Top
-            LinkLabelHelp.Top = Panel1.Top
-            ButtonOptions.Top = Panel1.Top + 18
-            ButtonCopy.Top = Panel1.Top + 18
-            ButtonLabelsMagnifier.Top = Panel1.Top + 18
+            LabelCourseLabels.Top = PanelMap.Top
+            LinkLabelHelp.Top = PanelMap.Top
+            ButtonEditLabels.Top = PanelMap.Top + 18
+            ButtonCopy.Top = PanelMap.Top + 18
+            ButtonLabelsMagnifier.Top = PanelMap.Top + 18
 
 
             row = "F"
             ' The list width is counted even when hidden: 0 + 830 + 8 + 183 + 24 = 1045.
-            Me.Width = Panel1.Left + Panel1.Width + 8 + ListBox1.Width + 24
+            Me.Width = PanelMap.Left + PanelMap.Width + 8 + ListBoxCourseLabels.Width + 24
             Me.Height = Screen.PrimaryScreen.Bounds.Height - 60
 
             maxsize.Width = Me.Width + 100
@@ -488,7 +488,7 @@ Partial Public Class FormImage
             row = "G"
             For i As Integer = 0 To toprecord
                 If Not arr_sections(i, 0) = "" Then
-                    ListBox1.Items.Add(arr_sections(i, 0) & ". " & arr_sections(i, 1))
+                    ListBoxCourseLabels.Items.Add(arr_sections(i, 0) & ". " & arr_sections(i, 1))
                 End If
             Next
 
@@ -498,7 +498,7 @@ Partial Public Class FormImage
             pts = PanelMenu.PointToScreen(New Point(0, 0))
             ' With list height set to panel height minus 40, this puts the list top 40 below the
             ' panel top and aligns their bottoms.
-            ListBox1.Top = Panel1.Top + Panel1.Height - ListBox1.Height
+            ListBoxCourseLabels.Top = PanelMap.Top + PanelMap.Height - ListBoxCourseLabels.Height
 
             gpb = PictureBox1.CreateGraphics()
             gpb.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.AntiAlias

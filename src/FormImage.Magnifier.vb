@@ -7,15 +7,15 @@ Partial Public Class FormImage
 
     Private Sub ButtonLabelsMagnifier_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonLabelsMagnifier.Click
         ' Width 280 doubles as the enlarged-state flag; any other width is treated as normal.
-        If ListBox1.Width = 280 Then
-            ListBox1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!)
-            ListBox1.Width = 183
+        If ListBoxCourseLabels.Width = 280 Then
+            ListBoxCourseLabels.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!)
+            ListBoxCourseLabels.Width = 183
             ' 97 is 280 minus 183, so the right edge stays put.
-            ListBox1.Left = ListBox1.Left + 97
+            ListBoxCourseLabels.Left = ListBoxCourseLabels.Left + 97
         Else
-            ListBox1.Font = New System.Drawing.Font("Microsoft Sans Serif", 16.0!)
-            ListBox1.Width = 280
-            ListBox1.Left = ListBox1.Left - 97
+            ListBoxCourseLabels.Font = New System.Drawing.Font("Microsoft Sans Serif", 16.0!)
+            ListBoxCourseLabels.Width = 280
+            ListBoxCourseLabels.Left = ListBoxCourseLabels.Left - 97
         End If
     End Sub
 

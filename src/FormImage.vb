@@ -36,9 +36,9 @@ Partial Public Class FormImage
     ''' Handlers declared with Handles on these fields attach when a control is assigned; assigning
     ''' a new instance moves the handlers to it.
     ''' </summary>
-    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents PanelMap As System.Windows.Forms.Panel
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
-    Friend WithEvents ListBox1 As System.Windows.Forms.ListBox
+    Friend WithEvents ListBoxCourseLabels As System.Windows.Forms.ListBox
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
     Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
     Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
@@ -48,7 +48,7 @@ Partial Public Class FormImage
     Friend WithEvents ErrorProvider1 As System.Windows.Forms.ErrorProvider
     Friend WithEvents LinkLabelHelp As System.Windows.Forms.LinkLabel
     Friend WithEvents SaveFileDialog2 As System.Windows.Forms.SaveFileDialog
-    Friend WithEvents ButtonOptions As System.Windows.Forms.Button
+    Friend WithEvents ButtonEditLabels As System.Windows.Forms.Button
     Friend WithEvents PanelMenu As System.Windows.Forms.Panel
     Friend WithEvents ButtonMenuDraw As System.Windows.Forms.Button
     Friend WithEvents ButtonMenuFile As System.Windows.Forms.Button

@@ -16,13 +16,13 @@ Public Class FormSections
     Private Sub OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK.Click
         Dim ind As Integer, s As String
         ' The redraw may rewrite list entries (and with them the selection): keep the selection.
-        Dim selected As New List(Of Integer)(frmImage.ListBox1.SelectedIndices.Cast(Of Integer)())
+        Dim selected As New List(Of Integer)(frmImage.ListBoxCourseLabels.SelectedIndices.Cast(Of Integer)())
         Try
             ' The list index is the index into the paths_ arrays (see editlabels). With one entry
             ' selected the text and colour apply too; with several only the three boxes.
             For Each ind In selected
                 If selected.Count = 1 Then
-                    s = frmImage.ListBox1.Items(ind)
+                    s = frmImage.ListBoxCourseLabels.Items(ind)
                     ' Text left as the list shows it keeps the course text (and its label style).
                     If TextBox1.Text.Trim = s.Substring(s.IndexOf(".") + 2).Trim Then
                         paths_text(ind) = ""
@@ -50,10 +50,10 @@ Public Class FormSections
             ' Changed and hidden labels get the "#" prefix that savereferencelist strips; it
             ' goes in front of a "*" that drawsections_auto may have set.
             For Each ind In selected
-                s = frmImage.ListBox1.Items(ind)
+                s = frmImage.ListBoxCourseLabels.Items(ind)
                 If (paths_text(ind) <> "" Or paths_color(ind) <> Color.Empty Or paths_blank(ind) Or paths_opposite(ind) Or paths_font(ind)) _
                     And Not s.StartsWith("#") Then
-                    frmImage.ListBox1.Items(ind) = "#" & s
+                    frmImage.ListBoxCourseLabels.Items(ind) = "#" & s
                 End If
             Next
         Catch ex As Exception

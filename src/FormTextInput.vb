@@ -164,7 +164,7 @@ Public Class FormTextInput
 
     Private Sub ButtonPaste_Click(sender As Object, e As EventArgs) Handles ButtonPaste.Click
         Try
-            Dim text As String = CStr(frmImage.ListBox1.SelectedItem)
+            Dim text As String = CStr(frmImage.ListBoxCourseLabels.SelectedItem)
             ' A leading "*" on a list entry is dropped before copying. With no selection the error
             ' is caught and the text stays as it was.
             If text.StartsWith("*") Then

@@ -123,7 +123,7 @@ Public Class MapWindowTests
     <Fact>
     Public Sub SaveCourseLabelListWritesTheListWithoutMarks()
         Dim main As Form1 = OpenMapWindow()
-        frmImage.ListBox1.Items(1) = "#*" & frmImage.ListBox1.Items(1)
+        frmImage.ListBoxCourseLabels.Items(1) = "#*" & frmImage.ListBoxCourseLabels.Items(1)
         Dim file As String = TempFile(".txt")
         FillFileDialog(frmImage.SaveFileDialog1, file)
         frmImage.SaveCourseLabelListToolStripMenuItem.PerformClick()
@@ -148,16 +148,16 @@ Public Class MapWindowTests
     Public Sub EditLabelsAppliesTextColourAndHideAndRedrawsTheLabels()
         Dim main As Form1 = OpenMapWindow()
         Dim before As Image = frmImage.PictureBox1.Image
-        frmImage.ListBox1.SelectedIndex = 0
+        frmImage.ListBoxCourseLabels.SelectedIndex = 0
         Answering(Sub(f)
                       Dim d As FormSections = f
                       d.TextBox1.Text = "Ridge"
                       d.ColorDialog1.Color = Color.Red
                       d.OK.PerformClick()
-                  End Sub, AddressOf frmImage.ButtonOptions.PerformClick, "FormSections")
+                  End Sub, AddressOf frmImage.ButtonEditLabels.PerformClick, "FormSections")
         Assert.Equal("Ridge", paths_text(0))
         Assert.Equal(Color.Red, paths_color(0))
-        Assert.Equal("#1. N 0° E 100'", frmImage.ListBox1.Items(0))
+        Assert.Equal("#1. N 0° E 100'", frmImage.ListBoxCourseLabels.Items(0))
         Assert.NotSame(before, frmImage.PictureBox1.Image)
         ' The first label (beside the middle of the north line) is now drawn in red on the page.
         Dim red As Integer = 0
@@ -169,22 +169,22 @@ Public Class MapWindowTests
         Next
         Assert.True(red > 20)
 
-        frmImage.ListBox1.ClearSelected()
-        frmImage.ListBox1.SelectedIndex = 1
+        frmImage.ListBoxCourseLabels.ClearSelected()
+        frmImage.ListBoxCourseLabels.SelectedIndex = 1
         Answering(Sub(f)
                       Dim d As FormSections = f
                       d.CheckBoxHideLabel.Checked = True
                       d.OK.PerformClick()
-                  End Sub, AddressOf frmImage.ButtonOptions.PerformClick, "FormSections")
+                  End Sub, AddressOf frmImage.ButtonEditLabels.PerformClick, "FormSections")
         Assert.True(paths_blank(1))
         Assert.Equal("", paths_text(1))
-        Assert.Equal("#2. N 90° E 100'", frmImage.ListBox1.Items(1))
+        Assert.Equal("#2. N 90° E 100'", frmImage.ListBoxCourseLabels.Items(1))
         Assert.Equal("Ridge", paths_text(0))
         main.Hide()
         ' A label under five characters that is too wide for its short course is left off, with
         ' no error.
         main = OpenMapWindow("N,0,,,E,100", "N,90,,,E,100", "S,0,,,W,100", "S,90,,,W,99.8", "S,90,,,W,0.2")
-        frmImage.ListBox1.SelectedIndex = 4
+        frmImage.ListBoxCourseLabels.SelectedIndex = 4
         Assert.DoesNotContain("Error57", Answering(Sub(f)
                                                        Dim d = TryCast(f, FormSections)
                                                        If d Is Nothing Then
@@ -194,7 +194,7 @@ Public Class MapWindowTests
                                                            d.TextBox1.Text = "A"
                                                            d.BeginInvoke(New Action(AddressOf d.OK.PerformClick))
                                                        End If
-                                                   End Sub, AddressOf frmImage.ButtonOptions.PerformClick))
+                                                   End Sub, AddressOf frmImage.ButtonEditLabels.PerformClick))
         Assert.Equal("A", paths_text(4))
         main.Hide()
     End Sub
@@ -202,23 +202,23 @@ Public Class MapWindowTests
     <Fact>
     Public Sub HoldingALabelOneSecondOpensTheEditorAndAClickDoesNot()
         Dim main As Form1 = OpenMapWindow()
-        frmImage.ListBox1.SelectedIndex = 2
+        frmImage.ListBoxCourseLabels.SelectedIndex = 2
         Dim down As MethodInfo = GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance)
         Dim up As MethodInfo = GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance)
         Dim args As New MouseEventArgs(MouseButtons.Left, 1, 10, 40, 0)
 
         Assert.Empty(Answering(Click("Cancel"), Sub()
-                                                    down.Invoke(frmImage.ListBox1, {args})
+                                                    down.Invoke(frmImage.ListBoxCourseLabels, {args})
                                                     Pump(500)
-                                                    up.Invoke(frmImage.ListBox1, {args})
+                                                    up.Invoke(frmImage.ListBoxCourseLabels, {args})
                                                     Pump(1000)
                                                 End Sub, "FormSections"))
 
         Assert.Single(Answering(Click("Cancel"), Sub()
-                                                     down.Invoke(frmImage.ListBox1, {args})
+                                                     down.Invoke(frmImage.ListBoxCourseLabels, {args})
                                                      Pump(1500)
                                                  End Sub, "FormSections"))
-        Assert.False(frmImage.Timer1.Enabled)
+        Assert.False(frmImage.TimerLabelHold.Enabled)
         main.Hide()
     End Sub
 
@@ -226,14 +226,14 @@ Public Class MapWindowTests
     Public Sub CopyPutsTheLabelTextOnTheClipboardAndTheEditorPastesIt()
         Dim main As Form1 = OpenMapWindow()
         Assert.False(frmImage.ButtonCopy.Enabled)
-        frmImage.ListBox1.SetSelected(0, True)
-        frmImage.ListBox1.SetSelected(2, True)
+        frmImage.ListBoxCourseLabels.SetSelected(0, True)
+        frmImage.ListBoxCourseLabels.SetSelected(2, True)
         Assert.True(frmImage.ButtonCopy.Enabled)
         frmImage.ButtonCopy.PerformClick()
         Assert.Equal("N 0° E 100'" & vbCrLf & "S 0° W 100'", Clipboard.GetText())
 
-        frmImage.ListBox1.ClearSelected()
-        frmImage.ListBox1.SelectedIndex = 3
+        frmImage.ListBoxCourseLabels.ClearSelected()
+        frmImage.ListBoxCourseLabels.SelectedIndex = 3
         Dim pasted As String = Nothing
         Answering(Sub(f)
                       Dim d As FormSections = f
@@ -241,7 +241,7 @@ Public Class MapWindowTests
                       d.ButtonPaste.PerformClick()
                       pasted = d.TextBox1.Text
                       d.Cancel.PerformClick()
-                  End Sub, AddressOf frmImage.ButtonOptions.PerformClick, "FormSections")
+                  End Sub, AddressOf frmImage.ButtonEditLabels.PerformClick, "FormSections")
         Assert.Equal("N 0° E 100'" & vbCrLf & "S 0° W 100'", pasted)
         main.Hide()
     End Sub
@@ -290,25 +290,25 @@ Public Class MapWindowTests
     Public Sub EditorLeavesUnchangedTextAndBlackAsDefaultsAndEditsSeveralLabelsAtOnce()
         Dim main As Form1 = OpenMapWindow()
         ' OK with nothing changed: no custom text, no colour, no mark.
-        frmImage.ListBox1.SelectedIndex = 0
-        Answering(Click("OK"), AddressOf frmImage.ButtonOptions.PerformClick, "FormSections")
+        frmImage.ListBoxCourseLabels.SelectedIndex = 0
+        Answering(Click("OK"), AddressOf frmImage.ButtonEditLabels.PerformClick, "FormSections")
         Assert.Equal("", paths_text(0))
         Assert.Equal(Color.Empty, paths_color(0))
-        Assert.Equal("1. N 0° E 100'", frmImage.ListBox1.Items(0))
+        Assert.Equal("1. N 0° E 100'", frmImage.ListBoxCourseLabels.Items(0))
 
         ' Several labels: only the boxes apply, to each of them.
-        frmImage.ListBox1.SetSelected(1, True)
-        frmImage.ListBox1.SetSelected(3, True)
+        frmImage.ListBoxCourseLabels.SetSelected(1, True)
+        frmImage.ListBoxCourseLabels.SetSelected(3, True)
         Answering(Sub(f)
                       Dim d As FormSections = f
                       d.CheckBoxSmallFont.Checked = True
                       d.CheckBoxInOutReversed.Checked = True
                       d.OK.PerformClick()
-                  End Sub, AddressOf frmImage.ButtonOptions.PerformClick, "FormSections")
+                  End Sub, AddressOf frmImage.ButtonEditLabels.PerformClick, "FormSections")
         For Each i As Integer In {0, 1, 3}
             Assert.True(paths_font(i))
             Assert.True(paths_opposite(i))
-            Assert.StartsWith("#", frmImage.ListBox1.Items(i))
+            Assert.StartsWith("#", frmImage.ListBoxCourseLabels.Items(i))
         Next
         Assert.False(paths_font(2))
         main.Hide()
