@@ -141,7 +141,7 @@ Public Class FormAdjustment
             ' painted over. The flag lets findpoint know a frame is on screen.
             frmImage.PictureBox1.Refresh()
             ControlPaint.DrawReversibleFrame(controlpaintrect, Color.DarkBlue, System.Windows.Forms.FrameStyle.Thick)
-            pathadjustmentfranedrawn = True
+            pathadjustmentframedrawn = True
         Catch ex As Exception
             Beep()
             Exit Sub
@@ -185,9 +185,9 @@ Public Class FormAdjustment
             backcolor = Color.DarkBlue
             ' A reversible frame drawn twice over the same rectangle erases itself. This must run
             ' before controlpaintrect is moved.
-            If pathadjustmentfranedrawn Then
+            If pathadjustmentframedrawn Then
                 ControlPaint.DrawReversibleFrame(controlpaintrect, backcolor, System.Windows.Forms.FrameStyle.Thick)
-                pathadjustmentfranedrawn = False
+                pathadjustmentframedrawn = False
             End If
             If mOptions(currentitem) = "outline" Then
                 If forw = 0 Then
@@ -229,7 +229,7 @@ Public Class FormAdjustment
             controlpaintrect.Width = 16
             controlpaintrect.Height = 16
             ControlPaint.DrawReversibleFrame(controlpaintrect, backcolor, System.Windows.Forms.FrameStyle.Thick)
-            pathadjustmentfranedrawn = True
+            pathadjustmentframedrawn = True
         Catch ex As Exception
             Beep()
             Exit Sub

@@ -8,8 +8,8 @@ Partial Public Class FormImage
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         Dim imageheight As Integer, imagewidth As Integer, pagewidth As Integer, pageheight As Integer
-        Dim ratio As Single, soucerepctwidth As Single, soucerepctheight As Single
-        Dim destrect As Rectangle, temps As String
+        Dim ratio As Single, widthratio As Single, heightratio As Single
+        Dim destrect As Rectangle
         Try
             If bmp3 IsNot Nothing Then
                 bmp3.Dispose()
@@ -34,9 +34,7 @@ Partial Public Class FormImage
             ' size in pixels.
             pagewidth = PrintDocument1.DefaultPageSettings.Bounds.Width
             pageheight = PrintDocument1.DefaultPageSettings.Bounds.Height
-            temps = "Mapdraw"
-
-            PrintDocument1.DocumentName = temps
+            PrintDocument1.DocumentName = "Mapdraw"
 
             imageheight = bmp3.Height
             imagewidth = bmp3.Width
@@ -45,12 +43,12 @@ Partial Public Class FormImage
             ' ratios keeps the aspect. Example: a 3000x2000 image on an 850x1100 page gives
             ' min(0.283, 0.55) = 0.283, so it is drawn at 850x566.
             If imagewidth > pagewidth Or imageheight > pageheight Then
-                soucerepctwidth = pagewidth / imagewidth
-                soucerepctheight = pageheight / imageheight
-                If soucerepctwidth > soucerepctheight Then
-                    ratio = soucerepctheight
+                widthratio = pagewidth / imagewidth
+                heightratio = pageheight / imageheight
+                If widthratio > heightratio Then
+                    ratio = heightratio
                 Else
-                    ratio = soucerepctwidth
+                    ratio = widthratio
                 End If
             Else
                 ratio = 1

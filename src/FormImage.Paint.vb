@@ -6,7 +6,7 @@ Partial Public Class FormImage
     Inherits System.Windows.Forms.Form
 
     Private Sub PictureBox1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PictureBox1.Paint
-        pathadjustmentfranedrawn = False
+        pathadjustmentframedrawn = False
         Try
             If mCount > 0 Then
                 Dim scoords As Point = PictureBox1.PointToScreen(New Point(0, 0))
@@ -71,7 +71,7 @@ Partial Public Class FormImage
                                     counter += 1
                                     If counter > 10 Then
                                         selected = True
-                                        GoTo ezit
+                                        GoTo endscan
                                     End If
                                 Else
                                     counter = 0
@@ -79,7 +79,7 @@ Partial Public Class FormImage
                             Catch ex As Exception
                             End Try
                         Next cX
-ezit:
+endscan:
                         ' On white background, the fill is painted opaque and the page copy is
                         ' laid on top with pure white made transparent. Dark marks stay crisp over
                         ' a full-strength colour. Otherwise a 50% alpha fill is used.
@@ -439,7 +439,7 @@ ezit:
                             ' test also catches NaN: when both ends coincide, length is 0 and 0/0
                             ' is NaN, which fails every comparison, so the angle becomes 0.1
                             ' rather than NaN.
-                            sweepangle = CSng(Math.Acos((endPoint.X - startPoint.X) / length) * 180 / Math.PI)
+                            sweepangle = Math.Acos((endPoint.X - startPoint.X) / length) * 180 / Math.PI
                             If Not (sweepangle >= 0.1) Then
                                 sweepangle = 0.1
                             End If
@@ -455,10 +455,10 @@ ezit:
                             ' Centres the arc's sweep on the chord direction turned by 270
                             ' degrees. With the chord at 0 and a sweep of 88, the arc starts at
                             ' 226.
-                            startAngle = CSng(sweepangle + 270 - sweep / 2)
+                            startAngle = sweepangle + 270 - sweep / 2
                             'end special
                             Dim pathTop As New System.Drawing.Drawing2D.GraphicsPath()
-                            pathTop.AddArc(New Rectangle(CInt(startPoint.X), CInt(startPoint.Y), CInt(size), CInt(size)), startAngle, sweep)
+                            pathTop.AddArc(New Rectangle(CInt(startPoint.X), CInt(startPoint.Y), size, size), startAngle, sweep)
                             ' The arc is built in a box whose top-left corner is the start point,
                             ' so its first point lands elsewhere. The graphics are shifted by the
                             ' difference so the drawn arc begins exactly at the stored start
@@ -718,7 +718,7 @@ ezit:
                             m2.Rotate(mArray(i, 2), Drawing2D.MatrixOrder.Prepend)
                             gpt.Transform(m2)
                             Dim m4 As New Drawing2D.Matrix()
-                            m4.Translate(CSng(deltax), CSng(deltay))
+                            m4.Translate(deltax, deltay)
                             gpt.Transform(m4)
                             mRegions(i) = New Region(gpt)
                         End If
@@ -793,7 +793,7 @@ ezit:
                                 Dim rectButton As New Rectangle(200, 16, 300, 80)
                                 Dim fillColor As System.Drawing.Color = System.Drawing.Color.FromArgb(128, System.Drawing.Color.Red)
                                 e.Graphics.FillRectangle(New SolidBrush(fillColor), rectButton)
-                                e.Graphics.DrawString(r, New Font("Arial", 10, FontStyle.Bold), Brushes.White, CSng(rectButton.X + rectButton.Width / 2), CInt(rectButton.Y + 15), stringFormat)
+                                e.Graphics.DrawString(r, New Font("Arial", 10, FontStyle.Bold), Brushes.White, CSng(rectButton.X + rectButton.Width / 2), rectButton.Y + 15, stringFormat)
 
                             End If
                             showredmessage = False

@@ -37,7 +37,7 @@ Public Module ModuleMarkup
     Public newinsert As Integer
     Public activeframe As Boolean
     Public showredmessage As Boolean = True
-    Public pathadjustmentfranedrawn As Boolean
+    Public pathadjustmentframedrawn As Boolean
     Public multilinetext As Boolean
     ''' <summary>
     ''' The Draw menu's tool in use: "" when none.
@@ -143,7 +143,7 @@ Public Module ModuleMarkup
                 y = Math.Min(y, previouspoint.Y)
             End If
             Dim dpi As Single = bmp.HorizontalResolution
-            Dim r As Single = CSng(CDbl(frmcurb.TextBoxDiameter.Text) / cm / 2 * dpi)
+            Dim r As Single = CDbl(frmcurb.TextBoxDiameter.Text) / cm / 2 * dpi
             Dim aspectangle As Single = CSng(frmcurb.TextBoxLocation.Text)
             Dim counter As Boolean = frmcurb.CheckBoxCounterclock.Checked
             ' Same scale as text items: the font is stored at dpi/100 times its size.
