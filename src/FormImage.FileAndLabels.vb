@@ -518,16 +518,16 @@ Partial Public Class FormImage
                 ind1 = frmImage.ListBoxCourseLabels.SelectedIndex
                 s1 = frmImage.ListBoxCourseLabels.Text
                 selstart = s1.IndexOf(".")
-                frmsections.TextBox1.Text = s1.Substring(selstart + 2)
-                frmsections.TextBox1.Font = Control.DefaultFont
+                frmsections.TextBoxLabelText.Text = s1.Substring(selstart + 2)
+                frmsections.TextBoxLabelText.Font = Control.DefaultFont
                 ' The list index is used directly as the index into the paths_ arrays, so list
                 ' order must match section order.
                 If paths_color(ind1) = Color.Empty Then
                     frmsections.ColorDialog1.Color = Color.Black
-                    frmsections.TextBox1.ForeColor = Color.Black
+                    frmsections.TextBoxLabelText.ForeColor = Color.Black
                 Else
                     frmsections.ColorDialog1.Color = paths_color(ind1)
-                    frmsections.TextBox1.ForeColor = paths_color(ind1)
+                    frmsections.TextBoxLabelText.ForeColor = paths_color(ind1)
                 End If
 
                 If paths_blank(ind1) = True Then
@@ -553,8 +553,8 @@ Partial Public Class FormImage
 
             ElseIf ListBoxCourseLabels.SelectedItems.Count > 1 Then
                 frmsections = New FormSections
-                frmsections.TextBox1.Visible = False
-                frmsections.Label1.Visible = False
+                frmsections.TextBoxLabelText.Visible = False
+                frmsections.LabelLabelText.Visible = False
                 frmsections.Top = ListBoxCourseLabels.Top + 10
                 frmsections.Left = ListBoxCourseLabels.Left - frmsections.Width
                 frmsections.ButtonPaste.Visible = False

@@ -22,8 +22,8 @@ Partial Class FormSections
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.TextBox1 = New System.Windows.Forms.TextBox()
-        Me.Label1 = New System.Windows.Forms.Label()
+        Me.TextBoxLabelText = New System.Windows.Forms.TextBox()
+        Me.LabelLabelText = New System.Windows.Forms.Label()
         Me.ColorDialog1 = New System.Windows.Forms.ColorDialog()
         Me.ButtonColor = New System.Windows.Forms.Button()
         Me.ButtonPaste = New System.Windows.Forms.Button()
@@ -34,21 +34,21 @@ Partial Class FormSections
         Me.Cancel = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
-        'Label1
+        'LabelLabelText
         '
-        Me.Label1.AutoSize = True
-        Me.Label1.Location = New System.Drawing.Point(12, 12)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(57, 13)
-        Me.Label1.TabIndex = 0
-        Me.Label1.Text = "Label text:"
+        Me.LabelLabelText.AutoSize = True
+        Me.LabelLabelText.Location = New System.Drawing.Point(12, 12)
+        Me.LabelLabelText.Name = "LabelLabelText"
+        Me.LabelLabelText.Size = New System.Drawing.Size(57, 13)
+        Me.LabelLabelText.TabIndex = 0
+        Me.LabelLabelText.Text = "Label text:"
         '
-        'TextBox1
+        'TextBoxLabelText
         '
-        Me.TextBox1.Location = New System.Drawing.Point(12, 30)
-        Me.TextBox1.Name = "TextBox1"
-        Me.TextBox1.Size = New System.Drawing.Size(260, 20)
-        Me.TextBox1.TabIndex = 1
+        Me.TextBoxLabelText.Location = New System.Drawing.Point(12, 30)
+        Me.TextBoxLabelText.Name = "TextBoxLabelText"
+        Me.TextBoxLabelText.Size = New System.Drawing.Size(260, 20)
+        Me.TextBoxLabelText.TabIndex = 1
         '
         'ButtonColor
         '
@@ -124,8 +124,8 @@ Partial Class FormSections
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.Cancel
         Me.ClientSize = New System.Drawing.Size(284, 203)
-        Me.Controls.Add(Me.Label1)
-        Me.Controls.Add(Me.TextBox1)
+        Me.Controls.Add(Me.LabelLabelText)
+        Me.Controls.Add(Me.TextBoxLabelText)
         Me.Controls.Add(Me.ButtonColor)
         Me.Controls.Add(Me.ButtonPaste)
         Me.Controls.Add(Me.CheckBoxHideLabel)
@@ -144,8 +144,8 @@ Partial Class FormSections
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
-    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxLabelText As System.Windows.Forms.TextBox
+    Friend WithEvents LabelLabelText As System.Windows.Forms.Label
     Friend WithEvents ColorDialog1 As System.Windows.Forms.ColorDialog
     Friend WithEvents ButtonColor As System.Windows.Forms.Button
     Friend WithEvents ButtonPaste As System.Windows.Forms.Button

@@ -2,13 +2,13 @@ Public Class FormSections
 
     Private Sub ButtonColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonColor.Click
         If ColorDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            TextBox1.ForeColor = ColorDialog1.Color
+            TextBoxLabelText.ForeColor = ColorDialog1.Color
         End If
     End Sub
 
     Private Sub ButtonPaste_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPaste.Click
         Try
-            TextBox1.Paste()
+            TextBoxLabelText.Paste()
         Catch ex As Exception
         End Try
     End Sub
@@ -24,10 +24,10 @@ Public Class FormSections
                 If selected.Count = 1 Then
                     s = frmImage.ListBoxCourseLabels.Items(ind)
                     ' Text left as the list shows it keeps the course text (and its label style).
-                    If TextBox1.Text.Trim = s.Substring(s.IndexOf(".") + 2).Trim Then
+                    If TextBoxLabelText.Text.Trim = s.Substring(s.IndexOf(".") + 2).Trim Then
                         paths_text(ind) = ""
                     Else
-                        paths_text(ind) = TextBox1.Text.Trim
+                        paths_text(ind) = TextBoxLabelText.Text.Trim
                     End If
                     ' Black with no colour chosen before stays Color.Empty (drawn black).
                     If Not (paths_color(ind) = Color.Empty And ColorDialog1.Color = Color.Black) Then

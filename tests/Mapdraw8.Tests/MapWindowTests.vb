@@ -151,7 +151,7 @@ Public Class MapWindowTests
         frmImage.ListBoxCourseLabels.SelectedIndex = 0
         Answering(Sub(f)
                       Dim d As FormSections = f
-                      d.TextBox1.Text = "Ridge"
+                      d.TextBoxLabelText.Text = "Ridge"
                       d.ColorDialog1.Color = Color.Red
                       d.OK.PerformClick()
                   End Sub, AddressOf frmImage.ButtonEditLabels.PerformClick, "FormSections")
@@ -191,7 +191,7 @@ Public Class MapWindowTests
                                                            Click("OK")(f)
                                                        Else
                                                            ' Pressed after this answer, so a message it shows is answered too.
-                                                           d.TextBox1.Text = "A"
+                                                           d.TextBoxLabelText.Text = "A"
                                                            d.BeginInvoke(New Action(AddressOf d.OK.PerformClick))
                                                        End If
                                                    End Sub, AddressOf frmImage.ButtonEditLabels.PerformClick))
@@ -237,9 +237,9 @@ Public Class MapWindowTests
         Dim pasted As String = Nothing
         Answering(Sub(f)
                       Dim d As FormSections = f
-                      d.TextBox1.Text = ""
+                      d.TextBoxLabelText.Text = ""
                       d.ButtonPaste.PerformClick()
-                      pasted = d.TextBox1.Text
+                      pasted = d.TextBoxLabelText.Text
                       d.Cancel.PerformClick()
                   End Sub, AddressOf frmImage.ButtonEditLabels.PerformClick, "FormSections")
         Assert.Equal("N 0° E 100'" & vbCrLf & "S 0° W 100'", pasted)
