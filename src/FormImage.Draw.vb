@@ -56,7 +56,7 @@ Partial Public Class FormImage
         End Try
     End Sub
 
-    Private Sub SquareToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SquareToolStripMenuItem.Click
+    Private Sub ShapesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShapesToolStripMenuItem.Click
         frmShapes.Location = New Point(Me.Left + ButtonMenuDraw.Left + 8, Me.Top + PanelMenu.Height + 30)
         If frmShapes.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
         starttool("outline", 2)

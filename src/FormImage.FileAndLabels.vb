@@ -575,7 +575,7 @@ Partial Public Class FormImage
             frmConfirmation.Focus()
         Else
             ' Clearing the hover flag draws the normal border while the menu is open.
-            bdr1 = False
+            hoverborder = False
             ButtonMenuDraw.Refresh()
             ButtonMenuHelp.Refresh()
             ButtonMenuSetup.Refresh()
@@ -588,12 +588,12 @@ Partial Public Class FormImage
     End Sub
 
     Private Sub ButtonMenuFile_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMenuFile.MouseEnter
-        bdr1 = True
+        hoverborder = True
         ButtonMenuFile.Refresh()
     End Sub
 
     Private Sub ButtonMenuFile_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMenuFile.MouseLeave
-        bdr1 = False
+        hoverborder = False
         ButtonMenuFile.Refresh()
     End Sub
 
@@ -601,7 +601,7 @@ Partial Public Class FormImage
         Dim newPen As Pen, newPen1 As Pen
         Try
             If ButtonMenuFile.Enabled Then
-                If bdr1 Then
+                If hoverborder Then
                     newPen = New Pen(Color.FromArgb(255, 15, 175, 250), 1)
                     ' Width - 1 and Height - 1 keep the 1-pixel border inside the button.
                     e.Graphics.DrawRectangle(newPen, New Rectangle(0, 0, ButtonMenuFile.Width - 1, _
@@ -619,12 +619,12 @@ Partial Public Class FormImage
 
     ' The Draw, Help and Setup buttons show the hover border as ButtonMenuFile does.
     Private Sub MenuButton_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMenuDraw.MouseEnter, ButtonMenuHelp.MouseEnter, ButtonMenuSetup.MouseEnter
-        bdr1 = True
+        hoverborder = True
         CType(sender, Button).Refresh()
     End Sub
 
     Private Sub MenuButton_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMenuDraw.MouseLeave, ButtonMenuHelp.MouseLeave, ButtonMenuSetup.MouseLeave
-        bdr1 = False
+        hoverborder = False
         CType(sender, Button).Refresh()
     End Sub
 
@@ -632,7 +632,7 @@ Partial Public Class FormImage
         Dim b As Button = CType(sender, Button)
         Try
             If b.Enabled Then
-                If bdr1 Then
+                If hoverborder Then
                     e.Graphics.DrawRectangle(New Pen(Color.FromArgb(255, 15, 175, 250), 1), New Rectangle(0, 0, b.Width - 1, b.Height - 1))
                 Else
                     e.Graphics.DrawRectangle(New Pen(Color.FromArgb(255, 12, 95, 161), 1), New Rectangle(0, 0, b.Width - 1, b.Height - 1))
@@ -644,7 +644,7 @@ Partial Public Class FormImage
     End Sub
 
     Private Sub ButtonMenuSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMenuSetup.Click
-        bdr1 = False
+        hoverborder = False
         ButtonMenuSetup.Refresh()
         frmMain.go2Setup()
     End Sub

@@ -42,7 +42,7 @@ Partial Public Class FormImage
         Me.ButtonLabelsMagnifier = New System.Windows.Forms.Button()
         Me.ColorDialog1 = New System.Windows.Forms.ColorDialog()
         Me.ContextMenuStripDraw = New System.Windows.Forms.ContextMenuStrip(Me.components)
-        Me.SquareToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ShapesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.LineToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.PathToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.TextToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -234,15 +234,15 @@ Partial Public Class FormImage
         'ContextMenuStripDraw
         '
         Me.ContextMenuStripDraw.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.ContextMenuStripDraw.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SquareToolStripMenuItem, Me.LineToolStripMenuItem, Me.PathToolStripMenuItem, Me.TextToolStripMenuItem, Me.CurvedTextToolStripMenuItem, Me.ImageToolStripMenuItem, Me.HighlightToolStripMenuItem, Me.CutToolStripMenuItem, Me.EraseToolStripMenuItem, Me.ToolStripSeparator1, Me.UndoCutToolStripMenuItem})
+        Me.ContextMenuStripDraw.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ShapesToolStripMenuItem, Me.LineToolStripMenuItem, Me.PathToolStripMenuItem, Me.TextToolStripMenuItem, Me.CurvedTextToolStripMenuItem, Me.ImageToolStripMenuItem, Me.HighlightToolStripMenuItem, Me.CutToolStripMenuItem, Me.EraseToolStripMenuItem, Me.ToolStripSeparator1, Me.UndoCutToolStripMenuItem})
         Me.ContextMenuStripDraw.Name = "ContextMenuStripDraw"
         Me.ContextMenuStripDraw.Size = New System.Drawing.Size(204, 270)
         '
-        'SquareToolStripMenuItem
+        'ShapesToolStripMenuItem
         '
-        Me.SquareToolStripMenuItem.Name = "SquareToolStripMenuItem"
-        Me.SquareToolStripMenuItem.Size = New System.Drawing.Size(203, 26)
-        Me.SquareToolStripMenuItem.Text = "Rectangle, shapes"
+        Me.ShapesToolStripMenuItem.Name = "ShapesToolStripMenuItem"
+        Me.ShapesToolStripMenuItem.Size = New System.Drawing.Size(203, 26)
+        Me.ShapesToolStripMenuItem.Text = "Rectangle, shapes"
         '
         'LineToolStripMenuItem
         '

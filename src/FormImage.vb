@@ -56,7 +56,7 @@ Partial Public Class FormImage
     Friend WithEvents ButtonMenuHelp As System.Windows.Forms.Button
     Friend WithEvents ColorDialog1 As System.Windows.Forms.ColorDialog
     Friend WithEvents ContextMenuStripDraw As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents SquareToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ShapesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents LineToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PathToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents TextToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -64,7 +64,7 @@ Partial Public Class FormImage
     Friend WithEvents ImageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents CutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 
-    Dim bdr1 As Boolean = False ' flag for manipulation of border
+    Dim hoverborder As Boolean = False ' flag for manipulation of border
     Private pts As Point
 
 End Class

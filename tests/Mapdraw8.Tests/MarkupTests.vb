@@ -86,7 +86,7 @@ Public Class MarkupTests
     End Function
 
     Private Sub DrawShape(ByVal kind As String, ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer)
-        Answering(Sub(f) CType(f.Controls(kind), Button).PerformClick(), AddressOf frmImage.SquareToolStripMenuItem.PerformClick, "FormShapes")
+        Answering(Sub(f) CType(f.Controls(kind), Button).PerformClick(), AddressOf frmImage.ShapesToolStripMenuItem.PerformClick, "FormShapes")
         Drag(x1, y1, x2, y2)
     End Sub
 
