@@ -2,8 +2,8 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
 #Region "Menu buttons"
-    ' The File, Edit, Map and Help buttons work as the Calc and Setup buttons of Form1.10: the
-    ' hover border, and the menu shown under the button.
+    ' The File, Edit, Map and Help buttons work as the Calc and Setup buttons of
+    ' Form1.MenuCommands: the hover border, and the menu shown under the button.
     Private Sub MenuButton_MouseEnter(sender As System.Object, e As System.EventArgs) Handles ButtonMenuFile.MouseEnter, ButtonMenuEdit.MouseEnter, ButtonMenuMap.MouseEnter, ButtonMenuCalc.MouseEnter
         bdr1 = True
         CType(sender, Button).Refresh()
