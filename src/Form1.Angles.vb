@@ -372,7 +372,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub MenuItemConvertDecimal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConvertDecAngle.Click
+    Private Sub ConvertDecAngle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConvertDecAngle.Click
         Dim response As String
         Dim valu As Single
 
@@ -398,7 +398,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub MenuItemConvertAzimuth_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConvertAzimuth2NS.Click
+    Private Sub ConvertAzimuth2NS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConvertAzimuth2NS.Click
         Dim response As String
         Dim valu As Single
 
@@ -582,7 +582,7 @@ Partial Public Class Form1
         openfile2(Me.recentfiles(3))
     End Sub
 
-    Private Sub MenuItemValidateAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ValidateAllEntries.Click
+    Private Sub ValidateAllEntries_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ValidateAllEntries.Click
         Try
 
             Dim s As String = ""

@@ -125,16 +125,16 @@ Partial Public Class Form1
             MessageBox.Show("Cannot open Sample File.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
         End Try
     End Sub
-    Private Sub MenuItemHelpSample1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Sample1ToolStripMenu.Click
+    Private Sub Sample1ToolStripMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Sample1ToolStripMenu.Click
         opensample(1)
     End Sub
-    Private Sub MenuItemHelpSample2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Sample2ToolStripMenu.Click
+    Private Sub Sample2ToolStripMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Sample2ToolStripMenu.Click
         opensample(2)
     End Sub
-    Private Sub MenuItemHelpSample3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Sample3ToolStripMenu.Click
+    Private Sub Sample3ToolStripMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Sample3ToolStripMenu.Click
         opensample(3)
     End Sub
-    Private Sub MenuItemHelpSample4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Sample4ToolStripMenu.Click
+    Private Sub Sample4ToolStripMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Sample4ToolStripMenu.Click
         opensample(4)
     End Sub
 #End Region
@@ -202,7 +202,7 @@ Partial Public Class Form1
 #Region " Other tools and help pop ups"
 
 
-    Private Sub OtherSoftwareToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemInformatik.Click
+    Private Sub ToolStripMenuItemInformatik_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemInformatik.Click
         Try
             Dim Process As New Process
             Process.StartInfo.FileName = "http://www.vendor-software.example"

@@ -581,7 +581,7 @@ Partial Public Class Form1
         mapchanged = True
     End Sub
 
-    Private Sub MenuItemReciprocal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CalculateCounterangle.Click
+    Private Sub CalculateCounterangle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CalculateCounterangle.Click
         Try
             Dim s As String
             Dim message_text As String = "This calculation returns the 90-degree reciprocal (counter-angle).  "

@@ -372,7 +372,7 @@ Partial Public Class Form1
     Private Sub MenuItemClrDashed_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemClrDashed.Click
         currentcell.Text = "Dash"
     End Sub
-    Private Sub MenuItemInvisible_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemClrInvisible.Click
+    Private Sub MenuItemClrInvisible_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemClrInvisible.Click
         currentcell.Text = "Blank"
     End Sub
     Private Sub MenuItemClrCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemClrCancel.Click

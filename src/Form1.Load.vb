@@ -480,7 +480,7 @@ Partial Public Class Form1
             MessageBox.Show("Button1_Click", "Error31", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
-    Private Sub VScrollBar1_Scroll_1(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles VScrollBar1.Scroll
+    Private Sub VScrollBar1_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles VScrollBar1.Scroll
         Dim k As Integer
         doscroll()
         Try

@@ -56,7 +56,7 @@ Partial Public Class Form1
         ButtonMenuSetup.Refresh()
     End Sub
 
-    Private Sub ButtonMenusetup_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles ButtonMenuSetup.Paint
+    Private Sub ButtonMenuSetup_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles ButtonMenuSetup.Paint
         Try
             If (ButtonMenuSetup.Enabled = True) Then
                 If (bdr1) Then
@@ -325,7 +325,7 @@ Partial Public Class Form1
         mapchanged = True
     End Sub
 
-    Private Sub ToolStripMenuItemFAQx(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItemFAQ.Click
+    Private Sub ToolStripMenuItemFAQ_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItemFAQ.Click
         Try
             Dim proc As New Process
             ' Opens through the shell's default handler for the address. Close only releases the
@@ -340,7 +340,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ToolStripMenuItemUpgradex(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItemUpgrade.Click
+    Private Sub ToolStripMenuItemUpgrade_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItemUpgrade.Click
         Try
             Dim proc As New Process
             proc.StartInfo.FileName = "http://vendor.example/updates/mapdraw.html"

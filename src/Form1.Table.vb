@@ -249,11 +249,6 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub MenuItemClrInvisible_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ' "Blank" is the spec that getpenspec turns into a transparent pen.
-        currentcell.Text = "Blank"
-    End Sub
-
     ''' <summary>
     ''' Returns the grid column to flag for the first rule the row breaks. Returns 0 when the row
     ''' passes, is blank or is skipped. errortext holds the message.
