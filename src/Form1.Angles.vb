@@ -475,7 +475,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub MenuItemConvertNorthSouth_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConvertNX2Aximuth.Click
+    Private Sub ConvertNS2Azimuth_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConvertNS2Azimuth.Click
         Try
             Dim t As String
             Dim v1 As Single, bdegs1 As Int32, bmin1 As Int32, bsecs1 As Int32, bsec1 As Int32

@@ -40,7 +40,7 @@ Partial Class Form1
     Friend WithEvents ErrorProvider1 As System.Windows.Forms.ErrorProvider
     Friend WithEvents TextBoxError As System.Windows.Forms.TextBox
     Friend WithEvents ComboBoxMetrics As System.Windows.Forms.ComboBox
-    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents LabelMetrics As System.Windows.Forms.Label
     Friend WithEvents MenuItemInsertRow As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItemDeleteRow As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem18 As System.Windows.Forms.MenuItem
@@ -48,7 +48,7 @@ Partial Class Form1
     Friend WithEvents MenuItemClearrow As System.Windows.Forms.MenuItem
     Friend WithEvents ContextMenuUtility As System.Windows.Forms.ContextMenu
     Friend WithEvents MenuItemUtility As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItem12 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItemTag_PGN As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItemPtag As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItemGtag As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItemNtag As System.Windows.Forms.MenuItem

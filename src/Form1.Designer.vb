@@ -3,10 +3,10 @@ Partial Class Form1
 
     Friend WithEvents LabelReminder As System.Windows.Forms.Label
     Friend WithEvents CheckBoxLabelsInsideOutside As System.Windows.Forms.CheckBox
-    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents LabelRotation As System.Windows.Forms.Label
     Friend WithEvents TextBoxRotation As System.Windows.Forms.TextBox
     Friend WithEvents LabelExample As System.Windows.Forms.Label
-    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents LabelDescription As System.Windows.Forms.Label
     Friend WithEvents TextBoxDescription As System.Windows.Forms.TextBox
     Friend WithEvents ButtonRealize As System.Windows.Forms.Button
     Friend WithEvents LabelError As System.Windows.Forms.Label

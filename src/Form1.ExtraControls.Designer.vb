@@ -2,7 +2,7 @@ Partial Class Form1
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents CheckBoxShowAcres As System.Windows.Forms.CheckBox
-    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents LabelCourseLabels As System.Windows.Forms.Label
     Friend WithEvents ButtonRedraw As System.Windows.Forms.Button
     Friend WithEvents LabelRecordNr As System.Windows.Forms.Label
     Friend WithEvents ButtonClearRow As System.Windows.Forms.Button

@@ -67,7 +67,7 @@ Partial Class Form1
         Me.MenuItemTag_POB = New System.Windows.Forms.MenuItem()
         Me.MenuItemTag_Close = New System.Windows.Forms.MenuItem()
         Me.MenuItem5 = New System.Windows.Forms.MenuItem()
-        Me.MenuItem12 = New System.Windows.Forms.MenuItem()
+        Me.MenuItemTag_PGN = New System.Windows.Forms.MenuItem()
         Me.MenuItemPtag = New System.Windows.Forms.MenuItem()
         Me.MenuItemGtag = New System.Windows.Forms.MenuItem()
         Me.MenuItemNtag = New System.Windows.Forms.MenuItem()
@@ -89,7 +89,7 @@ Partial Class Form1
         Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
         Me.TextBoxError = New System.Windows.Forms.TextBox()
         Me.ComboBoxMetrics = New System.Windows.Forms.ComboBox()
-        Me.Label12 = New System.Windows.Forms.Label()
+        Me.LabelMetrics = New System.Windows.Forms.Label()
         Me.ContextMenuUtility = New System.Windows.Forms.ContextMenu()
         Me.MenuItemUtility = New System.Windows.Forms.MenuItem()
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
@@ -98,7 +98,7 @@ Partial Class Form1
         Me.ButtonRealize2 = New System.Windows.Forms.Button()
         Me.LabelExample = New System.Windows.Forms.Label()
         Me.CheckBoxLabelsInsideOutside = New System.Windows.Forms.CheckBox()
-        Me.Label15 = New System.Windows.Forms.Label()
+        Me.LabelCourseLabels = New System.Windows.Forms.Label()
         Me.CheckBoxShowScale = New System.Windows.Forms.CheckBox()
         Me.CheckBoxShowAcres = New System.Windows.Forms.CheckBox()
         Me.CheckBoxPromptScale = New System.Windows.Forms.CheckBox()
@@ -106,9 +106,9 @@ Partial Class Form1
         Me.ButtonRedraw = New System.Windows.Forms.Button()
         Me.LabelRecordNr = New System.Windows.Forms.Label()
         Me.LabelReminder = New System.Windows.Forms.Label()
-        Me.Label13 = New System.Windows.Forms.Label()
+        Me.LabelRotation = New System.Windows.Forms.Label()
         Me.TextBoxRotation = New System.Windows.Forms.TextBox()
-        Me.Label11 = New System.Windows.Forms.Label()
+        Me.LabelDescription = New System.Windows.Forms.Label()
         Me.TextBoxDescription = New System.Windows.Forms.TextBox()
         Me.ButtonRealize = New System.Windows.Forms.Button()
         Me.LabelError = New System.Windows.Forms.Label()
@@ -123,7 +123,7 @@ Partial Class Form1
         Me.ToolStripMenuOpenBackup = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItemBeforeLastBackup = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator12 = New System.Windows.Forms.ToolStripSeparator()
-        Me.ToolStripMenuItem4 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ClearAllToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator18 = New System.Windows.Forms.ToolStripSeparator()
         Me.PrintMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator10 = New System.Windows.Forms.ToolStripSeparator()
@@ -157,8 +157,8 @@ Partial Class Form1
         Me.ToolStripSeparator4 = New System.Windows.Forms.ToolStripSeparator()
         Me.RegistrationToolStrip = New System.Windows.Forms.ToolStripMenuItem()
         Me.ContextMenuCalc = New System.Windows.Forms.ContextMenuStrip(Me.components)
-        Me.CalcAcresPermimGapToolStripMenuItem3 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem5 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CalcAcresPerimeterGapToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CalculateCoordinatesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.CalcArcLengthgivenChord = New System.Windows.Forms.ToolStripMenuItem()
         Me.CalcArcLengthgivenCentralAngle = New System.Windows.Forms.ToolStripMenuItem()
         Me.CalcChord = New System.Windows.Forms.ToolStripMenuItem()
@@ -168,7 +168,7 @@ Partial Class Form1
         Me.CalculateCounterangle = New System.Windows.Forms.ToolStripMenuItem()
         Me.ConvertDecAngle = New System.Windows.Forms.ToolStripMenuItem()
         Me.ConvertAzimuth2NS = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ConvertNX2Aximuth = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ConvertNS2Azimuth = New System.Windows.Forms.ToolStripMenuItem()
         Me.PanelMenu = New System.Windows.Forms.Panel()
         Me.ButtonDemo = New System.Windows.Forms.Button()
         Me.ButtonMenuEdit = New System.Windows.Forms.Button()
@@ -190,13 +190,13 @@ Partial Class Form1
         Me.CalcToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.BackupToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ContextMenuStripMap = New System.Windows.Forms.ContextMenuStrip(Me.components)
-        Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.FinalizeTheMapToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator11 = New System.Windows.Forms.ToolStripSeparator()
         Me.CalculateAcresPerimeterGapToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator7 = New System.Windows.Forms.ToolStripSeparator()
         Me.CreateBalancedMapToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator8 = New System.Windows.Forms.ToolStripSeparator()
-        Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ValidateAllEntriesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator6 = New System.Windows.Forms.ToolStripSeparator()
         Me.GlobalConversionVarasToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.GlobalConversionChainsLinksToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -599,7 +599,7 @@ Partial Class Form1
         '
         'ContextMenuTag
         '
-        Me.ContextMenuTag.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItemTag_POB, Me.MenuItemTag_Close, Me.MenuItem5, Me.MenuItem12, Me.MenuItem11, Me.MenuItemTag_Cancel})
+        Me.ContextMenuTag.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItemTag_POB, Me.MenuItemTag_Close, Me.MenuItem5, Me.MenuItemTag_PGN, Me.MenuItem11, Me.MenuItemTag_Cancel})
         '
         'MenuItemTag_POB
         '
@@ -616,11 +616,11 @@ Partial Class Form1
         Me.MenuItem5.Index = 2
         Me.MenuItem5.Text = "-"
         '
-        'MenuItem12
+        'MenuItemTag_PGN
         '
-        Me.MenuItem12.Index = 3
-        Me.MenuItem12.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItemPtag, Me.MenuItemGtag, Me.MenuItemNtag})
-        Me.MenuItem12.Text = "Special Tags (PGN)"
+        Me.MenuItemTag_PGN.Index = 3
+        Me.MenuItemTag_PGN.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItemPtag, Me.MenuItemGtag, Me.MenuItemNtag})
+        Me.MenuItemTag_PGN.Text = "Special Tags (PGN)"
         '
         'MenuItemPtag
         '
@@ -757,13 +757,13 @@ Partial Class Form1
         Me.ComboBoxMetrics.TabIndex = 49
         Me.ComboBoxMetrics.TabStop = False
         '
-        'Label12
+        'LabelMetrics
         '
-        Me.Label12.Location = New System.Drawing.Point(6, 3)
-        Me.Label12.Name = "Label12"
-        Me.Label12.Size = New System.Drawing.Size(96, 16)
-        Me.Label12.TabIndex = 50
-        Me.Label12.Text = "Standard"
+        Me.LabelMetrics.Location = New System.Drawing.Point(6, 3)
+        Me.LabelMetrics.Name = "LabelMetrics"
+        Me.LabelMetrics.Size = New System.Drawing.Size(96, 16)
+        Me.LabelMetrics.TabIndex = 50
+        Me.LabelMetrics.Text = "Standard"
         '
         'ContextMenuUtility
         '
@@ -782,7 +782,7 @@ Partial Class Form1
         Me.GroupBox1.Controls.Add(Me.ButtonRealize2)
         Me.GroupBox1.Controls.Add(Me.LabelExample)
         Me.GroupBox1.Controls.Add(Me.CheckBoxLabelsInsideOutside)
-        Me.GroupBox1.Controls.Add(Me.Label15)
+        Me.GroupBox1.Controls.Add(Me.LabelCourseLabels)
         Me.GroupBox1.Controls.Add(Me.CheckBoxShowScale)
         Me.GroupBox1.Controls.Add(Me.CheckBoxShowAcres)
         Me.GroupBox1.Controls.Add(Me.CheckBoxPromptScale)
@@ -845,13 +845,13 @@ Partial Class Form1
         Me.CheckBoxLabelsInsideOutside.Text = "Labels opposite side"
         Me.CheckBoxLabelsInsideOutside.UseVisualStyleBackColor = True
         '
-        'Label15
+        'LabelCourseLabels
         '
-        Me.Label15.Location = New System.Drawing.Point(138, 12)
-        Me.Label15.Name = "Label15"
-        Me.Label15.Size = New System.Drawing.Size(144, 16)
-        Me.Label15.TabIndex = 57
-        Me.Label15.Text = "Course labels:"
+        Me.LabelCourseLabels.Location = New System.Drawing.Point(138, 12)
+        Me.LabelCourseLabels.Name = "LabelCourseLabels"
+        Me.LabelCourseLabels.Size = New System.Drawing.Size(144, 16)
+        Me.LabelCourseLabels.TabIndex = 57
+        Me.LabelCourseLabels.Text = "Course labels:"
         '
         'CheckBoxShowScale
         '
@@ -923,13 +923,13 @@ Partial Class Form1
         Me.LabelReminder.Size = New System.Drawing.Size(0, 13)
         Me.LabelReminder.TabIndex = 64
         '
-        'Label13
+        'LabelRotation
         '
-        Me.Label13.Location = New System.Drawing.Point(119, 3)
-        Me.Label13.Name = "Label13"
-        Me.Label13.Size = New System.Drawing.Size(80, 16)
-        Me.Label13.TabIndex = 66
-        Me.Label13.Text = "Tilt/Rotation"
+        Me.LabelRotation.Location = New System.Drawing.Point(119, 3)
+        Me.LabelRotation.Name = "LabelRotation"
+        Me.LabelRotation.Size = New System.Drawing.Size(80, 16)
+        Me.LabelRotation.TabIndex = 66
+        Me.LabelRotation.Text = "Tilt/Rotation"
         '
         'TextBoxRotation
         '
@@ -941,13 +941,13 @@ Partial Class Form1
         Me.TextBoxRotation.Text = "0"
         Me.TextBoxRotation.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
-        'Label11
+        'LabelDescription
         '
-        Me.Label11.Location = New System.Drawing.Point(5, 54)
-        Me.Label11.Name = "Label11"
-        Me.Label11.Size = New System.Drawing.Size(168, 16)
-        Me.Label11.TabIndex = 43
-        Me.Label11.Text = "Optional description"
+        Me.LabelDescription.Location = New System.Drawing.Point(5, 54)
+        Me.LabelDescription.Name = "LabelDescription"
+        Me.LabelDescription.Size = New System.Drawing.Size(168, 16)
+        Me.LabelDescription.TabIndex = 43
+        Me.LabelDescription.Text = "Optional description"
         '
         'TextBoxDescription
         '
@@ -986,7 +986,7 @@ Partial Class Form1
         'ContextMenuFile
         '
         Me.ContextMenuFile.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.ContextMenuFile.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenMapdrawDataFile, Me.OpenExistingMapImage, Me.ToolStripSeparator13, Me.SaveMapData, Me.ToolStripSeparator16, Me.ToolStripMenuCreatebackup, Me.ToolStripSeparator15, Me.ToolStripMenuOpenBackup, Me.ToolStripMenuItemBeforeLastBackup, Me.ToolStripSeparator12, Me.ToolStripMenuItem4, Me.ToolStripSeparator18, Me.PrintMenu, Me.ToolStripSeparator10, Me.CloseMenu, Me.ToolStripSeparator17, Me.RecentFile1, Me.RecentFile2, Me.RecentFile3, Me.RecentFile4})
+        Me.ContextMenuFile.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenMapdrawDataFile, Me.OpenExistingMapImage, Me.ToolStripSeparator13, Me.SaveMapData, Me.ToolStripSeparator16, Me.ToolStripMenuCreatebackup, Me.ToolStripSeparator15, Me.ToolStripMenuOpenBackup, Me.ToolStripMenuItemBeforeLastBackup, Me.ToolStripSeparator12, Me.ClearAllToolStripMenuItem, Me.ToolStripSeparator18, Me.PrintMenu, Me.ToolStripSeparator10, Me.CloseMenu, Me.ToolStripSeparator17, Me.RecentFile1, Me.RecentFile2, Me.RecentFile3, Me.RecentFile4})
         Me.ContextMenuFile.Name = "ContextMenuFile"
         Me.ContextMenuFile.Size = New System.Drawing.Size(299, 384)
         '
@@ -1059,11 +1059,11 @@ Partial Class Form1
         Me.ToolStripSeparator12.Name = "ToolStripSeparator12"
         Me.ToolStripSeparator12.Size = New System.Drawing.Size(295, 6)
         '
-        'ToolStripMenuItem4
+        'ClearAllToolStripMenuItem
         '
-        Me.ToolStripMenuItem4.Name = "ToolStripMenuItem4"
-        Me.ToolStripMenuItem4.Size = New System.Drawing.Size(298, 26)
-        Me.ToolStripMenuItem4.Text = "Clear all"
+        Me.ClearAllToolStripMenuItem.Name = "ClearAllToolStripMenuItem"
+        Me.ClearAllToolStripMenuItem.Size = New System.Drawing.Size(298, 26)
+        Me.ClearAllToolStripMenuItem.Text = "Clear all"
         '
         'ToolStripSeparator18
         '
@@ -1277,22 +1277,22 @@ Partial Class Form1
         'ContextMenuCalc
         '
         Me.ContextMenuCalc.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.ContextMenuCalc.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CalcAcresPermimGapToolStripMenuItem3, Me.ToolStripMenuItem5, Me.CalcArcLengthgivenChord, Me.CalcArcLengthgivenCentralAngle, Me.CalcChord, Me.CalcAnglefromArcDistance, Me.CalcAnglefromChord, Me.ToolStripSeparator5, Me.CalculateCounterangle, Me.ConvertDecAngle, Me.ConvertAzimuth2NS, Me.ConvertNX2Aximuth})
+        Me.ContextMenuCalc.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CalcAcresPerimeterGapToolStripMenuItem, Me.CalculateCoordinatesToolStripMenuItem, Me.CalcArcLengthgivenChord, Me.CalcArcLengthgivenCentralAngle, Me.CalcChord, Me.CalcAnglefromArcDistance, Me.CalcAnglefromChord, Me.ToolStripSeparator5, Me.CalculateCounterangle, Me.ConvertDecAngle, Me.ConvertAzimuth2NS, Me.ConvertNS2Azimuth})
         Me.ContextMenuCalc.Name = "ContextMenuCalc"
         Me.ContextMenuCalc.Size = New System.Drawing.Size(444, 296)
         '
-        'CalcAcresPermimGapToolStripMenuItem3
+        'CalcAcresPerimeterGapToolStripMenuItem
         '
-        Me.CalcAcresPermimGapToolStripMenuItem3.Name = "CalcAcresPermimGapToolStripMenuItem3"
-        Me.CalcAcresPermimGapToolStripMenuItem3.ShortcutKeys = System.Windows.Forms.Keys.F10
-        Me.CalcAcresPermimGapToolStripMenuItem3.Size = New System.Drawing.Size(443, 26)
-        Me.CalcAcresPermimGapToolStripMenuItem3.Text = "Calculate acres, perimeter, gap"
+        Me.CalcAcresPerimeterGapToolStripMenuItem.Name = "CalcAcresPerimeterGapToolStripMenuItem"
+        Me.CalcAcresPerimeterGapToolStripMenuItem.ShortcutKeys = System.Windows.Forms.Keys.F10
+        Me.CalcAcresPerimeterGapToolStripMenuItem.Size = New System.Drawing.Size(443, 26)
+        Me.CalcAcresPerimeterGapToolStripMenuItem.Text = "Calculate acres, perimeter, gap"
         '
-        'ToolStripMenuItem5
+        'CalculateCoordinatesToolStripMenuItem
         '
-        Me.ToolStripMenuItem5.Name = "ToolStripMenuItem5"
-        Me.ToolStripMenuItem5.Size = New System.Drawing.Size(443, 26)
-        Me.ToolStripMenuItem5.Text = "Calculate coordinates..."
+        Me.CalculateCoordinatesToolStripMenuItem.Name = "CalculateCoordinatesToolStripMenuItem"
+        Me.CalculateCoordinatesToolStripMenuItem.Size = New System.Drawing.Size(443, 26)
+        Me.CalculateCoordinatesToolStripMenuItem.Text = "Calculate coordinates..."
         '
         'CalcArcLengthgivenChord
         '
@@ -1356,12 +1356,12 @@ Partial Class Form1
         Me.ConvertAzimuth2NS.Size = New System.Drawing.Size(443, 26)
         Me.ConvertAzimuth2NS.Text = "Convert angle Azimuth360 to North-South..."
         '
-        'ConvertNX2Aximuth
+        'ConvertNS2Azimuth
         '
-        Me.ConvertNX2Aximuth.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.ConvertNX2Aximuth.Name = "ConvertNX2Aximuth"
-        Me.ConvertNX2Aximuth.Size = New System.Drawing.Size(443, 26)
-        Me.ConvertNX2Aximuth.Text = "Convert angle North-South to Azimuth360..."
+        Me.ConvertNS2Azimuth.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ConvertNS2Azimuth.Name = "ConvertNS2Azimuth"
+        Me.ConvertNS2Azimuth.Size = New System.Drawing.Size(443, 26)
+        Me.ConvertNS2Azimuth.Text = "Convert angle North-South to Azimuth360..."
         '
         'PanelMenu
         '
@@ -1558,16 +1558,16 @@ Partial Class Form1
         'ContextMenuStripMap
         '
         Me.ContextMenuStripMap.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.ContextMenuStripMap.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem2, Me.ToolStripSeparator11, Me.CalculateAcresPerimeterGapToolStripMenuItem, Me.ToolStripSeparator7, Me.CreateBalancedMapToolStripMenuItem, Me.ToolStripSeparator8, Me.ToolStripMenuItem1, Me.ToolStripSeparator6, Me.GlobalConversionVarasToolStripMenuItem, Me.GlobalConversionChainsLinksToolStripMenuItem, Me.GlobalConversionPerchesRodsPolesToolStripMenuItem})
+        Me.ContextMenuStripMap.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FinalizeTheMapToolStripMenuItem, Me.ToolStripSeparator11, Me.CalculateAcresPerimeterGapToolStripMenuItem, Me.ToolStripSeparator7, Me.CreateBalancedMapToolStripMenuItem, Me.ToolStripSeparator8, Me.ValidateAllEntriesToolStripMenuItem, Me.ToolStripSeparator6, Me.GlobalConversionVarasToolStripMenuItem, Me.GlobalConversionChainsLinksToolStripMenuItem, Me.GlobalConversionPerchesRodsPolesToolStripMenuItem})
         Me.ContextMenuStripMap.Name = "ContextMenuStripMap"
         Me.ContextMenuStripMap.Size = New System.Drawing.Size(351, 210)
         '
-        'ToolStripMenuItem2
+        'FinalizeTheMapToolStripMenuItem
         '
-        Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
-        Me.ToolStripMenuItem2.ShortcutKeys = System.Windows.Forms.Keys.F12
-        Me.ToolStripMenuItem2.Size = New System.Drawing.Size(350, 26)
-        Me.ToolStripMenuItem2.Text = "Finalize the map"
+        Me.FinalizeTheMapToolStripMenuItem.Name = "FinalizeTheMapToolStripMenuItem"
+        Me.FinalizeTheMapToolStripMenuItem.ShortcutKeys = System.Windows.Forms.Keys.F12
+        Me.FinalizeTheMapToolStripMenuItem.Size = New System.Drawing.Size(350, 26)
+        Me.FinalizeTheMapToolStripMenuItem.Text = "Finalize the map"
         '
         'ToolStripSeparator11
         '
@@ -1597,11 +1597,11 @@ Partial Class Form1
         Me.ToolStripSeparator8.Name = "ToolStripSeparator8"
         Me.ToolStripSeparator8.Size = New System.Drawing.Size(347, 6)
         '
-        'ToolStripMenuItem1
+        'ValidateAllEntriesToolStripMenuItem
         '
-        Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
-        Me.ToolStripMenuItem1.Size = New System.Drawing.Size(350, 26)
-        Me.ToolStripMenuItem1.Text = "Validate all entries"
+        Me.ValidateAllEntriesToolStripMenuItem.Name = "ValidateAllEntriesToolStripMenuItem"
+        Me.ValidateAllEntriesToolStripMenuItem.Size = New System.Drawing.Size(350, 26)
+        Me.ValidateAllEntriesToolStripMenuItem.Text = "Validate all entries"
         '
         'ToolStripSeparator6
         '
@@ -1641,11 +1641,11 @@ Partial Class Form1
         '
         Me.Panel3.Controls.Add(Me.CheckBoxAzimuth)
         Me.Panel3.Controls.Add(Me.ComboBoxMetrics)
-        Me.Panel3.Controls.Add(Me.Label12)
+        Me.Panel3.Controls.Add(Me.LabelMetrics)
         Me.Panel3.Controls.Add(Me.TextBoxRotation)
-        Me.Panel3.Controls.Add(Me.Label13)
+        Me.Panel3.Controls.Add(Me.LabelRotation)
         Me.Panel3.Controls.Add(Me.TextBoxDescription)
-        Me.Panel3.Controls.Add(Me.Label11)
+        Me.Panel3.Controls.Add(Me.LabelDescription)
         Me.Panel3.Controls.Add(Me.TextBoxInfo)
         Me.Panel3.Location = New System.Drawing.Point(10, 400)
         Me.Panel3.MaximumSize = New System.Drawing.Size(458, 500)

@@ -170,7 +170,7 @@ Partial Public Class Form1
         convert("perches")
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click_1(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItem1.Click
+    Private Sub ValidateAllEntriesToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ValidateAllEntriesToolStripMenuItem.Click
         Try
             Dim s As String = ""
             Dim f As Integer
@@ -197,7 +197,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub ToolStripMenuItem2_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItem2.Click
+    Private Sub FinalizeTheMapToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles FinalizeTheMapToolStripMenuItem.Click
         realize()
     End Sub
 
@@ -418,7 +418,7 @@ Partial Public Class Form1
         Coursetable = ComboBoxRef.SelectedIndex
     End Sub
 
-    Private Sub ToolStripMenuItem4_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItem4.Click
+    Private Sub ClearAllToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ClearAllToolStripMenuItem.Click
         clearall()
         ' After clearing, actions that need map data are disabled until there is data again.
         ButtonRealize.Enabled = False
@@ -428,7 +428,7 @@ Partial Public Class Form1
         samplemap = False
     End Sub
 
-    Private Sub ToolStripMenuItem5_Click_1(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItem5.Click
+    Private Sub CalculateCoordinatesToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CalculateCoordinatesToolStripMenuItem.Click
         Try
             Dim s1 As String
             s1 = "Enter the row number for which you like to obtain the coordinates."
@@ -459,7 +459,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub CalcAcresPermimGapToolStripMenuItem3_Click(sender As System.Object, e As System.EventArgs) Handles CalcAcresPermimGapToolStripMenuItem3.Click, CalcToolStripMenuItem.Click
+    Private Sub CalcAcresPerimeterGapToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CalcAcresPerimeterGapToolStripMenuItem.Click, CalcToolStripMenuItem.Click
         drawmap_prepare(False, True, False)
         Application.DoEvents()
         TextBoxInfo.Text = acreage_text

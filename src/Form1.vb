@@ -85,7 +85,7 @@ Partial Public Class Form1
 
     Friend WithEvents ConvertDecAngle As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ConvertAzimuth2NS As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ConvertNX2Aximuth As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConvertNS2Azimuth As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ValidateAllEntries As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PanelMenu As System.Windows.Forms.Panel
@@ -116,9 +116,9 @@ Partial Public Class Form1
     Friend WithEvents GlobalConversionVarasToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents GlobalConversionChainsLinksToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents GlobalConversionPerchesRodsPolesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ValidateAllEntriesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FinalizeTheMapToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripMenuCreatebackup As System.Windows.Forms.ToolStripMenuItem
@@ -138,10 +138,10 @@ Partial Public Class Form1
     Friend WithEvents Panel3 As System.Windows.Forms.Panel
     Friend WithEvents ComboBoxLabels As System.Windows.Forms.ComboBox
     Friend WithEvents ComboBoxRef As System.Windows.Forms.ComboBox
-    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ClearAllToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator18 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents CalcAcresPermimGapToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CalculateCoordinatesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CalcAcresPerimeterGapToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     ''' <summary>
     ''' MenuItem belongs to the older ContextMenu family, unlike the ToolStripMenuItem entries
     ''' around it, so it can only sit in a ContextMenu or MainMenu.

@@ -32,7 +32,7 @@ Public Class MainWindowMenuTests
     <InlineData("CalculateCounterangle", "10,40,25", "79,19,35")>
     <InlineData("ConvertDecAngle", "10.125", "10.125 = 10" & ChrW(176) & "  7'  30''")>
     <InlineData("ConvertAzimuth2NS", "200.5", "South 20" & ChrW(176) & " 30' 0'' West")>
-    <InlineData("ConvertNX2Aximuth", "N,10,40,25,W", "= 349" & ChrW(176) & "  19'  35''")>
+    <InlineData("ConvertNS2Azimuth", "N,10,40,25,W", "= 349" & ChrW(176) & "  19'  35''")>
     Public Sub CalcToolsGiveThePromisedResults(item As String, answer As String, expected As String)
         Dim main As Form1 = OpenMainWindow()
         Dim menuItem = CType(GetType(Form1).GetProperty(item, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(main), ToolStripMenuItem)
