@@ -302,9 +302,9 @@ Partial Public Class Form1
                 ' The value is rounded to whole seconds before it is split. Example: 36.87 gives
                 ' 132732 s, which is 36° 52' 12''.
                 bsecs = CInt(azimuths * 3600)
-                bdegs = CInt(bsecs \ 3600)
+                bdegs = bsecs \ 3600
                 bsecs = bsecs - bdegs * 3600
-                bmin = CInt(bsecs \ 60)
+                bmin = bsecs \ 60
                 bsec = bsecs - (bmin * 60)
                 ' A value that rounds to 90 drops the second direction word, and in quadrant mode
                 ' the degree text as well.
@@ -379,14 +379,14 @@ Partial Public Class Form1
         response = InputBox("Please enter the angle in decimal format, for example 10.125.", "Decimal Angle Conversion", "", 100, 100)
         valu = CSng(Val(response))
         Try
-            If Val(valu) > 0 Then
+            If valu > 0 Then
                 ' Example: 10.125 gives 36450 s, which is 10° 7' 30''. Zero, negative or
                 ' non-numeric input shows nothing.
                 Dim bsecs As Integer = CInt(valu * 3600)
                 Dim bdegs, bmin, bsec As Integer
-                bdegs = CInt(bsecs \ 3600)
+                bdegs = bsecs \ 3600
                 bsecs = bsecs - bdegs * 3600
-                bmin = CInt(bsecs \ 60)
+                bmin = bsecs \ 60
                 bsec = bsecs - (bmin * 60)
                 Dim s As String
                 s = valu & " = " & bdegs & Chr(176) & "  " & bmin & "'  " & bsec & "''"
@@ -407,7 +407,7 @@ Partial Public Class Form1
         valu = CSng(Val(response))
         If valu = 0 Then
         Else
-            If Val(valu) > 0 Then
+            If valu > 0 Then
                 Dim q1, q2 As String
                 q1 = ""
                 q2 = ""
@@ -418,18 +418,18 @@ Partial Public Class Form1
                         q1 = "North"
                         q2 = "East"
                         Dim valus As Integer = CInt(valu * 3600)
-                        bdegs = CInt(valus \ 3600)
+                        bdegs = valus \ 3600
                         valus = valus - bdegs * 3600
-                        bmin = CInt(valus \ 60)
+                        bmin = valus \ 60
                         bsec = valus - (bmin * 60)
 
                     Case Is <= 180
                         q1 = "South"
                         q2 = "East"
                         Dim valus As Integer = CInt(valu * 3600)
-                        bdegs = CInt(valus \ 3600)
+                        bdegs = valus \ 3600
                         valus = valus - bdegs * 3600
-                        bmin = CInt(valus \ 60)
+                        bmin = valus \ 60
                         bsec = valus - (bmin * 60)
                         Dim b() As Integer
                         b = convert_reciprocal(bdegs, bmin, bsec)
@@ -441,9 +441,9 @@ Partial Public Class Form1
                         q1 = "South"
                         q2 = "West"
                         Dim valus As Integer = CInt(valu * 3600)
-                        bdegs = CInt(valus \ 3600)
+                        bdegs = valus \ 3600
                         valus = valus - bdegs * 3600
-                        bmin = CInt(valus \ 60)
+                        bmin = valus \ 60
                         bsec = valus - (bmin * 60)
                         ' Example: 200.5 gives South 20° 30' 0'' West.
                         bdegs = bdegs - 180
@@ -451,9 +451,9 @@ Partial Public Class Form1
                         q1 = "North"
                         q2 = "West"
                         Dim valus As Integer = CInt(valu * 3600)
-                        bdegs = CInt(valus \ 3600)
+                        bdegs = valus \ 3600
                         valus = valus - bdegs * 3600
-                        bmin = CInt(valus \ 60)
+                        bmin = valus \ 60
                         bsec = valus - (bmin * 60)
                         Dim b() As Integer
                         b = convert_reciprocal(bdegs, bmin, bsec)

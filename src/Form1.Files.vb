@@ -197,7 +197,7 @@ Partial Public Class Form1
     Private Sub TextBoxData_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxData.Enter
         ' Each grid TextBox carries its visible row in Name and its column in Tag. Adding the
         ' scroll offset gives the record number, shown 1-based.
-        Dim c1 As Integer = CInt(CDbl(CType(sender, TextBox).Name) + CDbl(VScrollBar1.Value) + 1)
+        Dim c1 As Integer = CInt(CDbl(CType(sender, TextBox).Name) + VScrollBar1.Value + 1)
         LabelRecordNr.Text = "Data row: " & c1
         If currentrow <> Val(CType(sender, TextBox).Name) Then
             ' Leaving a row validates the previous one. A result of -1 or above 0 puts focus back

@@ -17,7 +17,7 @@ Partial Public Class Form1
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim columnwidth(,) As Integer
-        Dim clrbutton, clrshadow, clrhighlight As Color
+        Dim clrbutton As Color
         Dim dash1 As Drawing2D.DashStyle
 
         ' setting resolution
@@ -116,7 +116,7 @@ Partial Public Class Form1
         LabelCurve.Top = 2
         LabelCurve.Width = 96
         LabelCurve.BackColor = clr1b
-        Dim j, i, k As Integer
+        Dim j, i As Integer
 
         For j = 0 To nr_columns
             For i = 0 To nr_rows
@@ -387,14 +387,11 @@ Partial Public Class Form1
         GroupBox1.Width = PictureBox1.Width
     End Sub
     Private Sub textboxdata_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim clrbutton, clrshadow, clrhighlight As Color
-
         Dim tb As TextBox = CType(sender, TextBox)
         tb.BackColor = clr3
     End Sub
     Public Sub paintrectangle()
-        Dim i, j As Integer
-        Dim clrbutton, clrshadow, clrhighlight As Color
+        Dim i As Integer
         Try
             ' The previously highlighted row gets its normal colours back, with the curve columns
             ' 6 to 8 in the lighter shade.
@@ -425,7 +422,6 @@ Partial Public Class Form1
         End Try
     End Sub
     Private Sub textboxdata_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim clrbutton, clrshadow, clrhighlight As Color
         Try
             Dim tb As TextBox = CType(sender, TextBox)
             tb.BackColor = clr3
@@ -441,7 +437,7 @@ Partial Public Class Form1
         insertrow()
     End Sub
     Public Sub insertrow()
-        Dim i, j, rowp As Integer
+        Dim i, j As Integer
         ' The current row must validate before anything shifts. Otherwise a bad row would be moved
         ' along with the rest.
         If validaterow(currentrow + VScrollBar1.Value, "") > 0 Then
