@@ -99,7 +99,7 @@ Partial Public Class Form1
         Try
             Dim a As Integer
 
-            For a = 0 To 10
+            For a = 0 To nr_columns
                 f(a, currentrow).Text = ""
                 ' f is indexed (column, row) and holds only the visible rows. arr is indexed (row,
                 ' column), and the scroll value turns the screen row into the data row.
@@ -362,7 +362,7 @@ Partial Public Class Form1
 
 
             a1 = "Coordinates for row: " & c & vbCrLf & "Start-Location: " & points(c - 1, 1).X.ToString("0.00") & " x " & points(c - 1, 1).Y.ToString("0.00") & vbCrLf & "End-Location: " & points(c - 1, 2).X.ToString("0.00") & " x " & points(c - 1, 2).Y.ToString("0.00") & vbCrLf
-            a1 &= "Distance: " & Results(0) & Chr(9)
+            a1 &= "Distance: " & Results(0) & vbTab
             a1 &= "Angle: " & Results(1)
 
             Me.TextBoxInfo.Text = a1

@@ -373,7 +373,7 @@ Partial Public Class Form1
         ' Azimuth mode disables column 4 in all ten visible rows and forces rotation to 0.
         If CheckBoxAzimuth.Checked = True Then
             Azimuth = True
-            For r As Integer = 0 To 9
+            For r As Integer = 0 To nr_rows
                 f(4, r).Enabled = False
             Next r
             TextBoxRotation.Text = 0
@@ -382,7 +382,7 @@ Partial Public Class Form1
             CheckBoxAzimuth.BackColor = Color.FromArgb(96, 255, 0, 0)
         Else
             Azimuth = False
-            For r As Integer = 0 To 9
+            For r As Integer = 0 To nr_rows
                 f(4, r).Enabled = True
             Next r
             CheckBoxAzimuth.BackColor = BackColor
@@ -428,7 +428,7 @@ Partial Public Class Form1
 
             ' The ten visible text boxes hold their own copy of the text, so they are scaled as
             ' well.
-            For r1 As Integer = 0 To 9
+            For r1 As Integer = 0 To nr_rows
                 For c1 As Integer = 5 To 7
                     ratio_f = CSng(Val(f(c1, r1).Text))
                     If ratio_f > 0.0 Then

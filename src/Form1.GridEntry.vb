@@ -23,7 +23,7 @@ Partial Public Class Form1
                 If (r + VScrollBar1.Value) > toprecord Then Exit Sub
 
                 Dim y As Integer
-                For x As Integer = 0 To 10
+                For x As Integer = 0 To nr_columns
                     ' This reads arr(Maximum), so arr must hold at least Maximum + 1 rows.
                     For y = (r + VScrollBar1.Value) To (VScrollBar1.Maximum - 1)
                         arr(y, x) = arr(y + 1, x)
@@ -115,20 +115,20 @@ Partial Public Class Form1
             If e.KeyValue = Keys.Enter Then
             ElseIf e.KeyValue = Keys.Delete Then
                 f(c, r).Text = ""
-            ElseIf e.KeyValue = 39 Then
+            ElseIf e.KeyValue = Keys.Right Then
                 Try
                     f(c + 1, r).Focus()
                 Catch
                 End Try
-            ElseIf e.KeyValue = 37 Then
+            ElseIf e.KeyValue = Keys.Left Then
                 Try
                     f(c - 1, r).Focus()
                 Catch
                 End Try
-            ElseIf e.KeyValue = 40 Then
+            ElseIf e.KeyValue = Keys.Down Then
                 SendKeys.Send("{tab}")
                 e.Handled = True
-            ElseIf e.KeyValue = 38 Then
+            ElseIf e.KeyValue = Keys.Up Then
                 SendKeys.Send("+{tab}")
                 e.Handled = True
             End If
@@ -138,7 +138,7 @@ Partial Public Class Form1
     End Sub
     Private Sub TextBoxData_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBoxData.KeyPress
         ' Backspace leaves before any filtering, so it is always allowed.
-        If e.KeyChar = Chr(8) Then
+        If e.KeyChar = ControlChars.Back Then
             'some debate over whether to allow backspace or not. Removing backspace creates
             'a much more structured entry style. That would keep the user focused.
             Exit Sub

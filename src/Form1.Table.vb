@@ -501,7 +501,7 @@ Partial Public Class Form1
             Array.Clear(temp, 0, temp.Length)
             VScrollBar1.Value = 0
             For col = 0 To nr_columns
-                For row = 0 To 9
+                For row = 0 To nr_rows
                     f(col, row).Text = ""
                 Next
             Next
@@ -524,7 +524,7 @@ Partial Public Class Form1
             toprecord = -1
             VScrollBar1.Value = 0
             maxscroll = 50
-            VScrollBar1.Maximum = 50
+            VScrollBar1.Maximum = maxscroll
             ButtonRedraw.Enabled = False
             LabelReminder.Text = ""
             defaultfilenamedata = ""
