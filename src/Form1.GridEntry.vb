@@ -149,58 +149,58 @@ Partial Public Class Form1
             positioncursor()
         End If
 
-        Dim lol As String = e.KeyChar
+        Dim key As String = e.KeyChar
         ' The Tag of each cell holds its column number.
-        Dim hel As Integer = CType(sender, TextBox).Tag
+        Dim column As Integer = CType(sender, TextBox).Tag
 
         ' Column 0 holds the N/S quadrant letter. A lone E or W here means a due east or west
         ' line, so it skips the angle and goes to the distance.
-        If hel = 0 Then
-            If Asc(e.KeyChar) = 32 Or IsNumeric(lol) = True Then
+        If column = 0 Then
+            If Asc(e.KeyChar) = 32 Or IsNumeric(key) = True Then
                 If f(0, r).Text = "S" Then
                     f(0, r).Text = "N"
                 Else
                     f(0, r).Text = "S"
                 End If
-            ElseIf lol.ToUpper = "S" Or lol.ToUpper = "N" Then
-                Me.ActiveControl.Text = lol.ToUpper
+            ElseIf key.ToUpper = "S" Or key.ToUpper = "N" Then
+                Me.ActiveControl.Text = key.ToUpper
                 f(1, r).Focus()
-            ElseIf lol.ToUpper = "E" Or lol.ToUpper = "W" Then
-                Me.ActiveControl.Text = lol.ToUpper
+            ElseIf key.ToUpper = "E" Or key.ToUpper = "W" Then
+                Me.ActiveControl.Text = key.ToUpper
                 f(5, r).Focus()
-            ElseIf IsNumeric(lol) = False And lol <> "," And lol <> "." Then
+            ElseIf IsNumeric(key) = False And key <> "," And key <> "." Then
                 e.Handled = True
             End If
-        ElseIf hel = 4 Then
-            If Asc(e.KeyChar) = 32 Or IsNumeric(lol) = True Then
+        ElseIf column = 4 Then
+            If Asc(e.KeyChar) = 32 Or IsNumeric(key) = True Then
                 If f(4, r).Text = "E" Then
                     f(4, r).Text = "W"
                 Else
                     f(4, r).Text = "E"
                 End If
-            ElseIf lol.ToUpper = "E" Or lol.ToUpper = "W" Then
-                Me.ActiveControl.Text = lol.ToUpper
+            ElseIf key.ToUpper = "E" Or key.ToUpper = "W" Then
+                Me.ActiveControl.Text = key.ToUpper
                 f(5, r).Focus()
-            ElseIf IsNumeric(lol) = False And lol <> "," And lol <> "." Then
+            ElseIf IsNumeric(key) = False And key <> "," And key <> "." Then
                 e.Handled = True
             End If
-        ElseIf hel = 8 Then
-            If Asc(e.KeyChar) = 32 Or IsNumeric(lol) = True Then
+        ElseIf column = 8 Then
+            If Asc(e.KeyChar) = 32 Or IsNumeric(key) = True Then
                 If f(8, r).Text = "L" Then
                     f(8, r).Text = "R"
                 Else
                     f(8, r).Text = "L"
                 End If
-            ElseIf lol.ToUpper = "L" Or lol.ToUpper = "R" Then
-                Me.ActiveControl.Text = lol.ToUpper
-            ElseIf IsNumeric(lol) = False And lol <> "," And lol <> "." Then
+            ElseIf key.ToUpper = "L" Or key.ToUpper = "R" Then
+                Me.ActiveControl.Text = key.ToUpper
+            ElseIf IsNumeric(key) = False And key <> "," And key <> "." Then
                 e.Handled = True
             End If
-        ElseIf hel = 9 Or hel = 10 Then
+        ElseIf column = 9 Or column = 10 Then
             e.Handled = True
         Else
             ' Numeric columns accept digits, comma and period only.
-            If IsNumeric(lol) = False And lol <> "," And lol <> "." Then
+            If IsNumeric(key) = False And key <> "," And key <> "." Then
                 e.Handled = True
             End If
         End If
@@ -231,10 +231,10 @@ Partial Public Class Form1
     Private Sub TextBoxData_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TextBoxData.Validating
     End Sub
     Private Sub TextBoxData_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TextBoxData.MouseDown
-        Dim alpha As Point, pict As Integer
+        Dim menupoint As Point, column As Integer
         ' The Name of each cell holds its visible row number.
-        alpha = CType(sender, TextBox).Location
-        pict = CType(sender, TextBox).Tag
+        menupoint = CType(sender, TextBox).Location
+        column = CType(sender, TextBox).Tag
         Try
             ' While the row has an unresolved error, the current row stays fixed so the user
             ' remains on it.
@@ -242,41 +242,41 @@ Partial Public Class Form1
                 currentrow = CType(sender, TextBox).Name
                 r = currentrow
             End If
-            Select Case pict
+            Select Case column
                 Case 0
                     ' The menu opens just below the clicked cell. currentcell records which cell a
                     ' menu choice will write into.
-                    alpha.Y = alpha.Y + 20
+                    menupoint.Y = menupoint.Y + 20
                     currentcell = f(CType(sender, TextBox).Tag, CType(sender, TextBox).Name)
                     If e.Button = Windows.Forms.MouseButtons.Left Then
                         ' In azimuth mode column 0 has no quadrant letter, so it offers row
                         ' actions instead.
                         If Azimuth = True Then
-                            Me.ContextMenuRows.Show(Me.Panel1, alpha)
+                            Me.ContextMenuRows.Show(Me.Panel1, menupoint)
                         Else
-                            Me.ContextMenuNS.Show(Me.Panel1, alpha)
+                            Me.ContextMenuNS.Show(Me.Panel1, menupoint)
                         End If
                     ElseIf e.Button = Windows.Forms.MouseButtons.Right Then
-                        Me.ContextMenuRows.Show(Me.Panel1, alpha)
+                        Me.ContextMenuRows.Show(Me.Panel1, menupoint)
                     End If
                 Case 4
-                    alpha.Y = alpha.Y + 20
+                    menupoint.Y = menupoint.Y + 20
                     currentcell = f(CType(sender, TextBox).Tag, CType(sender, TextBox).Name)
-                    Me.ContextMenuWE.Show(Me.Panel1, alpha)
+                    Me.ContextMenuWE.Show(Me.Panel1, menupoint)
                 Case 8
-                    alpha.Y = alpha.Y + 20
+                    menupoint.Y = menupoint.Y + 20
                     currentcell = f(CType(sender, TextBox).Tag, CType(sender, TextBox).Name)
-                    Me.ContextMenuLR.Show(Me.Panel1, alpha)
+                    Me.ContextMenuLR.Show(Me.Panel1, menupoint)
                 Case 9
-                    alpha.Y = alpha.Y + 20
-                    alpha.X = alpha.X - 72
+                    menupoint.Y = menupoint.Y + 20
+                    menupoint.X = menupoint.X - 72
                     currentcell = f(CType(sender, TextBox).Tag, CType(sender, TextBox).Name)
-                    Me.ContextMenuTag.Show(Me.Panel1, alpha)
+                    Me.ContextMenuTag.Show(Me.Panel1, menupoint)
                 Case 10
-                    alpha.Y = alpha.Y + 20
-                    alpha.X = alpha.X - 24
+                    menupoint.Y = menupoint.Y + 20
+                    menupoint.X = menupoint.X - 24
                     currentcell = f(CType(sender, TextBox).Tag, CType(sender, TextBox).Name)
-                    Me.ContextMenuColor.Show(Me.Panel1, alpha)
+                    Me.ContextMenuColor.Show(Me.Panel1, menupoint)
             End Select
         Catch
         End Try

@@ -273,23 +273,23 @@ Partial Public Class Form1
             value(6) = Val(arr(rcd, 6))      'Chord
             value(7) = Val(arr(rcd, 7))      'Radius
 
-            Dim cellc As String = arr(rcd, 0)
-            Dim cellied As String = arr(rcd, 4)
-            Dim cellf As String = arr(rcd, 8)
+            Dim cellns As String = arr(rcd, 0)
+            Dim cellew As String = arr(rcd, 4)
+            Dim celllr As String = arr(rcd, 8)
 
-            Dim cell As String = arr(rcd, 9)
+            Dim celltag As String = arr(rcd, 9)
 
             ' Joins the direction letters from columns 0 and 4, e.g. "N" & "E" gives "NE".
-            Dim celli = arr(rcd, 0) & arr(rcd, 4)
+            Dim direction = arr(rcd, 0) & arr(rcd, 4)
 
-            Dim value2 As String = ""
+            Dim rowtext As String = ""
             For index As Integer = 0 To 10
-                value2 = value2 & arr(rcd, index)
+                rowtext = rowtext & arr(rcd, index)
             Next
 
             ' A row with every field blank passes, so the empty entry line at the end of the list
             ' is never flagged.
-            If value2.Trim = "" Then Return 0   ' This ensures that the empty test line always at the end of the list.
+            If rowtext.Trim = "" Then Return 0   ' This ensures that the empty test line always at the end of the list.
 
             If value(6) > 0 And value(7) = 0 Then
                 errortext = "For curves, the radius must be specified."
@@ -313,7 +313,7 @@ Partial Public Class Form1
                     errorcol = 7
                     Return errorcol
                 End If
-                If cellf = "" Then
+                If celllr = "" Then
                     errortext = "Left/Right of curve must be specified."
                     LabelError.Text = errortext
                     errorcol = 7
@@ -341,7 +341,7 @@ Partial Public Class Form1
                     Return errorcol
                 End If
                 If value(6) > 0 And value(1) = 0 Then
-                    If cellc = "" Then
+                    If cellns = "" Then
                         errortext = "For chords, you must enter the angle of the chord line."
                         LabelError.Text = errortext
                         errorcol = 7
@@ -358,18 +358,18 @@ Partial Public Class Form1
                 End If
             End If
             If Not CheckBoxAzimuth.Checked Then
-                If celli = "SW" Or celli = "SE" Or celli = "NW" Or celli = "NE" Then
+                If direction = "SW" Or direction = "SE" Or direction = "NW" Or direction = "NE" Then
                     ' A quadrant with no angle is a due north or due south line, so the east/west
                     ' letter is dropped before the checks below.
                     If value(1) = 0 Then
-                        If celli = "SW" Or celli = "SE" Then
-                            celli = "S"
-                        ElseIf celli = "NW" Or celli = "NE" Then
-                            celli = "N"
+                        If direction = "SW" Or direction = "SE" Then
+                            direction = "S"
+                        ElseIf direction = "NW" Or direction = "NE" Then
+                            direction = "N"
                         End If
                     End If
                 End If
-                If celli = "N" Or celli = "S" Then
+                If direction = "N" Or direction = "S" Then
                     If value(1) > 0 Then
                         errortext = "Also specify East or West."
                         LabelError.Text = errortext
@@ -377,7 +377,7 @@ Partial Public Class Form1
                         Return errorcol
                     End If
                 End If
-                If celli = "E" Or celli = "W" Then
+                If direction = "E" Or direction = "W" Then
                     If value(1) > 0 Then
                         errortext = "For straight East or West directions do not enter an angle."
                         LabelError.Text = errortext
@@ -385,25 +385,25 @@ Partial Public Class Form1
                         Return errorcol
                     End If
                 End If
-                If celli = "+E" Or celli = "+W" Or celli = "-E" Or celli = "-W" Then
+                If direction = "+E" Or direction = "+W" Or direction = "-E" Or direction = "-W" Then
                     errortext = "Incorrect angle specification."
                     LabelError.Text = errortext
                     errorcol = 1
                     Return errorcol
                 End If
-                If celli = "EE" Or celli = "EW" Or celli = "WW" Or celli = "WE" Then
+                If direction = "EE" Or direction = "EW" Or direction = "WW" Or direction = "WE" Then
                     errortext = "Incorrect bearing."
                     LabelError.Text = errortext
                     errorcol = 1
                     Return errorcol
-                ElseIf cellc = "" And (cellied = "E" Or cellied = "W") Then
+                ElseIf cellns = "" And (cellew = "E" Or cellew = "W") Then
                     errortext = "Straight East or straight West must be specified in the first column."
                     LabelError.Text = errortext
                     errorcol = 1
                     Return errorcol
                 End If
                 ' A straight line with a distance needs a direction. "+" alone is accepted as one.
-                If celli = "" And value(7) = 0 Then
+                If direction = "" And value(7) = 0 Then
                     If value(5) <> 0 Then
                         errortext = "Bearing must be specified.  You may use the '+' option (also + 0)"
                         LabelError.Text = errortext
@@ -412,8 +412,8 @@ Partial Public Class Form1
                     End If
                 End If
             End If
-            If cell <> "" Then
-                If cell = "C" Or cell = "N" Or cell.StartsWith("G") Then
+            If celltag <> "" Then
+                If celltag = "C" Or celltag = "N" Or celltag.StartsWith("G") Then
 
                     ' Columns 0 to 8 of record rcd must all be empty for a tag in column 9.
                     For j As Integer = 0 To 8
@@ -454,8 +454,8 @@ Partial Public Class Form1
         ' values.
         Dim arc_portion As Single = Math.Atan(chord / 2 / sine_theta)
         Dim angle_theta As Single = arc_portion * 180 / 3.14159265
-        Dim circumfence As Single = radius * 3.14159265 * 2
-        Dim ratio As Single = circumfence / 360
+        Dim circumference As Single = radius * 3.14159265 * 2
+        Dim ratio As Single = circumference / 360
         Dim arc_distance As Single = ratio * angle_theta
         Dim temparr(1) As Single
         arc_distance = arc_distance * 2
@@ -607,9 +607,9 @@ Partial Public Class Form1
         Try
             Dim sine_theta As Single = Math.Sqrt(radius * radius - chord / 2 * (chord / 2))      ' Height of triangle
             Dim triangle_area As Single = chord / 2 * sine_theta / 2
-            Dim circumfence As Single = radius * 2 * Math.PI
+            Dim circumference As Single = radius * 2 * Math.PI
             ' r^2*pi / (2*pi*r) * arc reduces to r*arc/2, the area of the circular sector.
-            Dim pie_frac As String = radius * radius * Math.PI / circumfence * arcdistance
+            Dim pie_frac As String = radius * radius * Math.PI / circumference * arcdistance
             ' Subtracting the whole centre-to-chord triangle (twice the half triangle above) from
             ' the sector leaves the segment between arc and chord. Example: radius 100, chord 100,
             ' arc 104.72 gives 5236 - 4330 = 906.
