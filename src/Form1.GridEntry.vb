@@ -345,7 +345,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Draw, save and backup are disabled until new data is entered.
     ''' </summary>
-    Private Sub ButtonClearAll_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonClearAll.Click
+    Private Sub ButtonClearAll_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonClearAll.Click, ClearAllToolStripMenuItem.Click
         clearall()
         ButtonRealize.Enabled = False
         ButtonRealize2.Enabled = False

@@ -108,11 +108,7 @@ Partial Public Class Form1
         PanelMenu.Width = Me.Width
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs)
-
-    End Sub
-
-    Private Sub CalculateAcresPerimeterGapToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles CalculateAcresPerimeterGapToolStripMenuItem.Click
+    Private Sub CalculateAcresPerimeterGapToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles CalculateAcresPerimeterGapToolStripMenuItem.Click, CalcAcresPerimeterGapToolStripMenuItem.Click, CalcToolStripMenuItem.Click
         ' The first pass computes acreage_text. It must run before that text is read.
         drawmap_prepare(False, True, False)
         Application.DoEvents()
@@ -203,10 +199,6 @@ Partial Public Class Form1
 
 
     Private Sub LabelRecordNr_Click(sender As System.Object, e As System.EventArgs) Handles LabelRecordNr.Click
-
-    End Sub
-
-    Private Sub ToolStripMenuItem5_Click(sender As System.Object, e As System.EventArgs)
 
     End Sub
 
@@ -418,16 +410,6 @@ Partial Public Class Form1
         Coursetable = ComboBoxRef.SelectedIndex
     End Sub
 
-    Private Sub ClearAllToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ClearAllToolStripMenuItem.Click
-        clearall()
-        ' After clearing, actions that need map data are disabled until there is data again.
-        ButtonRealize.Enabled = False
-        ButtonRealize2.Enabled = False
-        ToolStripMenuCreatebackup.Enabled = False
-        SaveMapData.Enabled = False
-        samplemap = False
-    End Sub
-
     Private Sub CalculateCoordinatesToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CalculateCoordinatesToolStripMenuItem.Click
         Try
             Dim s1 As String
@@ -457,18 +439,6 @@ Partial Public Class Form1
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Coordinates", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
-    End Sub
-
-    Private Sub CalcAcresPerimeterGapToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CalcAcresPerimeterGapToolStripMenuItem.Click, CalcToolStripMenuItem.Click
-        drawmap_prepare(False, True, False)
-        Application.DoEvents()
-        TextBoxInfo.Text = acreage_text
-        TextBoxInfo.Focus()
-        TextBoxInfo.SelectionLength = 0
-        Dim s As String
-        s = acreage_text & vbCrLf & vbCrLf
-        s = s & "This information is also shown in the Calculation Information field " & vbCrLf & "so that you can copy/paste the information, for example into the Description field."
-        MessageBox.Show(s, "Calculation Result", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
     Private Sub SaveFileDialog1_FileOk(sender As System.Object, e As System.ComponentModel.CancelEventArgs) Handles SaveFileDialog1.FileOk
