@@ -339,7 +339,7 @@ Partial Public Class Form1
 #End Region
 #Region " Givemechord "
     Public Sub GiveMeChord() Handles CalcChord.Click
-        Dim absdistance, radius, arclength As Single
+        Dim arclength, radius, chord As Single
         Dim initAngle As Single
 
         Dim dlg As New FormDoubleInput
@@ -364,19 +364,19 @@ Partial Public Class Form1
 
             Dim str As String
 
-            ' In this method absdistance holds the entered arc length and arclength holds the
+            ' In this method arclength holds the entered arc length and chord holds the
             ' computed chord.
-            absdistance = CSng(dlg.TextBox1.Text.Trim)
+            arclength = CSng(dlg.TextBox1.Text.Trim)
             radius = CSng(dlg.TextBox2.Text.Trim)
             If radius = 0 Then
-                arclength = CSng(radius * Math.PI)
+                chord = CSng(radius * Math.PI)
             Else
-                If absdistance > radius * Math.PI Then
+                If arclength > radius * Math.PI Then
                     MessageBox.Show("Arc length cannot be longer than radius x pi", "Error", MessageBoxButtons.OK)
                     Exit Sub
                 Else
-                    If absdistance = radius * Math.PI Then
-                        arclength = CSng(2 * absdistance / Math.PI)
+                    If arclength = radius * Math.PI Then
+                        chord = CSng(2 * arclength / Math.PI)
                     Else
 
                         Dim circumference, degInner As Single
@@ -384,15 +384,15 @@ Partial Public Class Form1
                         ' initAngle is the central angle in degrees, then halved; the chord is 2 x
                         ' radius x sin(half angle). Example: arc 10.472 with radius 10 gives 60
                         ' degrees, half 30 and chord 10.
-                        initAngle = 360 / (circumference / absdistance)
+                        initAngle = 360 / (circumference / arclength)
                         initAngle /= 2
                         degInner = initAngle * Math.PI / 180.0
-                        arclength = CSng(radius * Math.Sin(degInner) * 2)
+                        chord = CSng(radius * Math.Sin(degInner) * 2)
                     End If
                 End If
             End If
-            str = "Arc Distance: " & CStr(absdistance) & "  Radius: " & CStr(radius) & vbCrLf
-            MessageBox.Show(str & "Chord  = " & CStr(arclength), "Chord", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            str = "Arc Distance: " & CStr(arclength) & "  Radius: " & CStr(radius) & vbCrLf
+            MessageBox.Show(str & "Chord  = " & CStr(chord), "Chord", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
 
         End Try
@@ -459,7 +459,7 @@ Partial Public Class Form1
 #Region " GiveMeAngleDiff "
 
     Public Sub GiveMeAngleDiff() Handles CalcAnglefromChord.Click
-        Dim absdistance, radius, arclength As Single
+        Dim absdistance, radius, height As Single
 
         Dim dlg As New FormDoubleInput
 
@@ -481,8 +481,8 @@ Partial Public Class Form1
         End If
         Try
 
-            Dim angle As Single
-            Dim latangle, initAngle1 As Single
+            Dim halfchord As Single
+            Dim sec, initAngle1 As Single
             Dim deg, min As Integer
             Dim str As String
 
@@ -495,21 +495,21 @@ Partial Public Class Form1
             End If
 
 
-            arclength = CSng(Math.Sqrt(radius * radius - ((absdistance / 2) * (absdistance / 2))))
-            angle = absdistance / 2
+            height = CSng(Math.Sqrt(radius * radius - ((absdistance / 2) * (absdistance / 2))))
+            halfchord = absdistance / 2
             ' initAngle1 is the angle between the chord and the radius at the chord's end,
             ' acos(half chord / radius). Example: chord 10 with radius 10 gives 60 degrees. A
             ' chord longer than 2 x radius gives NaN, the Integer conversion below throws and the
             ' catch shows nothing.
-            initAngle1 = CSng(Math.Acos(angle / radius) * (180 / Math.PI))
+            initAngle1 = CSng(Math.Acos(halfchord / radius) * (180 / Math.PI))
             ' Format returns strings that are converted back on assignment, deg and min to Integer
-            ' and latangle to Single with two decimals. Example: 60.5 degrees gives 60, 30 and
+            ' and sec to Single with two decimals. Example: 60.5 degrees gives 60, 30 and
             ' 0.00.
             deg = Format(Int(initAngle1), "0")
             min = Format(Int((initAngle1 - deg) * 60), "0")
-            latangle = Format((initAngle1 - deg - min / 60) * 3600, "0.00")
+            sec = Format((initAngle1 - deg - min / 60) * 3600, "0.00")
             str = "Chord: " & CStr(absdistance) & "  Radius: " & CStr(radius) & vbCrLf
-            str &= "Inner angle = " & CStr(deg) & Chr(176) & " " & CStr(min) & "' " & CStr(latangle) & "''"
+            str &= "Inner angle = " & CStr(deg) & Chr(176) & " " & CStr(min) & "' " & CStr(sec) & "''"
 
             MessageBox.Show(str, "Angle", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception

@@ -449,10 +449,10 @@ Partial Public Class Form1
     Public Function chord2distance(ByVal chord As Single, ByVal radius As Single, ByVal angle As Single, ByVal direction As String) As Array
         ' Height from the centre to the chord, sqrt(r^2 - (c/2)^2). A chord longer than twice the
         ' radius has no real root; validaterow rejects such rows.
-        Dim sine_theta As Single = Math.Sqrt(radius * radius - chord / 2 * (chord / 2))
+        Dim triangle_height As Single = Math.Sqrt(radius * radius - chord / 2 * (chord / 2))
         ' Atan gives half the central angle, so angle_theta and arc_distance below start as half
         ' values.
-        Dim arc_portion As Single = Math.Atan(chord / 2 / sine_theta)
+        Dim arc_portion As Single = Math.Atan(chord / 2 / triangle_height)
         Dim angle_theta As Single = arc_portion * 180 / 3.14159265
         Dim circumference As Single = radius * 3.14159265 * 2
         Dim ratio As Single = circumference / 360
@@ -605,8 +605,8 @@ Partial Public Class Form1
     ''' </summary>
     Public Function CalculateArcArea(ByVal arcdistance As Single, ByVal chord As Single, ByVal radius As Single) As Single
         Try
-            Dim sine_theta As Single = Math.Sqrt(radius * radius - chord / 2 * (chord / 2))      ' Height of triangle
-            Dim triangle_area As Single = chord / 2 * sine_theta / 2
+            Dim triangle_height As Single = Math.Sqrt(radius * radius - chord / 2 * (chord / 2))      ' Height of triangle
+            Dim triangle_area As Single = chord / 2 * triangle_height / 2
             Dim circumference As Single = radius * 2 * Math.PI
             ' r^2*pi / (2*pi*r) * arc reduces to r*arc/2, the area of the circular sector.
             Dim pie_frac As String = radius * radius * Math.PI / circumference * arcdistance
