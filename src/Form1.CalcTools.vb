@@ -82,7 +82,7 @@ Partial Public Class Form1
             ' close all files first
             clearall()
             Dim filename As String = ""
-            Dim sss As String = System.Reflection.Assembly.GetExecutingAssembly.GetName.Name.ToString
+            Dim assemblyname As String = System.Reflection.Assembly.GetExecutingAssembly.GetName.Name
 
             ' A sample number outside 1 to 4 leaves filename empty, so no resource is found,
             ' myStream is Nothing and the catch reports that the sample cannot be opened.
@@ -99,7 +99,7 @@ Partial Public Class Form1
 
 
             ' The resource name is the assembly name, a dot and the file name.
-            Dim myStream As System.IO.Stream = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(sss & "." & filename)
+            Dim myStream As System.IO.Stream = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(assemblyname & "." & filename)
 
             myStream.Position = 0
             Dim objTextStreamReader As New StreamReader(myStream)

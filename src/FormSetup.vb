@@ -158,11 +158,7 @@ Public Class FormSetup
         Me.Close()
     End Sub
 
-    Private Sub ButtonFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-
-    End Sub
-
-    Private Sub ButtonFont_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonFont.Click
+    Private Sub ButtonFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonFont.Click
         Dim ob1 As Font, ex As Exception
 
         Try
