@@ -403,7 +403,6 @@ Partial Public Class Form1
             Array.Clear(points, 0, points.Length)
             Array.Clear(arr_sections, 0, arr_sections.Length)
             Array.Clear(curves, 0, curves.Length)
-            Array.Clear(temp, 0, temp.Length)
             Array.Clear(pens_color, 0, 999)
             Array.Clear(dashstyle, 0, 999)
 
